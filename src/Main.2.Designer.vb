@@ -1,0 +1,56 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents L_Header As Label
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents Menu_File As ToolStripMenuItem
+    Friend WithEvents Menu_File_OpenProject As ToolStripMenuItem
+    Friend WithEvents Menu_File_SaveProject As ToolStripMenuItem
+    Friend WithEvents CloseB As Button
+    Friend WithEvents SS_Gain As StatusStrip
+    Friend WithEvents TSS_Global_Status As ToolStripStatusLabel
+    Friend WithEvents DownloadToolStripMenuItem As ToolStripSeparator
+    Friend WithEvents TB_dBScale As TrackBar
+    Friend WithEvents TSS_PresetName As ToolStripStatusLabel
+    Friend WithEvents Menu_Project As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX As ToolStripMenuItem
+    Friend WithEvents T_Timer1_Send As Timer
+    Friend WithEvents Menu_RENBELIX_ReadSettingsAndRCon As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_WriteSettingsAndRCon As ToolStripMenuItem
+    Friend WithEvents TSS_RENBELIX_Status As ToolStripStatusLabel
+    Friend WithEvents Menu_RENBELIX_RemoteControlOff As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_ReadSettings As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_WriteSettings As ToolStripMenuItem
+    Friend WithEvents Menu_Project_StoreSettingsToProjectList As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents Menu_Presets_CopyPreset As ToolStripMenuItem
+    Friend WithEvents S_FactoryPresetSeparator As ToolStripSeparator
+    Friend WithEvents Menu_Project_LoadAllPresetFromRENBELIX As ToolStripMenuItem
+    Friend WithEvents Menu_Project_StoreAllPresetToRENBELIX As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents Menu_Project_LoadSingleFactoryPreset As ToolStripMenuItem
+    Friend WithEvents Menu_Presets_ClearPreset As ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents Menu_File_ImportSettings As ToolStripMenuItem
+    Friend WithEvents Menu_File_ExportSettings As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents Menu_RENBELIX_LoadPowerOnPreset As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_LoadPreset As ToolStripMenuItem
+    Friend WithEvents Menu_Project_LoadSinglePresetFromRENBELIX As ToolStripMenuItem
+    Friend WithEvents Menu_Project_StoreSinglePresetToRENBELIX As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents Menu_Project_LoadAllFactoryPresets As ToolStripMenuItem
+    Friend WithEvents Minimize As Button
+    Friend WithEvents TS_Type As ToolStripStatusLabel
+    Friend WithEvents TS_Fc As ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents Menu_RENBELIX_ChangeID As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_Info As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_FactoryDefault As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents Menu_File_RecentProjects As ToolStripMenuItem
+    Friend WithEvents Menu_RENBELIX_Password As ToolStripMenuItem
+End Class
