@@ -822,3 +822,28 @@ Public Class MyTextBox
     End Sub
 
 End Class
+
+''' <summary>
+''' A track bar whose position can be set from code without raising MeValueChanged. Only a move by
+''' the user (mouse, wheel or keys) raises it.
+''' </summary>
+Public Class MyTrackBar
+    Inherits TrackBar
+    Public Event MeValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Do_Not_Raise As Boolean
+
+    Public Sub SetValue(ByVal Value As Integer)
+        ' Clamped first, because TrackBar.Value throws outside Minimum..Maximum.
+        If Value < Minimum Then Value = Minimum
+        If Value > Maximum Then Value = Maximum
+        Do_Not_Raise = True
+        Me.Value = Value
+        Do_Not_Raise = False
+    End Sub
+
+    Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
+        MyBase.OnValueChanged(e)
+        If Not Do_Not_Raise Then RaiseEvent MeValueChanged(Me, e)
+    End Sub
+
+End Class

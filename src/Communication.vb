@@ -1091,6 +1091,88 @@ Partial Module Communication
       Next
    End Sub
 
+   ' Payloads of the per-line Set/Get pairs below (FillX and ReadOneX). Byte 5 is the caller's line
+   ' selector: bits 0-1 the zero-based input or channel, bit 7 (Adder &H80) the shadow set that
+   ' Store_Preset and Load_Preset use, else the live set. The *Confirm commands, SyncFc and
+   ' SetDCInputRoutingConfirm always address the live set (there bit 7 is DoNotShowValues), and the
+   ' unit applies the change to the lines linked in byte 62 as well, as Sync2 does on screen. A FillX
+   ' routine clears bytes 6-61 and fills the fields below; the Get reply carries the same fields five
+   ' bytes lower, from byte 1 (request byte 6 = reply byte 1), as the preset name does. Singles are
+   ' the BitConverter bytes of Convert_SingleToByteArray; a filter type is the code of
+   ' Convert_FilterType_from_InputOrChannel_to_RENBELIX (0 = off), as in the EQ blocks.
+   '   EQ on/off (Set/GetDCNewEQ_OnOff): 6 AllEQOnOff; 7 eLineType (also in the Get request)
+   '   Delay (Set/GetDCInDelay, Set/GetDCChDelay): 6 on/off; 7-10 ms
+   '   Filter (Set/GetDCFilter; routing, gain, mute and phase edits send it too): 6 HP type (CoeSet
+   '      7); 7 HP slope; 8-11 HP Fc; 12 LP type (CoeSet 6); 13 LP slope; 14-17 LP Fc; 18-21 channel
+   '      gain dB; 22 mute; 23 phase; 24 input routing
+   '   SyncFc: the filter fields, then 25 the linked channel (0 = none); 26 its filter (6 or 7);
+   '      27-30 the Fc that Handle_FcLink copied to it
+   '   Limiter (Set/GetDCLimiter): 6 on/off; 7-10 threshold dB; 11-14 attack ms; 15-18 release ms;
+   '      19-22 Fc
+   Private Sub FillInEQ_OnOff(ByVal PresetNr As Long, ByVal InNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      MyOutputReportBuffer(6) = Convert.ToByte(Preset(PresetNr).Input(InNr).AllEQOnOff)
+      MyOutputReportBuffer(7) = eLineType.eInput
+   End Sub
+
+   Private Sub FillChEQ_OnOff(ByVal PresetNr As Long, ByVal ChNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      MyOutputReportBuffer(6) = Convert.ToByte(Preset(PresetNr).Channel(ChNr).AllEQOnOff)
+      MyOutputReportBuffer(7) = eLineType.eChannel
+   End Sub
+
+   Private Sub FillInDelay(ByVal PresetNr As Long, ByVal InNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      MyOutputReportBuffer(6) = Convert.ToByte(Preset(PresetNr).Input(InNr).Delay.OnOff)
+      Convert_SingleToByteArray(Preset(PresetNr).Input(InNr).Delay.ms, 7)
+   End Sub
+
+   Private Sub FillChDelay(ByVal PresetNr As Long, ByVal ChNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      MyOutputReportBuffer(6) = Convert.ToByte(Preset(PresetNr).Channel(ChNr).Delay.OnOff)
+      Convert_SingleToByteArray(Preset(PresetNr).Channel(ChNr).Delay.ms, 7)
+   End Sub
+
+   Private Sub FillChFilter(ByVal PresetNr As Long, ByVal ChNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      With Preset(PresetNr).Channel(ChNr)
+         ' t = 0 is the high pass (CoeSet 7) at byte 6, t = 1 the low pass (CoeSet 6) at byte 12.
+         For t As Integer = 0 To 1
+            MyOutputReportBuffer(6 + t * 6) = Convert_FilterType_from_InputOrChannel_to_RENBELIX(.CoeSet(7 - t).OnOff, .CoeSet(7 - t).Type)
+            MyOutputReportBuffer(7 + t * 6) = CByte(.CoeSet(7 - t).Slope)
+            Convert_SingleToByteArray(.CoeSet(7 - t).Fc, 8 + t * 6)
+         Next
+         Convert_SingleToByteArray(.Gain, 18)
+         MyOutputReportBuffer(22) = Convert.ToByte(.Mute)
+         MyOutputReportBuffer(23) = Convert.ToByte(.Phase)
+         MyOutputReportBuffer(24) = .Input_Routing
+      End With
+   End Sub
+
+   ''' <summary>
+   ''' The filter payload plus the partner that Handle_FcLink set. A partner outside the available
+   ''' channels (channel 1 on filter 6, channel 4 on filter 7) goes out as 0.
+   ''' </summary>
+   Private Sub FillSyncFC(ByVal PresetNr As Long, ByVal ChNr As Long)
+      FillChFilter(PresetNr, ChNr)
+      If GlobalChNr_LinkFx >= 1 And GlobalChNr_LinkFx <= NrOfAvailableChannels Then
+         MyOutputReportBuffer(25) = CByte(GlobalChNr_LinkFx)
+         MyOutputReportBuffer(26) = CByte(GlobalFiNr_LinkFx)
+         Convert_SingleToByteArray(Preset(PresetNr).Channel(GlobalChNr_LinkFx).CoeSet(GlobalFiNr_LinkFx).Fc, 27)
+      End If
+   End Sub
+
+   Private Sub FillChLimiter(ByVal PresetNr As Long, ByVal ChNr As Long)
+      Array.Clear(MyOutputReportBuffer, 6, 56)
+      With Preset(PresetNr).Channel(ChNr).Limiter
+         MyOutputReportBuffer(6) = Convert.ToByte(.OnOff)
+         Convert_SingleToByteArray(.Threshold_dB, 7)
+         Convert_SingleToByteArray(.AttackTime_ms, 11)
+         Convert_SingleToByteArray(.ReleaseTime_ms, 15)
+         Convert_SingleToByteArray(.Fc, 19)
+      End With
+   End Sub
+
    ''' <summary>
    ''' Runs one queued send pass to the master RENBELIX. Inputs are sent first, then channels, and the
    ''' first failed send stops the rest. Any exception is swallowed and the current ReturnValue is
@@ -1389,6 +1471,23 @@ Partial Module Communication
 
    End Function
 
+   Private Function ReadOneInputEQ_NEW(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
+      MyOutputReportBuffer(7) = eLineType.eInput
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCNewEQ_OnOff, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      Preset(PresetNr).Input(InNr).AllEQOnOff = CBool(MyInputReportBuffer(1))
+      ' The blocks of WriteOneInput_NEW: EQs 1-3, 4-6, then 7.
+      If Not ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 1, 3, PresetNr, USBNr) Then Return False
+      If Not ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 4, 3, PresetNr, USBNr) Then Return False
+      Return ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 7, 1, PresetNr, USBNr)
+   End Function
+
+   Private Function ReadOneInputDelay(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCInDelay, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      Preset(PresetNr).Input(InNr).Delay.OnOff = CBool(MyInputReportBuffer(1))
+      Preset(PresetNr).Input(InNr).Delay.ms = BitConverter.ToSingle(MyInputReportBuffer, 2)
+      Return True
+   End Function
+
    ''' <summary>
    ''' Routing is a four-bit mask (0..15). Anything above falls back to the single bit for the
    ''' channel's own number, so 20 on channel 3 becomes 4.
@@ -1421,6 +1520,54 @@ Partial Module Communication
 
       Return True
 
+   End Function
+
+   Private Function ReadOneChannelFilter(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCFilter, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      With Preset(PresetNr).Channel(ChNr)
+         ' t = 0 is the high pass (CoeSet 7) from byte 1, t = 1 the low pass (CoeSet 6) from byte 7.
+         For t As Integer = 0 To 1
+            .CoeSet(7 - t).OnOff = CBool(MyInputReportBuffer(1 + t * 6))
+            .CoeSet(7 - t).Type = MyInputReportBuffer(1 + t * 6)
+            .CoeSet(7 - t).FilterTypeIndex = CByte(Convert_FilterType_from_Struct_to_Steuerlement(.CoeSet(7 - t).Type, .CoeSet(7 - t).C_Style))
+            .CoeSet(7 - t).Slope = Boundaries_Slope(MyInputReportBuffer(2 + t * 6))
+            .CoeSet(7 - t).Fc = BitConverter.ToSingle(MyInputReportBuffer, 3 + t * 6)
+            Check_if_Fc_is_within_limits(.CoeSet(7 - t).Fc)
+         Next
+         .Gain = BitConverter.ToSingle(MyInputReportBuffer, 13)
+         .Mute = CBool(MyInputReportBuffer(17))
+         .Phase = CBool(MyInputReportBuffer(18))
+         .Input_Routing = Boundaries_Routing(ChNr, MyInputReportBuffer(19))
+      End With
+      Return True
+   End Function
+
+   Private Function ReadOneChannelEQ_NEW(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+      MyOutputReportBuffer(7) = eLineType.eChannel
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCNewEQ_OnOff, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      Preset(PresetNr).Channel(ChNr).AllEQOnOff = CBool(MyInputReportBuffer(1))
+      ' The blocks of WriteOneChannel_NEW: EQs 1-3, then 4-5.
+      If Not ReadEQ(eLineType.eChannel, Preset(PresetNr).Channel(ChNr).CoeSet, 1, 3, PresetNr, USBNr) Then Return False
+      Return ReadEQ(eLineType.eChannel, Preset(PresetNr).Channel(ChNr).CoeSet, 4, 2, PresetNr, USBNr)
+   End Function
+
+   Private Function ReadOneChannelDelay(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCChDelay, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      Preset(PresetNr).Channel(ChNr).Delay.OnOff = CBool(MyInputReportBuffer(1))
+      Preset(PresetNr).Channel(ChNr).Delay.ms = BitConverter.ToSingle(MyInputReportBuffer, 2)
+      Return True
+   End Function
+
+   Private Function ReadOneChannelLimiter(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCLimiter, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
+      With Preset(PresetNr).Channel(ChNr).Limiter
+         .OnOff = CBool(MyInputReportBuffer(1))
+         .Threshold_dB = BitConverter.ToSingle(MyInputReportBuffer, 2)
+         .AttackTime_ms = BitConverter.ToSingle(MyInputReportBuffer, 6)
+         .ReleaseTime_ms = BitConverter.ToSingle(MyInputReportBuffer, 10)
+         .Fc = BitConverter.ToSingle(MyInputReportBuffer, 14)
+      End With
+      Return True
    End Function
 #End Region
 

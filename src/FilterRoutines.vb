@@ -93,6 +93,21 @@ Public Module FilterRoutines
         Butterworth = 1
         Bessel = 2
     End Enum
+    ''' <summary>
+    ''' The EQ types in ComboNameEQ order, as FilterTypeIndex holds them for EQ bands.
+    ''' </summary>
+    Enum enum_Filter As Byte
+        Bell = 0
+        Shelv_lo_6 = 1
+        Shelv_lo_12 = 2
+        Shelv_hi_6 = 3
+        Shelv_hi_12 = 4
+        Notch = 5
+        Allpass_180 = 6
+        Allpass_360 = 7
+        VariQ_Lo = 8
+        VariQ_Hi = 9
+    End Enum
 
     Enum eDurchlassbereich As Byte
         LoPass = 0
@@ -148,9 +163,10 @@ Public Module FilterRoutines
 
     ''' <summary>
     ''' Each name spells the input mask in binary, for example eInRouting_1011 = 11 = 8 + 2 + 1.
-    ''' Mask 0 has no member.
+    ''' Mask 0 is NoInputChosen.
     ''' </summary>
     Enum eInput_Routing As Byte
+        NoInputChosen = 0
         eInRouting_0001 = 1
         eInRouting_0010 = 2
         eInRouting_0100 = 4

@@ -9,7 +9,7 @@ Public Class PU_Limiter
     ''' 63 entries, index 0 to 62 for -27 to +15 dB. The steps are 0.5 dB between -10 and +10 and 1
     ''' dB outside that range.
     ''' </summary>
-    Dim Thresh15dB() As Single = {-27.0F, -26.0F, -25.0F, -24.0F, _
+    Friend Shared Thresh15dB() As Single = {-27.0F, -26.0F, -25.0F, -24.0F, _
                                   -23.0F, -22.0F, -21.0F, -20.0F, -19.0F, _
                                   -18.0F, -17.0F, -16.0F, -15.0F, _
                                   -14.0F, -13.0F, -12.0F, -11.0F, -10.0F, _
@@ -19,7 +19,7 @@ Public Class PU_Limiter
                                   -0.5F, 0.0F, 0.5F, 1.0F, 1.5F, 2.0F, 2.5F, _
                                   3.0F, 3.5F, 4.0F, 4.5F, 5, 5.5, 6, 6.5, 7, _
                                   7.5, 8, 8.5, 9, 9.5, 10, 11, 12, 13, 14, 15}
-    Dim Thresh21dB() As Single = {-27.0F, -26.0F, -25.0F, -24.0F, -23.0F, _
+    Friend Shared Thresh21dB() As Single = {-27.0F, -26.0F, -25.0F, -24.0F, -23.0F, _
                                   -22.0F, -21.0F, -20.0F, -19.0F, -18.0F, _
                                   -17.0F, -16.0F, -15.0F, -14.0F, -13.0F, _
                                   -12.0F, -11.0F, -10.0F, -9.5F, -9.0F, _
@@ -33,12 +33,12 @@ Public Class PU_Limiter
     ''' <summary>
     ''' 51 entries, index 0 to 50. For example, index 19 is 20 ms and index 20 is 25 ms.
     ''' </summary>
-    Dim Attack() As Single = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, _
+    Friend Shared Attack() As Single = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, _
                               15, 16, 17, 18, 19, 20, 25, 30, 35, 40, 45, 50, _
                               55, 60, 65, 70, 75, 80, 85, 90, 95, 100, 110, _
                               120, 130, 140, 150, 160, 170, 180, 190, 200, _
                               210, 220, 230, 240, 250}
-    Dim Release() As Single = {5, 10, 15, 20, 25, 30, 35, 40, 45, 50, 55, _
+    Friend Shared Release() As Single = {5, 10, 15, 20, 25, 30, 35, 40, 45, 50, 55, _
                                60, 65, 70, 75, 80, 85, 90, 95, 100, 150, _
                                200, 250, 300, 350, 400, 450, 500, 600, 700, _
                                800, 900, 1000, 1100, 1200, 1300, 1400, 1500, _
@@ -48,7 +48,7 @@ Public Class PU_Limiter
     ''' <summary>
     ''' Index 0 holds 0 and is shown as "off", so the cut-off starts at index 1 (60 Hz).
     ''' </summary>
-    Dim LimitFc() As Single = {0, 60, 65, 70, 75, 80, 85, 90, 95, 100, 110, _
+    Friend Shared LimitFc() As Single = {0, 60, 65, 70, 75, 80, 85, 90, 95, 100, 110, _
                                120, 130, 140, 150, 160, 170, 180, 190, 200, _
                                210, 220, 230, 240, 250, 260, 270, 280, 290, _
                                300, 325, 350, 375, 400, 425, 450, 475, 500, _

@@ -222,6 +222,70 @@ Partial Public Class Main
 
     End Sub
 
+    ''' <summary>
+    ''' Single-instance check. Under Windows another copy runs under the same process name. Under
+    ''' Mono the other copies show as "mono" or "mono-sgen", so their command line
+    ''' (/proc/id/cmdline) is searched for this program's file name instead.
+    ''' </summary>
+    Private Function Check_process() As Boolean
+        Dim Me_Process As Process = Process.GetCurrentProcess()
+        Dim ExeName As String = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly().Location)
+        Dim Found As Boolean = False
+
+        For Each P As Process In Process.GetProcesses()
+            Try
+                If P.Id <> Me_Process.Id Then
+                    If P.ProcessName = Me_Process.ProcessName Then
+                        Found = True
+                    ElseIf P.ProcessName.StartsWith("mono") AndAlso IO.File.Exists("/proc/" & P.Id & "/cmdline") Then
+                        Found = IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(ExeName)
+                    End If
+                End If
+            Catch ex As Exception
+                ' A process that ended meanwhile is skipped.
+            End Try
+            If Found Then Exit For
+        Next
+
+        If Found Then
+            ' Suppresses the save prompt in FormClosing.
+            Exit_due_to_Instance = True
+            Close()
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Tips for the main window. Menu headers are ToolStripItems and carry their own ToolTipText
+    ''' (MenuStrip1 shows item tool tips), the controls get theirs from ToolTipMain.
+    ''' </summary>
+    Private Sub SetToolTip()
+        Menu_File.ToolTipText = "Projects, presets and settings files"
+        Menu_Project.ToolTipText = "Presets of the open project"
+        Menu_RENBELIX.ToolTipText = "Settings and presets of the connected " & DSCname
+        Menu_FactoryPresets.ToolTipText = "Factory presets"
+        Menu_Info.ToolTipText = "Options, help and program info"
+        Menu2_Undo.ToolTipText = "Undo"
+        Menu2_Redo.ToolTipText = "Redo"
+
+        ToolTipMain.SetToolTip(UC_Overview1, "Inputs and channels: click a block to edit it")
+        ToolTipMain.SetToolTip(UC_Graph1, "Frequency response: drag a marker to change Fc and gain, or use the wheel above it")
+        ToolTipMain.SetToolTip(UC_Volume1, "Input and output levels")
+        ToolTipMain.SetToolTip(TB_dBScale, "dB range of the graph")
+        ToolTipMain.SetToolTip(CB_View_Channels, "Show the curves of the other side (channels or inputs)")
+        ToolTipMain.SetToolTip(CB_View_All_Inputs, "Show all inputs or all channels of the same input")
+        ToolTipMain.SetToolTip(CB_Sum_Channels, "Show the sum of the channels fed by the same input")
+        ToolTipMain.SetToolTip(CB_Lable_Name, "Show the names at the curves")
+        ToolTipMain.SetToolTip(CB_MasterMute, "Mute all channels")
+        ToolTipMain.SetToolTip(CB_RC_OnOff, "Remote control on/off: changes are sent to the " & DSCname & " at once")
+        ToolTipMain.SetToolTip(CB_RC_Direction, "Read the settings from the " & DSCname & " or write them to it when remote control is switched on")
+        ToolTipMain.SetToolTip(CB_Level_OnOff, "Level meter on/off")
+        ToolTipMain.SetToolTip(CB_Network, "List of connected " & DSCname & " units")
+        ToolTipMain.SetToolTip(Minimize, "Minimize")
+        ToolTipMain.SetToolTip(CloseB, "Close")
+    End Sub
+
     Private Sub Remove_MyHandler()
 
         RemoveHandler SystemEvents.SessionEnding, AddressOf Handler_SessionEnding
@@ -416,7 +480,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub TB_dBScale_ValueChanged(sender As Object, e As EventArgs) Handles TB_dBScale.ValueChanged
-        If DeltaShadow = 0 Then
+        ' Mono raises ValueChanged already in InitializeComponent; Main_Load sets the scale itself.
+        If DeltaShadow = 0 And Created Then
             UC_Graph1.yScaleValuesChanged(TB_dBScale.Value)
         End If
     End Sub

@@ -663,8 +663,8 @@ Partial Public Class Main
 
                 ' Nothing is sent when all 20 project slots are empty.
                 If Check_if_all_Project_Presets_empty() = False Then
-                    myDialog_StoreAllPresetsToRENBELIX.InitItems(1, "Store all Presets to RENBELIX", 2)
-                    If myDialog_StoreAllPresetsToRENBELIX.ShowDialog(Me) = DialogResult.OK Then
+                    myDialog_SelectPreset.InitItems(1, "Store all Presets to RENBELIX", 2)
+                    If myDialog_SelectPreset.ShowDialog(Me) = DialogResult.OK Then
                         GlobalSubject = CStr(sender.text)
                         If StoreAllPresetsToRENBELIX() Then
                             ' Re-reads the preset names so the menus reflect what is now on the

@@ -113,15 +113,15 @@ Partial Public Class Main
                 ' ----------------------------
                 ' Rename Preset
                 ' ----------------------------
-                myDialog_RenameProjectPreset.NewPresetName.Text = Preset(PresetNr).Name
-                myDialog_RenameProjectPreset.TB_Description.Text = Preset(PresetNr).Description
-                myDialog_RenameProjectPreset.Label6.Text = "The Description will not be stored on the RENBELIX!"
+                myDialog_StoreRenamePreset.NewPresetName.Text = Preset(PresetNr).Name
+                myDialog_StoreRenamePreset.TB_Description.Text = Preset(PresetNr).Description
+                myDialog_StoreRenamePreset.Label6.Text = "The Description will not be stored on the RENBELIX!"
 
-                myDialog_RenameProjectPreset.L_Title.Text = "Rename Project Preset"
+                myDialog_StoreRenamePreset.L_Title.Text = "Rename Project Preset"
 
-                If myDialog_RenameProjectPreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    Preset(PresetNr).Name = myDialog_RenameProjectPreset.NewPresetName.Text
-                    Preset(PresetNr).Description = myDialog_RenameProjectPreset.TB_Description.Text
+                If myDialog_StoreRenamePreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    Preset(PresetNr).Name = myDialog_StoreRenamePreset.NewPresetName.Text
+                    Preset(PresetNr).Description = myDialog_StoreRenamePreset.TB_Description.Text
                     ' The menu text is the number and the name, e.g. preset 3 named Live shows as
                     ' "3: Live".
                     MenuItem_Project_Set_Name(PresetNr, PresetNr & ": " & Preset(PresetNr).Name, Preset(PresetNr).Description)
@@ -234,7 +234,7 @@ Partial Public Class Main
 
                     If myDialog_CopyPreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         Dim MyPresetNrFrom As Byte = PresetNr
-                        ' Here the list index is used as the preset number without adding 1, so
+                        ' The list holds a prompt at index 0, so the index is the preset number;
                         ' index 0 fails the check below and nothing is copied.
                         Dim MyPresetNrTo As Byte = CByte(myDialog_CopyPreset.PresetNrTo.SelectedIndex)
                         Dim MyPresetNewName As String = myDialog_CopyPreset.TB_NewPresetName.Text
@@ -277,12 +277,12 @@ Partial Public Class Main
                     ' ----------------------------
                     ' Rename RENBELIX Preset
                     ' ----------------------------
-                    myDialog_RenameRENBELIXPreset.NewPresetName.Text = Preset_Names_from_RENBELIX(PresetNr)
-                    myDialog_RenameRENBELIXPreset.L_Title.Text = "Rename RENBELIX Preset"
+                    myDialog_StoreRenamePreset.NewPresetName.Text = Preset_Names_from_RENBELIX(PresetNr)
+                    myDialog_StoreRenamePreset.L_Title.Text = "Rename RENBELIX Preset"
 
-                    If myDialog_RenameRENBELIXPreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    If myDialog_StoreRenamePreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         ' Set verwendet PresetNr + 128;  Get verwendet PresetNr !!!!!!!!!!!!!
-                        Dim MyNewPresetName As String = myDialog_RenameRENBELIXPreset.NewPresetName.Text
+                        Dim MyNewPresetName As String = myDialog_StoreRenamePreset.NewPresetName.Text
 
                         ' Read DC Preset Info
                         MyOutputReportBuffer(5) = PresetNr

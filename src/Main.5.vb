@@ -3,7 +3,12 @@ Partial Public Class Main
 
 #Region "Constants"
 
-    Public Const InfoBox_text As String = "Digital Sound Control RC1" & vbCrLf & vbCrLf & "(c) Northwind Audio" & vbCrLf & "Version: V1.3     " & vbCrLf & "System Info: 140220-1200"
+    ''' <summary>
+    ''' Passed to Store_Preset as its Type.
+    ''' </summary>
+    Enum RENBELIX_or_Channel_e As Byte
+        RENBELIX = 1
+    End Enum
 
 #End Region
 

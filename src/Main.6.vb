@@ -340,7 +340,7 @@ Partial Public Class Main
     Private Sub CheckAeroEnabled()
         ' dwmapi exists only from Windows version 6 on. If the call does not set enabled, it stays
         ' 0 and composition counts as off.
-        If (Environment.OSVersion.Version.Major >= 6) Then
+        If (Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6) Then
             Dim enabled As Integer = 0
             Dim response As Integer = NativeMethods.DwmIsCompositionEnabled(enabled)
             Me.aeroEnabled = (enabled = 1)
@@ -403,7 +403,7 @@ Partial Public Class Main
         UC_Overview1.My_Refresh_Overview(False)
     End Sub
 
-    Dim Do_Fire_in_View_CheckChanged As Boolean = False
+    Friend Do_Fire_in_View_CheckChanged As Boolean = False
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         myDialog_FWUpdate.MyTestFunction()

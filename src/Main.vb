@@ -117,11 +117,13 @@ Partial Public Class Main
     Private Firmware_Update_ongoing As Boolean
 
     ''' <summary>
-    ''' Arrays declared without a size start as Nothing and must be allocated before they are
-    ''' indexed.
+    ''' Level meter intervals in ms by Menu_Info_LevelSpeed index: fast, medium, slow.
     ''' </summary>
-    Private Timer1_Intervals() As Integer
-    Private FilterType() As String
+    Private Timer1_Intervals() As Integer = {20, 50, 100}
+    ''' <summary>
+    ''' Short type names by eFilterAndEQCharacteristic (0 to 14; 4 has no type).
+    ''' </summary>
+    Private FilterType() As String = {"off", "BW ", "BS ", "LW ", "", "Bell", "Shelv Lo 6", "Shelv Lo 12", "Shelv Hi 6", "Shelv Hi 12", "Notch", "Allpass 180", "Allpass 360", "VariQ Lo", "VariQ Hi"}
 
     Private Filter_Selected As Font
     Private Filter_Deselected As Font

@@ -34,15 +34,15 @@ Module Main_Funktionen
         Dim SourcePreset As Byte
         Dim NewPresetName As String
 
-        Main.myDialog_CopyPreset.PresetNrTo.Visible = True
-        Main.myDialog_CopyPreset.L_From_Preset.Text = Main.MenuItem_Project_Get_Name(G_LastPresetFrom)
+        myDialog_CopyPreset.PresetNrTo.Visible = True
+        myDialog_CopyPreset.L_From_Preset.Text = Main.MenuItem_Project_Get_Name(G_LastPresetFrom)
         G_LastPresetTo = 1
-        Main.myDialog_CopyPreset.InitItems(G_LastPresetFrom, G_LastPresetTo, "Copy Project Preset", 0)
+        myDialog_CopyPreset.InitItems(G_LastPresetFrom, G_LastPresetTo, "Copy Project Preset", 0)
 
-        If Main.myDialog_CopyPreset.ShowDialog(Main) = DialogResult.OK Then
+        If myDialog_CopyPreset.ShowDialog(Main) = DialogResult.OK Then
             SourcePreset = G_LastPresetFrom
-            TargetPreset = Main.myDialog_CopyPreset.PresetNrTo.SelectedIndex
-            NewPresetName = Main.myDialog_CopyPreset.TB_NewPresetName.Text
+            TargetPreset = myDialog_CopyPreset.PresetNrTo.SelectedIndex
+            NewPresetName = myDialog_CopyPreset.TB_NewPresetName.Text
             ' Preset 0 is the working settings and is never a copy source or target here.
             If SourcePreset > 0 And TargetPreset > 0 Then
                 Main.MenuItem_Project_Set_Name(TargetPreset, CStr(TargetPreset) & ": " & NewPresetName, Preset(SourcePreset).Description)
@@ -158,10 +158,10 @@ Module Main_Funktionen
             If Preset(0).Name = "-empty-" Then
                 Preset(0).Name = ""
             End If
-            Main.myDialog_RenameRENBELIXPreset.NewPresetName.Text = Preset(0).Name
-            Main.myDialog_RenameRENBELIXPreset.L_Title.Text = "Export Settings"
-            If Main.myDialog_RenameRENBELIXPreset.ShowDialog(Main) = DialogResult.OK Then
-                Preset(0).Name = Main.myDialog_RenameRENBELIXPreset.NewPresetName.Text
+            myDialog_StoreRenamePreset.NewPresetName.Text = Preset(0).Name
+            myDialog_StoreRenamePreset.L_Title.Text = "Export Settings"
+            If myDialog_StoreRenamePreset.ShowDialog(Main) = DialogResult.OK Then
+                Preset(0).Name = myDialog_StoreRenamePreset.NewPresetName.Text
                 result = File_Save_Project(0, 1, SaveStyle.SaveAs, False)
                 If result = DialogResult.OK Then
                     Main.TSS_PresetName.Text = "Settings: " & Preset(0).Name
@@ -181,9 +181,9 @@ Module Main_Funktionen
         Else ' export single preset
 
             ' InitItems returns False when there is no preset to export.
-            If Main.myDialog_SelectPreset.InitItems(1, "Export Preset", 2) Then
-                If Main.myDialog_SelectPreset.ShowDialog(Main) = DialogResult.OK Then
-                    Dim MyPresetNr As Byte = Main.myDialog_SelectPreset.GetPresetNr()
+            If myDialog_SelectPreset.InitItems(1, "Export Preset", 2) Then
+                If myDialog_SelectPreset.ShowDialog(Main) = DialogResult.OK Then
+                    Dim MyPresetNr As Byte = myDialog_SelectPreset.GetPresetNr()
 
                     result = File_Save_Project(MyPresetNr, MyPresetNr, SaveStyle.SaveAs, True)
                     If result = DialogResult.OK Then
@@ -198,7 +198,7 @@ Module Main_Funktionen
                     G_StatusText = "Export Preset cancelled"
                 End If
             Else
-                Main.myDialog_Info.MyMsgBox("No Presets available!", _
+                myDialog_Info.MyMsgBox("No Presets available!", _
                                             MsgBoxStyle.OkOnly, "Export Preset", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
                 G_StatusText = "Export Preset error"
             End If
@@ -279,7 +279,7 @@ Module Main_Funktionen
                 ' channel points at a missing input. 4-input models keep every routing.
                 Select Case NrOfAvailableInputs
                     Case 2
-                        If Preset(0).Channel(i).Input_Routing > eInputRouting.In2 Then
+                        If Preset(0).Channel(i).Input_Routing > eInput_Routing.eInRouting_0011 Then
                             SetChannelRoutingToDefault(0, i)
                         End If
                     Case 4
@@ -451,7 +451,7 @@ Module Main_Funktionen
         ' Confirmation is asked only when remote control is on and the import goes into the
         ' settings.
         If G_RemoteControlOn_F And ToSettings = SettingsOrProject.Settings Then
-            MessageBoxResult = Main.myDialog_Info.MyMsgBox("Remote Control is On!" & vbCrLf &
+            MessageBoxResult = myDialog_Info.MyMsgBox("Remote Control is On!" & vbCrLf &
                                                            vbCrLf &
                                                            "The Preset will be send immediately to RENBELIX. Continue?",
                         MsgBoxStyle.OkCancel, "Import single Project", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
@@ -506,7 +506,7 @@ Module Main_Funktionen
     Function Select_And_Set_PowerOn_Preset(ByVal PresetNr As Byte, ByVal FP As Boolean) As Boolean
         Dim result As Boolean = True
 
-        If Main.myDialog_Info.MyMsgBox("The preset will become immediate audible." & vbCrLf &
+        If myDialog_Info.MyMsgBox("The preset will become immediate audible." & vbCrLf &
                                        "The current settings on RENBELIX will be overwritten!" & vbCrLf &
                                        vbCrLf &
                                        "Continue?",
@@ -545,7 +545,7 @@ Module Main_Funktionen
     Function CurrentSetupModified_FlagHandle() As MsgBoxResult
         CurrentSetupModified_FlagHandle = MsgBoxResult.Ok
         If WorkingPresetModified_F Then
-            CurrentSetupModified_FlagHandle = Main.myDialog_Info.MyMsgBox("Settings on Screen have changed! Continue?", _
+            CurrentSetupModified_FlagHandle = myDialog_Info.MyMsgBox("Settings on Screen have changed! Continue?", _
                                                                  MsgBoxStyle.OkCancel,
                                                                  "Settings modified", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
             Select Case CurrentSetupModified_FlagHandle

@@ -109,7 +109,7 @@ Public Class MyDialog
     End Sub
 
     Private Sub CheckAeroEnabled()
-        If (Environment.OSVersion.Version.Major >= 6) Then
+        If (Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6) Then
             Dim enabled As Integer = 0
             Dim response As Integer = NativeMethods.DwmIsCompositionEnabled(enabled)
             Me.aeroEnabled = (enabled = 1)

@@ -120,7 +120,7 @@ Partial Public Class MyForm
 
     'needed for the drop shadow:
     Private Sub CheckAeroEnabled()
-        If System.Environment.OSVersion.Version.Major >= 6 Then
+        If Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso System.Environment.OSVersion.Version.Major >= 6 Then
             Dim enabled As Integer = 0
             Dim response As Integer = NativeMethods.DwmIsCompositionEnabled(enabled)
             aeroEnabled = (enabled = 1)

@@ -23,7 +23,7 @@ Public Class PU_InEQ
     End Sub
 
     Public Sub Refresh_Elements()
-        For i As Integer = 1 To 5
+        For i As Integer = 1 To 7
             EQ(i).Set_All()
         Next
     End Sub

@@ -522,83 +522,35 @@ Partial Module SeuerElemente
 
 
     ''' <summary>
-    ''' Maps the stored characteristic to a list index in the controls. The Bessel and Butterworth
-    ''' families share indices 0 to 2. Linkwitz-Riley uses 3 to 5, Chebychev uses 6 to 8 and Tilt
-    ''' uses 9. Any other type falls back to its style, with Filter giving 1 and EQ giving 0. A
-    ''' style matching neither returns the default 0.
+    ''' Maps the stored characteristic to a list index in the controls, the inverse of
+    ''' File.ConvertComboToType. Filters: Linkwitz 0, Butterworth 1, Bessel 2 (ComboNameFilter).
+    ''' EQs: the code minus 5, so Bell gives 0 and VariQ_Hi 9 (ComboNameEQ). Any other type, such
+    ''' as eBypass, falls back to its style's default, with Filter giving 1 and EQ giving 0. A
+    ''' style matching neither returns 0.
     ''' </summary>
     Public Function Convert_FilterType_from_Struct_to_Steuerlement(ByVal Type As Byte, ByVal Style As eFilterStyle) As Long
 
-        Select Case Type
+        Select Case Style
 
-            Case eFilterAndEQCharacteristic.Bessel
+            Case eFilterStyle.Filter
 
-                Return 0
-
-            Case eFilterAndEQCharacteristic.BesselInvert
-
-                Return 1
-
-            Case eFilterAndEQCharacteristic.BesselVariQ
-
-                Return 2
-
-            Case eFilterAndEQCharacteristic.Butterworth
-
-                Return 0
-
-            Case eFilterAndEQCharacteristic.ButterworthInvert
-
-                Return 1
-
-            Case eFilterAndEQCharacteristic.ButterworthVariQ
-
-                Return 2
-
-            Case eFilterAndEQCharacteristic.Linkwitz_Riley
-
-                Return 3
-
-            Case eFilterAndEQCharacteristic.Linkwitz_RileyInvert
-
-                Return 4
-
-            Case eFilterAndEQCharacteristic.Linkwitz_RileyVariQ
-
-                Return 5
-
-            Case eFilterAndEQCharacteristic.Chebychev
-
-                Return 6
-
-            Case eFilterAndEQCharacteristic.ChebychevInvert
-
-                Return 7
-
-            Case eFilterAndEQCharacteristic.ChebychevVariQ
-
-                Return 8
-
-            Case eFilterAndEQCharacteristic.Tilt
-
-                Return 9
-
-            Case Else
-
-                Select Case Style
-
-                    Case eFilterStyle.Filter
-
-                        Return 1
-
-                    Case eFilterStyle.EQ
-
-                        Return 0
-
+                Select Case Type
+                    Case eFilterAndEQCharacteristic.Linkwitz : Return eFilter2Char.Linkwitz
+                    Case eFilterAndEQCharacteristic.Butterworth : Return eFilter2Char.Butterworth
+                    Case eFilterAndEQCharacteristic.Bessel : Return eFilter2Char.Bessel
+                    Case Else : Return 1
                 End Select
+
+            Case eFilterStyle.EQ
+
+                If Type >= eFilterAndEQCharacteristic.Bell And Type <= eFilterAndEQCharacteristic.VariQ_Hi Then
+                    Return Type - eFilterAndEQCharacteristic.Bell
+                End If
+                Return 0
 
         End Select
 
+        Return 0
 
     End Function
 
@@ -646,6 +598,27 @@ Partial Module SeuerElemente
 
     End Sub
 
+    ''' <summary>
+    ''' Bands 1 to 5 are the EQs, 6 the low pass and 7 the high pass. The slope is set after the
+    ''' type, because the type decides which slope table applies.
+    ''' </summary>
+    Public Sub Send_FilterAndEQToSteuerlemente(ByVal PresetNr As Long, ByVal ChNr As Long)
+
+        ArrayFilterEQ(ChNr).EQOnOffChecked = Preset(PresetNr).Channel(ChNr).AllEQOnOff
+
+        For J As Integer = 1 To 7
+
+            ArrayFilterEQ(ChNr).A_FilterAndEQ(J).EQOnOffChecked = Preset(PresetNr).Channel(ChNr).CoeSet(J).OnOff
+            ArrayFilterEQ(ChNr).A_FilterAndEQ(J).FilterTypeIndex = Preset(PresetNr).Channel(ChNr).CoeSet(J).FilterTypeIndex
+            If J >= 6 Then ArrayFilterEQ(ChNr).A_FilterAndEQ(J).FilterSlopeIndex = Preset(PresetNr).Channel(ChNr).CoeSet(J).Slope
+            ArrayFilterEQ(ChNr).A_FilterAndEQ(J).FcValue = Preset(PresetNr).Channel(ChNr).CoeSet(J).Fc
+            ArrayFilterEQ(ChNr).A_FilterAndEQ(J).QValue = Preset(PresetNr).Channel(ChNr).CoeSet(J).Q
+            ArrayFilterEQ(ChNr).A_FilterAndEQ(J).GainValue = Preset(PresetNr).Channel(ChNr).CoeSet(J).Gain
+
+        Next
+
+    End Sub
+
     Public Sub Send_InDelayToSteuerlemente(ByVal PresetNr As Long, ByVal InNr As Long)
 
         ArrayInputDelay(InNr).DelayOnOffChecked = Preset(PresetNr).Input(InNr).Delay.OnOff
@@ -661,6 +634,9 @@ Partial Module SeuerElemente
     End Sub
 
     Public Sub Send_MonoToSteuerlemente(ByVal PresetNr As Long)
+
+        Main.UC_Overview1.Set_OnOff_Text_And_Check(Main.UC_Overview1.CB_Mono12, Preset(PresetNr).Mono12)
+        Main.UC_Overview1.Set_OnOff_Text_And_Check(Main.UC_Overview1.CB_Mono34, Preset(PresetNr).Mono34)
 
     End Sub
 

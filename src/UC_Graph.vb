@@ -81,6 +81,31 @@ Public Class UC_Graph
         If GlobalInputOrChannel = InOrCh Then Set_EQ_Line_and_Lable_Attributes(Leave)
     End Sub
 
+    ''' <summary>
+    ''' Shows the selected band (ChartVar.FilterNrLast) of the current tab with its series and
+    ''' label highlighted and every other band in its normal colours; leave deselects all bands.
+    ''' Only shown series get their label set, since only those hold points.
+    ''' </summary>
+    Sub Set_EQ_Line_and_Lable_Attributes(ByVal leave As Boolean)
+        Dim SeriesName As String = IIf(GlobalInputOrChannel = eTabType.Input, "InputEQ", "FilterAndEQ")
+        If leave Then ChartVar.FilterNrLast = 0
+        For fBNr As Integer = 1 To 7
+            With Chart1.Series(SeriesName & fBNr)
+                If fBNr = ChartVar.FilterNrLast Then
+                    .Color = IIf(GlobalInputOrChannel = eTabType.Input, InBackColor_Selected, ChBackColor_Selected)
+                    .BorderWidth = BorderWidth_Selected
+                Else
+                    ' The colours InitMe gives the series.
+                    .Color = IIf(GlobalInputOrChannel = eTabType.Input Or fBNr < 6, Color.FromArgb(128, Color.Silver), Color.Gray)
+                    .BorderWidth = BorderWidth_Thin
+                End If
+                .BorderColor = .Color
+                If .Enabled Then Set_PointFc_And_Lable_EQ_And_XOVER(IIf(GlobalInputOrChannel = eTabType.Input, GlobalInNr, GlobalChNr), fBNr, GlobalInputOrChannel)
+            End With
+        Next
+        ChartVar.FilterNrChanged = False
+    End Sub
+
 
 #Region " --------Mouse Move, Enter and Leave------- "
 
@@ -90,6 +115,7 @@ Public Class UC_Graph
     Private Sub Chart1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseDown
         If Handle_Password(ePassword.Verify_if_RC_on, G_MasterRENBELIX) = False Then Exit Sub
         G_Make_Undo = eUndoPosition.eNothing
+        Graph_Value_Changed = False
         Mouse_Moved = False
         G_Mouse_Button_Pressed = True
         Dim dummyQ As Long, dummyGain As Long, dummyFc As Single, dummyAmp As Single
@@ -152,6 +178,36 @@ Public Class UC_Graph
 
         MauseState = MouseinGraphState.MoveWithButton 'Maustaste wurde bei Mausbewegung gedrückt
 
+    End Sub
+
+    ''' <summary>
+    ''' Takes the mouse position in pixels (for the band scan) and as frequency and level on the
+    ''' axes, with the drag deltas from the values frozen at MouseDown; the frequency delta is in
+    ''' log10, as the drag adds it to the frozen log10 of Fc.
+    ''' </summary>
+    Private Sub Chart1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseMove
+        PointMouse_x = e.X
+        PointMouse_y = e.Y
+        Freq_Hz = Chart1.ChartAreas("ChartArea1").AxisX.PixelPositionToValue(e.X)
+        Amp_dB = Chart1.ChartAreas("ChartArea1").AxisY.PixelPositionToValue(e.Y)
+        Fc_Hz_Linear_Delta = Math.Log10(Freq_Hz / Freq_Hz_Freeze)
+        Amp_dB_Delta = Amp_dB - Amp_dB_Freeze
+        FilterSelectHandler(False)
+        DoRaiseEvent()
+    End Sub
+
+    ''' <summary>
+    ''' Sync leaves G_Make_Undo alone while the button is held, so a drag that changed a value asks
+    ''' for its undo step here: Sync2 records it with the last edit still queued, else it is
+    ''' recorded at once.
+    ''' </summary>
+    Private Sub Chart1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseUp
+        G_Mouse_Button_Pressed = False
+        If Graph_Value_Changed Then
+            If GlobalParameterSyncFlags <> 0 Then G_Make_Undo = eUndoPosition.eNext Else AddPresetToUndo(eUndoPosition.eNext)
+        End If
+        MauseState = MouseinGraphState.JustMove
+        Set_EQ_Line_and_Lable_Attributes(False)
     End Sub
 
     Private Sub Chart1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.MouseEnter
@@ -237,6 +293,29 @@ Public Class UC_Graph
         End If
 
     End Function
+
+    ''' <summary>
+    ''' G_Winkel is the angle in degrees, 0 to 90, between the horizontal and the line from the
+    ''' selected band's marker to the mouse. The marker lies as in GetDeltaXY: bands 6 and 7 on
+    ''' their curve at Fc, the other channel bands at their gain plus the channel gain.
+    ''' </summary>
+    Private Sub Calculate_Winkel_zur_Maus()
+        Dim Fc, Gain As Double
+        If ChartVar.FilterNrLast <= 0 Then Exit Sub
+        If GlobalInputOrChannel = eTabType.Input Then
+            Fc = Preset(0).Input(GlobalInNr).CoeSet(ChartVar.FilterNrLast).Fc
+            Gain = Preset(0).Input(GlobalInNr).CoeSet(ChartVar.FilterNrLast).Gain
+        Else
+            Fc = Preset(0).Channel(GlobalChNr).CoeSet(ChartVar.FilterNrLast).Fc
+            If ChartVar.FilterNrLast > 5 Then
+                Gain = ChCourves(GlobalChNr).FilterAndEQAmp(ChartVar.FilterNrLast).Data(ConvertHzToPoint(Fc, ChartVar.xScaleValues.von, ChartVar.xScaleValues.bis, ChartVar.xScaleValues.Punkte))
+            Else
+                Gain = Preset(0).Channel(GlobalChNr).CoeSet(ChartVar.FilterNrLast).Gain + Preset(0).Channel(GlobalChNr).Gain
+            End If
+        End If
+        G_Winkel = Math.Atan2(Math.Abs(Chart1.ChartAreas("ChartArea1").AxisY.ValueToPixelPosition(Gain) - PointMouse_y),
+                              Math.Abs(Chart1.ChartAreas("ChartArea1").AxisX.ValueToPixelPosition(Fc) - PointMouse_x)) * 180 / Math.PI
+    End Sub
 
     ''' <summary>
     ''' True when both channels share an input routing. With Mono12 set, routings 0001 and 0010 also

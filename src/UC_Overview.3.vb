@@ -344,7 +344,7 @@ Partial Public Class UC_Overview
     Public Function GetDelayText(ByVal MyButton As MyButton, ByVal Delay As Class_Delay) As String
         Dim TestEnable As Boolean = Delay.DelayOnOffChecked
         SetMyButtonColors(MyButton, TestEnable)
-        Return Delay.Get_Actual_CB_Text(SeuerElemente.Class_Delay.eCB_Text_Style.eshort)
+        Return Delay.Get_Actual_CB_Text(Class_Delay.eCB_Text_Style.eshort)
     End Function
     Public Sub SetDelayText_when_Unit_has_changed_from_PU_Delay_window(ByVal InChNr As Integer, ByVal InOrCh As Class_Delay.eInputOrChannel)
         Select Case InOrCh
@@ -370,11 +370,11 @@ Partial Public Class UC_Overview
 
         SetMyButtonColors(MyButton, FilterSet.EQOnOffChecked)
         Select Case MyFilterType
-            Case Enum_FilterType.Butterworth
+            Case FilterRoutines.eFilter2Char.Butterworth
                 MyText = "BW "
-            Case Enum_FilterType.LinkwitzRiley
+            Case FilterRoutines.eFilter2Char.Linkwitz
                 MyText = "LW "
-            Case Enum_FilterType.Bessel
+            Case FilterRoutines.eFilter2Char.Bessel
                 MyText = "BS "
         End Select
         MyText = MyText & Slope_Name(MyFilterSlope)

@@ -359,10 +359,11 @@ Partial Public Class UC_Overview
     End Sub
 
     Private Sub B_MouseClick(sender As Object, e As MouseEventArgs) Handles B_Ch1.MouseUp, B_Ch2.MouseUp, B_Ch3.MouseUp, B_Ch4.MouseUp, B_In1.MouseUp, B_In2.MouseUp, B_In3.MouseUp, B_In4.MouseUp
-        ' Only a right-button release records the box; other buttons leave InputOrChannel_CB
-        ' unchanged.
+        ' Only a right-button release records the box and opens the rename popup; other buttons
+        ' leave InputOrChannel_CB unchanged.
         If e.Button = MouseButtons.Right Then
             InputOrChannel_CB = CType(sender, MyCheckBox)
+            PU_Rename.Open()
         End If
 
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class UC_Overview
             Select Case MyEvent
                 Case PU_Kontext.eKontextEvent.eClear_Unit
                     Select Case MyTabType
-                        Case Communication.eTabType.InputLX
+                        Case Communication.eTabType.Input
                             For ii = 1 To MyNrOfAvailableInOrCh
                                 ' Unit ii is selected by bit ii-1 of the mask, so unit 3 is tested
                                 ' with 4. Bits above MyNrOfAvailableInOrCh are ignored, and a
@@ -60,7 +60,7 @@ Partial Public Class UC_Overview
                     For ii = 1 To MyNrOfAvailableInOrCh
                         If (PU_Kontext.BitsClear And (1 << (ii - 1))) <> 0 Then
                             Select Case MyTabType
-                                Case Communication.eTabType.InputLX
+                                Case Communication.eTabType.Input
                                     SeuerElemente.SetInputToDefault(0, ii)
                                 Case Communication.eTabType.Channel
                                     SeuerElemente.SetChannelToDefault(0, ii, False)
@@ -71,7 +71,7 @@ Partial Public Class UC_Overview
                     For ii = 1 To MyNrOfAvailableInOrCh
                         If (PU_Kontext.BitsCopy And (1 << (ii - 1))) <> 0 Then
                             Select Case MyTabType
-                                Case Communication.eTabType.InputLX
+                                Case Communication.eTabType.Input
                                     Select Case MyElement
                                         Case Communication.Element.EQ
                                             ' Source and target preset are both the working preset
@@ -107,7 +107,7 @@ Partial Public Class UC_Overview
                     For ii = 1 To MyNrOfAvailableInOrCh
                         If (PU_Kontext.BitsCopy And (1 << (ii - 1))) <> 0 Then
                             Select Case MyTabType
-                                Case Communication.eTabType.InputLX
+                                Case Communication.eTabType.Input
                                     SeuerElemente.CopyInput(Filterkurven.Preset(0), Filterkurven.Preset(0), ii, FromNr)
                                 Case Communication.eTabType.Channel
                                     SeuerElemente.CopyChannel(Filterkurven.Preset(0), Filterkurven.Preset(0), ii, FromNr)

@@ -68,6 +68,10 @@ Module Undo
         UndoEnd = 0
 
         G_Make_Undo = eUndoPosition.eNothing
+        Undo_GlobalS = Element._Zero
+        Undo_GlobalP = GP._eNothing
+        Undo_InOrChNr = 0
+        undo_GInOrCh = eTabType.Input
         ' Slot 0 holds the current preset as the base state, so there is nothing to undo yet.
         SeuerElemente.ClonePreset(Filterkurven.Preset(0), Undo_Presets(0))
         Undo_G_InOrCh(0) = GlobalInputOrChannel

@@ -564,7 +564,7 @@ Public Class W_DeviceList
 
     Private Sub CheckAeroEnabled()
         ' DWM exists only from OS major version 6, so older systems never reach the native call.
-        If Environment.OSVersion.Version.Major >= 6 Then
+        If Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6 Then
             Dim enabled As Integer = 0
             Dim response As Integer = NativeMethods.DwmIsCompositionEnabled(enabled)
             aeroEnabled = (enabled = 1)

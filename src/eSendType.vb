@@ -13,4 +13,6 @@ Public Enum eSendType As Long '{NEW v1p08}
     DelayBypass = 8
     LinkFc = 9
     Mono = 10 '{NEW v1p3}
+    Scaling = 11
+    Input = 12
 End Enum

@@ -86,7 +86,7 @@ Public Class myDialog_FWUpdate
         If (RENBELIX_Status(lMasterRENBELIX).RENBELIX_Model) <> 0 Then
             RENBELIX_Model_Name2 = HID_Get_RENBELIX_Model_String_for_FW_Update(RENBELIX_Status(lMasterRENBELIX).RENBELIX_Model)
         End If
-        If Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "00" Then
+        If Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "00" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw0"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw0)|*.fw0"
@@ -94,7 +94,7 @@ Public Class myDialog_FWUpdate
                 Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw0"
                 Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw0)|" & RENBELIX_Model_Name2 & "*.fw0"
             End If
-        ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "01" Then
+        ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "01" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw1"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw1)|*.fw1"
@@ -102,7 +102,7 @@ Public Class myDialog_FWUpdate
                 Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw1"
                 Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw1)|" & RENBELIX_Model_Name2 & "*.fw1"
             End If
-        ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "02" Then
+        ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "02" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw2"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw2)|*.fw2"
@@ -110,7 +110,7 @@ Public Class myDialog_FWUpdate
                 Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw2"
                 Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw2)|" & RENBELIX_Model_Name2 & "*.fw2"
             End If
-        ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "03" Then
+        ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "03" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw3"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw3)|*.fw3"
@@ -118,7 +118,7 @@ Public Class myDialog_FWUpdate
                 Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw3"
                 Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw3)|" & RENBELIX_Model_Name2 & "*.fw3"
             End If
-        ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "04" Then
+        ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "04" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw4"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw4)|*.fw4"
@@ -132,28 +132,28 @@ Public Class myDialog_FWUpdate
         ' Suffixes other than "00" to "04" keep the filter the dialog last had and skip the
         ' extension check below.
         If Main.OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "00" Then
+            If Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "00" Then
 
                 If Path.GetExtension(Main.OpenFileDialog1.FileName) <> ".fw0" Then
                     G_StatusText = "Wrong Fimware File"
                     Return False
                 End If
-            ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "01" Then
+            ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "01" Then
                 If Path.GetExtension(Main.OpenFileDialog1.FileName) <> ".fw1" Then
                     G_StatusText = "Wrong Fimware File"
                     Return False
                 End If
-            ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "02" Then
+            ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "02" Then
                 If Path.GetExtension(Main.OpenFileDialog1.FileName) <> ".fw2" Then
                     G_StatusText = "Wrong Fimware File"
                     Return False
                 End If
-            ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "03" Then
+            ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "03" Then
                 If Path.GetExtension(Main.OpenFileDialog1.FileName) <> ".fw3" Then
                     G_StatusText = "Wrong Fimware File"
                     Return False
                 End If
-            ElseIf Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "04" Then
+            ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "04" Then
                 If Path.GetExtension(Main.OpenFileDialog1.FileName) <> ".fw4" Then
                     G_StatusText = "Wrong Fimware File"
                     Return False

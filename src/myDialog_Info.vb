@@ -6,6 +6,7 @@ Public Class myDialog_Info
     DoNothing = 0
     DoNotShowCloseButton = 1
     DoNotEscape = 2
+    ShowError = 4
   End Enum
 
   Private Verhalten As eVerhalten
@@ -192,7 +193,7 @@ Public Class myDialog_Info
 
   Private Sub CheckAeroEnabled()
     ' DWM exists only from Windows version 6 on.
-    If Environment.OSVersion.Version.Major >= 6 Then
+    If Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6 Then
       Dim enabled As Integer = 0
       Dim response As Integer = NativeMethods.DwmIsCompositionEnabled(enabled)
       aeroEnabled = (enabled = 1)

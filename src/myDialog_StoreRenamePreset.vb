@@ -184,7 +184,7 @@ Public Class myDialog_StoreRenamePreset
     End Sub
     Private Sub CheckAeroEnabled()
         ' Desktop composition exists only from major version 6, so older systems are not queried.
-        If Environment.OSVersion.Version.Major >= 6 Then
+        If Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6 Then
             Dim enabled As Integer = 0
             Dim response As Integer = DwmIsCompositionEnabled(enabled)
             aeroEnabled = (enabled = 1)

@@ -1,0 +1,84 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one UI thread with a message loop, as the program runs its own code: the
+''' forms' default instances (My.Forms) belong to the thread that first uses them.
+''' </summary>
+Public Module Ui
+    Private ReadOnly Gate As New Object
+    Private Marshaller As Control
+
+    Private Sub Start()
+        If Marshaller IsNot Nothing Then Exit Sub
+        ' Settings and project files of the tests go to a folder of their own.
+        Dim home As String = IO.Path.Combine(IO.Path.GetTempPath(), "lanrevio-tests-" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(home)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home)
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                Marshaller = New Control()
+                                Marshaller.CreateControl()
+                                Dim h As IntPtr = Marshaller.Handle
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and rethrows what it threw.</summary>
+    Public Sub Run(action As Action)
+        SyncLock Gate
+            Start()
+            Dim failure As Exception = Nothing
+            Marshaller.Invoke(Sub()
+                                  Try
+                                      action()
+                                  Catch ex As Exception
+                                      failure = ex
+                                  End Try
+                              End Sub)
+            If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+        End SyncLock
+    End Sub
+
+    ''' <summary>The program's main window, shown once as the program shows it.</summary>
+    Public Function MainWindow() As Main
+        Dim m As Main = Global.LANREVIO.My.MyProject.Forms.Main
+        If Not m.Visible Then
+            m.Show()
+            Pump(300)
+        End If
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' Answers the next window of type T that opens (a modal dialog the code under test waits in)
+    ''' with the given reply. Call it on the UI thread before the code that opens the window.
+    ''' </summary>
+    Public Sub Answer(Of T As Form)(reply As Action(Of T))
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If TypeOf f Is T AndAlso f.Visible Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        reply(DirectCast(f, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Lets the message loop run (timers, BeginInvoke, replies of the units).</summary>
+    Public Sub Pump(ms As Integer)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do While Now < until
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+    End Sub
+End Module
