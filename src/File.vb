@@ -334,7 +334,7 @@ Module File
                                                     Ini_View_All_Inputs = .Value
 
                                                 Case "Lable_Nr"
-                                                    Ini_Label_Nr = True
+                                                    Ini_Label_Nr = .Value
 
                                                 Case "Lable_Name"
                                                     Ini_Label_Name = .Value

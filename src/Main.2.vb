@@ -229,7 +229,7 @@ Partial Public Class Main
     ''' </summary>
     Private Function Check_process() As Boolean
         Dim Me_Process As Process = Process.GetCurrentProcess()
-        Dim ExeName As String = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly().Location)
+        Dim ExeName As String = IO.Path.GetFileName(Reflection.Assembly.GetExecutingAssembly().Location)
         Dim Found As Boolean = False
 
         For Each P As Process In Process.GetProcesses()

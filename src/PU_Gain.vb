@@ -49,7 +49,7 @@ Public Class PU_Gain
         ' Keeps CB_Phase_CheckedChanged from writing the loaded phase back to the channel.
         DoNotFire = True
         ' Channel number 1 gives "A", 2 gives "B".
-        L_Header.Text = "Ch.  " & Chr(GlobalChNr + 65 - 1) & " - Limiter"
+        L_Header.Text = "Ch.  " & Chr(GlobalChNr + 65 - 1) & " - Gain"
 
         L_Channel = P_Channel
         TB_Gain.SetValue(L_Channel.GainValue)

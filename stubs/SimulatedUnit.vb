@@ -21,7 +21,8 @@
 ' in the live set. A set is kept as the payload bytes of each record in the layouts that
 ' Communication.vb writes down above FillInEQ_OnOff (EQ blocks as FillInEQ_Coe sends them). It
 ' starts from the factory-default store; eCMD_FactoryDefault restores it (user presets, live and
-' shadow set, power-on preset; ID, name and password stay). The levels report silence.
+' shadow set, power-on preset; factory presets, ID, name and password stay). The levels report
+' silence.
 '
 ' Firmware update: eCMD_GotToBootloader switches to the bootloader and re-enumerates (same vendor
 ' and product ID, Product "RENBELIX Bootloader"). The bootloader answers GetStatus (byte 1 = 1, the
@@ -281,6 +282,7 @@ Public Class SimulatedUnit
                 Modified = False
                 a(1) = 8
             Case Cmd.eCMD_ParameterChangeHandler
+                ' The settings take effect as they arrive: nothing more to do.
             Case Cmd.eCMD_RampMe
                 RampedDown = (r(6) = 0)
             Case Cmd.eCMD_ConfirmKeyShortPress

@@ -7,6 +7,8 @@ Imports System.Threading
 Public Module Ui
     Private ReadOnly Gate As New Object
     Private Marshaller As Control
+    ''' <summary>Exceptions that reached the message loop (event handlers, Load) since the last Run.</summary>
+    Private ReadOnly LoopFailures As New List(Of Exception)
 
     Private Sub Start()
         If Marshaller IsNot Nothing Then Exit Sub
@@ -16,6 +18,8 @@ Public Module Ui
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home)
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
+                                Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                                AddHandler Application.ThreadException, Sub(sender, e) LoopFailures.Add(e.Exception)
                                 Marshaller = New Control()
                                 Marshaller.CreateControl()
                                 Dim h As IntPtr = Marshaller.Handle
@@ -33,6 +37,7 @@ Public Module Ui
         SyncLock Gate
             Start()
             Dim failure As Exception = Nothing
+            LoopFailures.Clear()
             Marshaller.Invoke(Sub()
                                   Try
                                       action()
@@ -40,6 +45,7 @@ Public Module Ui
                                       failure = ex
                                   End Try
                               End Sub)
+            If failure Is Nothing AndAlso LoopFailures.Count > 0 Then failure = LoopFailures(0)
             If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
         End SyncLock
     End Sub

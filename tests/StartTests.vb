@@ -1,0 +1,20 @@
+Imports System.Reflection
+Imports Microsoft.VisualBasic.ApplicationServices
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_opens_Main_and_its_Load_runs_to_the_end_without_a_unit()
+        Ui.Run(Sub()
+                   Dim app As New Global.LANREVIO.My.MyApplication()
+                   GetType(Global.LANREVIO.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
+                   Dim mainForm As Object = GetType(WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app)
+                   Assert.Same(Global.LANREVIO.My.MyProject.Forms.Main, mainForm)
+
+                   Dim m As Main = Ui.MainWindow()
+                   ' SetToolTip is among the last steps of Main_Load.
+                   Assert.NotEqual("", m.ToolTipMain.GetToolTip(m.UC_Graph1))
+                   Console.WriteLine("STATUS:" & m.TSS_Global_Status.Text & "|" & m.TSS_PresetName.Text & "|" & m.TSS_RENBELIX_Status.Text)
+               End Sub)
+    End Sub
+End Class
