@@ -347,8 +347,8 @@ Module Filterkurven
         Dim QuadSum As Double
         If GlobalInputOrChannel = eTabType.Channel Then
             For I = 0 To 4
-                ' Only bits 0 to 3 have a case; bit 4 adds nothing.
-                If (CByte(Preset(0).Channel(GlobalChNr).Input_Routing) And (1 << I)) > 0 Then
+                ' Only inputs 1 to 4 (I 0 to 3) have a case; I 4 adds nothing.
+                If Is_Channel_Input_included_in_GlobalInNr(GlobalChNr, I + 1) Then
                     Select Case I
                         Case 0, 1
                             ' Each routed input counts 1, or 0.5 if its pair is switched to mono.

@@ -171,7 +171,6 @@ Partial Class myDialog_FWUpdate
         '
         'B_Program
         '
-        Me.B_Program.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.B_Program.FlatAppearance.BorderColor = System.Drawing.Color.Silver
         Me.B_Program.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.B_Program.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)

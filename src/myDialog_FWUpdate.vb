@@ -893,8 +893,8 @@ Public Class myDialog_FWUpdate
     Private Sub B_Program_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Program.Click
         Dim MyClose As Boolean
 
-        ' The Click event runs after the button has already passed its designer DialogResult (OK)
-        ' to the form. Resetting it to None here keeps the dialog open while the update runs.
+        ' B_Program carries no DialogResult: under Mono a button's DialogResult starts closing the
+        ' modal form before this handler runs. None here keeps the dialog open while the update runs.
         Me.DialogResult = Windows.Forms.DialogResult.None
 
         'Sollte nicht nochmals ausgeführt werden!!!

@@ -17,4 +17,18 @@ Public Class StartTests
                    Console.WriteLine("STATUS:" & m.TSS_Global_Status.Text & "|" & m.TSS_PresetName.Text & "|" & m.TSS_RENBELIX_Status.Text)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub A_second_copy_of_the_program_closes_itself()
+        Dim exe As String = GetType(Main).Assembly.Location
+        Dim first As Process = Process.Start(New ProcessStartInfo("mono", ControlChars.Quote & exe & ControlChars.Quote) With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(8000)
+            Dim second As Process = Process.Start(New ProcessStartInfo("mono", ControlChars.Quote & exe & ControlChars.Quote) With {.UseShellExecute = False})
+            Assert.True(second.WaitForExit(30000), "the second copy still runs")
+            Assert.False(first.HasExited, "the first copy closed")
+        Finally
+            If Not first.HasExited Then first.Kill()
+        End Try
+    End Sub
 End Class

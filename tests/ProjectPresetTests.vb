@@ -1,0 +1,163 @@
+Imports System.Reflection
+Imports LANREVIO.Filterkurven
+Imports LANREVIO.Communication
+Imports LANREVIO.MyHIDModule
+
+''' <summary>
+''' Issue 4: File > New project, File > Import preset, and a project preset's own copy and rename,
+''' through the dialogs myDialog_SelectRENBELIX, myDialog_Select2Preset, myDialog_CopyPreset and
+''' myDialog_StoreRenamePreset.
+''' </summary>
+Public Class ProjectPresetTests
+    Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    <Fact>
+    Public Sub New_project_offers_the_models_and_takes_the_chosen_one()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim file As String = Nothing
+                   Assert.Equal(6, NewProject(m, 1, file))    ' RENBELIX2.2-PRO
+
+                   Assert.Equal(RENBELIX_Model_e.RENBELIX_2_2_PRO, Project_RENBELIX_Model)
+                   Assert.True(IO.File.Exists(file & ".22p"))
+                   Assert.Equal("New Project done", m.TSS_Global_Status.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Import_preset_lists_the_presets_of_a_saved_project_and_imports_one_under_the_new_name()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   NewProject(m, 3)
+                   SetPreset(m, 5, "Live", -3.5D)
+                   AnswerFile(m.SaveFileDialog1, TempFile("import"))
+                   m.Menu_File_SaveProjectAs.PerformClick()
+                   Dim saved As String = File.G_Filename
+                   Preset(5).Channel(1).Gain = 0D
+
+                   Dim offered As New List(Of String)
+                   Ui.Answer(Of myDialog_Select2Preset)(Sub(d)
+                                                            offered.AddRange(d.PresetNrFrom.Items.Cast(Of String))
+                                                            d.PresetNrFrom.SelectedItem = "5: Live"
+                                                            d.PresetNrTo.SelectedIndex = 6
+                                                            d.NewPresetName.Text = "Imported"
+                                                            d.OK.PerformClick()
+                                                        End Sub)
+                   AnswerFile(m.OpenFileDialog1, saved)
+                   m.Menu_File_ImportPreset.PerformClick()
+
+                   Assert.Contains("5: Live", offered)
+                   Assert.DoesNotContain(offered, Function(s) s.StartsWith("7:"))
+                   Assert.Equal("Imported", Preset(7).Name)
+                   Assert.Equal(-3.5D, Preset(7).Channel(1).Gain)
+                   Assert.Equal("7: Imported", m.MenuItem_Project_Get_Name(7))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Copy_from_a_project_presets_menu_copies_it_to_the_chosen_slot()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   NewProject(m, 3)
+                   SetPreset(m, 2, "Src", -2.5D)
+                   Ui.Answer(Of myDialog_CopyPreset)(Sub(d)
+                                                         d.PresetNrTo.SelectedIndex = 9
+                                                         d.TB_NewPresetName.Text = "Copy"
+                                                         d.OK.PerformClick()
+                                                     End Sub)
+                   PresetButton(m, 2, "MMB_Copy")
+
+                   Assert.Equal("Copy", Preset(9).Name)
+                   Assert.Equal(-2.5D, Preset(9).Channel(1).Gain)
+                   Assert.Equal("9: Copy", m.MenuItem_Project_Get_Name(9))
+                   Assert.Equal("Src", Preset(2).Name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Rename_from_a_project_presets_menu_renames_that_preset()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   NewProject(m, 3)
+                   SetPreset(m, 4, "Old", 0D)
+                   Dim shown As String = Nothing
+                   Ui.Answer(Of myDialog_StoreRenamePreset)(Sub(d)
+                                                                shown = d.PresetList.Text
+                                                                d.NewPresetName.Text = "Renamed"
+                                                                d.OK.PerformClick()
+                                                            End Sub)
+                   PresetButton(m, 4, "MMB_Rename")
+
+                   Assert.Equal("4: Old", shown)
+                   Assert.Equal("Renamed", Preset(4).Name)
+                   Assert.Equal("4: Renamed", m.MenuItem_Project_Get_Name(4))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' File > New project with the model at index model of the offered list, saved under a new
+    ''' file name (without its extension in file). Returns how many models were offered.
+    ''' </summary>
+    Private Function NewProject(m As Main, model As Integer, Optional ByRef file As String = Nothing) As Integer
+        Dim offered As Integer
+        Main_Funktionen.Project_modified_F = False
+        file = TempFile("project")
+        Ui.Answer(Of myDialog_SelectRENBELIX)(Sub(d)
+                                                   offered = d.PresetNr.Items.Count
+                                                   d.PresetNr.SelectedIndex = model
+                                                   d.OK.PerformClick()
+                                               End Sub)
+        AnswerFile(m.SaveFileDialog1, file)
+        m.Menu_File_NewProject.PerformClick()
+        Return offered
+    End Function
+
+    ''' <summary>Gives project preset nr a name, channel A's gain and its menu text.</summary>
+    Private Sub SetPreset(m As Main, nr As Integer, name As String, gain As Decimal)
+        SeuerElemente.SetPresetToDefault(nr)
+        Preset(nr).Name = name
+        Preset(nr).Channel(1).Gain = gain
+        m.MenuItem_Project_Set_Name(nr, nr & ": " & name, "")
+    End Sub
+
+    ''' <summary>
+    ''' Releases the left button on one of the buttons drawn in project preset nr's menu item: the
+    ''' renderer marks the button under the mouse Selected and MouseDown keeps the pressed button.
+    ''' </summary>
+    Private Sub PresetButton(m As Main, nr As Integer, button As String)
+        For Each b As String In {"MMB_Clear", "MMB_Protected", "MMB_Copy", "MMB_Rename"}
+            Dim f As FieldInfo = GetType(Main).GetField(b)
+            Dim mmb As Object = f.GetValue(m)
+            mmb.Selected = (b = button)
+            f.SetValue(m, mmb)
+        Next
+        m.myItemSelected = False
+        GetType(Main).GetField("MB", Priv).SetValue(m, MouseButtons.Left)
+        Dim item As ToolStripItem = m.Menu_Project.DropDownItems(nr & ":Preset")
+        GetType(ToolStripItem).GetMethod("OnMouseUp", Priv).Invoke(item, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
+    ''' <summary>A new file name in the tests' own folder.</summary>
+    Private Function TempFile(name As String) As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "lanrevio-tests-" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(dir)
+        Return IO.Path.Combine(dir, name & "-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+    End Function
+
+    ''' <summary>
+    ''' Answers the next showing of the file dialog d with the path and its Open/Save button. Mono
+    ''' shows a file dialog in a form of its own, reached through the dialog's fields.
+    ''' </summary>
+    Private Sub AnswerFile(d As FileDialog, path As String)
+        Dim form As Form = GetType(CommonDialog).GetField("form", Priv).GetValue(d)
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                If Not form.Visible Then Exit Sub
+                                tm.Stop()
+                                tm.Dispose()
+                                CType(GetType(FileDialog).GetField("fileNameComboBox", Priv).GetValue(d), ComboBox).Text = path
+                                CType(GetType(FileDialog).GetField("openSaveButton", Priv).GetValue(d), Button).PerformClick()
+                            End Sub
+        tm.Start()
+    End Sub
+End Class
