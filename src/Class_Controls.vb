@@ -841,8 +841,8 @@ Public Class MyTrackBar
         Do_Not_Raise = False
     End Sub
 
-    Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
-        MyBase.OnValueChanged(e)
+    ' The event rather than OnValueChanged: Mono's TrackBar raises ValueChanged without calling it.
+    Private Sub Me_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ValueChanged
         If Not Do_Not_Raise Then RaiseEvent MeValueChanged(Me, e)
     End Sub
 

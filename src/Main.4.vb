@@ -113,6 +113,9 @@ Partial Public Class Main
                 ' ----------------------------
                 ' Rename Preset
                 ' ----------------------------
+                ' The drop-down lists the project presets with this one chosen; OK renames the one
+                ' chosen there.
+                myDialog_StoreRenamePreset.InitItems(PresetNr, 1)
                 myDialog_StoreRenamePreset.NewPresetName.Text = Preset(PresetNr).Name
                 myDialog_StoreRenamePreset.TB_Description.Text = Preset(PresetNr).Description
                 myDialog_StoreRenamePreset.Label6.Text = "The Description will not be stored on the RENBELIX!"
@@ -120,6 +123,7 @@ Partial Public Class Main
                 myDialog_StoreRenamePreset.L_Title.Text = "Rename Project Preset"
 
                 If myDialog_StoreRenamePreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    PresetNr = myDialog_StoreRenamePreset.GetPresetNr()
                     Preset(PresetNr).Name = myDialog_StoreRenamePreset.NewPresetName.Text
                     Preset(PresetNr).Description = myDialog_StoreRenamePreset.TB_Description.Text
                     ' The menu text is the number and the name, e.g. preset 3 named Live shows as

@@ -394,6 +394,9 @@ Partial Public Class Main
         ' there.
         MenuStrip1.Renderer = New MyRenderer()
         MenuStrip2.Renderer = New MyRenderer()
+        ' .NET draws a menu's drop-down with the strip's renderer, Mono with its own: the preset
+        ' items' clear, copy, rename and protect buttons are drawn only by MyRenderer.
+        For Each Item As ToolStripMenuItem In MenuStrip1.Items : Item.DropDown.Renderer = MenuStrip1.Renderer : Next
     End Sub
 
     Private Sub B_DVolume_Click(sender As Object, e As EventArgs)

@@ -346,6 +346,9 @@ Public Class W_DeviceList
         Dim OldFirstDisplayedScrollingRowIndex As Integer = DG_DeviceList.FirstDisplayedScrollingRowIndex
         Dim USBNr As Integer
 
+        ' Under Mono the edit that EditOnEnter opened cannot end once the list was hidden, and Clear
+        ' then fails: the edit is cancelled first.
+        DG_DeviceList.CancelEdit()
         DG_DeviceList.Rows.Clear()
 
         For USBNr = 0 To 3

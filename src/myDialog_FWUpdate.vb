@@ -815,6 +815,7 @@ Public Class myDialog_FWUpdate
                                         TB_FW_Info.Text = "Program error!" & vbCrLf
                                     End If
                                     G_StatusText = "Program error!"
+                                    temp = 255
                                 End If
                                 ' After any program attempt the update cannot be started again
                                 ' from this dialog, and only B_OK stays usable.

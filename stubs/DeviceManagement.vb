@@ -252,13 +252,16 @@ Public Class DeviceManagement
         ''' <summary>
         ''' A new handle on the unit for CreateFile. The program closes it (Close_RENBELIX or at once
         ''' after the attribute query); the FileStream that opened it must not close it, so it is
-        ''' never finalised.
+        ''' never finalised. Mono's FileStream does not let its own handle own the descriptor, so the
+        ''' handle handed out is a new one that does: else the line stays open after a removal, the
+        ''' host thread never ends and reads the next unit's reports from the reused descriptor.
         ''' </summary>
         Public Function OpenHandle() As SafeFileHandle
             Dim fs As New FileStream(SlavePath, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1)
+            Dim handle As New SafeFileHandle(fs.SafeFileHandle.DangerousGetHandle(), True)
             GC.SuppressFinalize(fs)
-            HandlePorts.Add(fs.SafeFileHandle, Me)
-            Return fs.SafeFileHandle
+            HandlePorts.Add(handle, Me)
+            Return handle
         End Function
 
         ''' <summary>

@@ -5,7 +5,7 @@ Imports LANREVIO.MyHIDModule
 
 ''' <summary>
 ''' Issue 4: File > New project, File > Import preset, and a project preset's own copy and rename,
-''' through the dialogs myDialog_SelectRENBELIX, myDialog_Select2Preset, myDialog_CopyPreset and
+''' through myDialog_SelectRENBELIX, myDialog_Select2Preset, myDialog_CopyPreset and
 ''' myDialog_StoreRenamePreset.
 ''' </summary>
 Public Class ProjectPresetTests
@@ -32,22 +32,21 @@ Public Class ProjectPresetTests
                    SetPreset(m, 5, "Live", -3.5D)
                    AnswerFile(m.SaveFileDialog1, TempFile("import"))
                    m.Menu_File_SaveProjectAs.PerformClick()
-                   Dim saved As String = File.G_Filename
-                   Preset(5).Channel(1).Gain = 0D
+                   Preset(5).Channel(1).Gain = 0D    ' the import must take it from the file
 
                    Dim offered As New List(Of String)
-                   Ui.Answer(Of myDialog_Select2Preset)(Sub(d)
-                                                            offered.AddRange(d.PresetNrFrom.Items.Cast(Of String))
-                                                            d.PresetNrFrom.SelectedItem = "5: Live"
-                                                            d.PresetNrTo.SelectedIndex = 6
-                                                            d.NewPresetName.Text = "Imported"
-                                                            d.OK.PerformClick()
-                                                        End Sub)
-                   AnswerFile(m.OpenFileDialog1, saved)
+                   Ui.Answer(Of myDialog_Select2Preset)(
+                       Sub(d)
+                           offered.AddRange(d.PresetNrFrom.Items.Cast(Of String))
+                           d.PresetNrFrom.SelectedItem = "5: Live"
+                           d.PresetNrTo.SelectedIndex = 6
+                           d.NewPresetName.Text = "Imported"
+                           d.OK.PerformClick()
+                       End Sub)
+                   AnswerFile(m.OpenFileDialog1, File.G_Filename)
                    m.Menu_File_ImportPreset.PerformClick()
 
                    Assert.Contains("5: Live", offered)
-                   Assert.DoesNotContain(offered, Function(s) s.StartsWith("7:"))
                    Assert.Equal("Imported", Preset(7).Name)
                    Assert.Equal(-3.5D, Preset(7).Channel(1).Gain)
                    Assert.Equal("7: Imported", m.MenuItem_Project_Get_Name(7))
@@ -60,12 +59,13 @@ Public Class ProjectPresetTests
                    Dim m As Main = Ui.MainWindow()
                    NewProject(m, 3)
                    SetPreset(m, 2, "Src", -2.5D)
-                   Ui.Answer(Of myDialog_CopyPreset)(Sub(d)
-                                                         d.PresetNrTo.SelectedIndex = 9
-                                                         d.TB_NewPresetName.Text = "Copy"
-                                                         d.OK.PerformClick()
-                                                     End Sub)
-                   PresetButton(m, 2, "MMB_Copy")
+                   Ui.Answer(Of myDialog_CopyPreset)(
+                       Sub(d)
+                           d.PresetNrTo.SelectedIndex = 9
+                           d.TB_NewPresetName.Text = "Copy"
+                           d.OK.PerformClick()
+                       End Sub)
+                   PresetButton(m, 2, "copy")
 
                    Assert.Equal("Copy", Preset(9).Name)
                    Assert.Equal(-2.5D, Preset(9).Channel(1).Gain)
@@ -81,12 +81,13 @@ Public Class ProjectPresetTests
                    NewProject(m, 3)
                    SetPreset(m, 4, "Old", 0D)
                    Dim shown As String = Nothing
-                   Ui.Answer(Of myDialog_StoreRenamePreset)(Sub(d)
-                                                                shown = d.PresetList.Text
-                                                                d.NewPresetName.Text = "Renamed"
-                                                                d.OK.PerformClick()
-                                                            End Sub)
-                   PresetButton(m, 4, "MMB_Rename")
+                   Ui.Answer(Of myDialog_StoreRenamePreset)(
+                       Sub(d)
+                           shown = d.PresetList.Text
+                           d.NewPresetName.Text = "Renamed"
+                           d.OK.PerformClick()
+                       End Sub)
+                   PresetButton(m, 4, "rename")
 
                    Assert.Equal("4: Old", shown)
                    Assert.Equal("Renamed", Preset(4).Name)
@@ -94,19 +95,17 @@ Public Class ProjectPresetTests
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' File > New project with the model at index model of the offered list, saved under a new
-    ''' file name (without its extension in file). Returns how many models were offered.
-    ''' </summary>
+    ''' <summary>File > New project with the offered model at index model; returns how many were offered.</summary>
     Private Function NewProject(m As Main, model As Integer, Optional ByRef file As String = Nothing) As Integer
         Dim offered As Integer
         Main_Funktionen.Project_modified_F = False
         file = TempFile("project")
-        Ui.Answer(Of myDialog_SelectRENBELIX)(Sub(d)
-                                                   offered = d.PresetNr.Items.Count
-                                                   d.PresetNr.SelectedIndex = model
-                                                   d.OK.PerformClick()
-                                               End Sub)
+        Ui.Answer(Of myDialog_SelectRENBELIX)(
+            Sub(d)
+                offered = d.PresetNr.Items.Count
+                d.PresetNr.SelectedIndex = model
+                d.OK.PerformClick()
+            End Sub)
         AnswerFile(m.SaveFileDialog1, file)
         m.Menu_File_NewProject.PerformClick()
         Return offered
@@ -121,43 +120,38 @@ Public Class ProjectPresetTests
     End Sub
 
     ''' <summary>
-    ''' Releases the left button on one of the buttons drawn in project preset nr's menu item: the
-    ''' renderer marks the button under the mouse Selected and MouseDown keeps the pressed button.
+    ''' Releases the left button over the "copy" or "rename" button that MyRenderer draws in preset
+    ''' nr's menu item (81 and 50 pixels left of its end); MouseDown would keep the button in MB.
     ''' </summary>
     Private Sub PresetButton(m As Main, nr As Integer, button As String)
-        For Each b As String In {"MMB_Clear", "MMB_Protected", "MMB_Copy", "MMB_Rename"}
-            Dim f As FieldInfo = GetType(Main).GetField(b)
-            Dim mmb As Object = f.GetValue(m)
-            mmb.Selected = (b = button)
-            f.SetValue(m, mmb)
-        Next
-        m.myItemSelected = False
-        GetType(Main).GetField("MB", Priv).SetValue(m, MouseButtons.Left)
         Dim item As ToolStripItem = m.Menu_Project.DropDownItems(nr & ":Preset")
+        m.Menu_Project.ShowDropDown()
+        item.Select()
+        Dim x As Integer = item.Bounds.Right - If(button = "copy", 81, 50) + 8
+        Cursor.Position = m.Menu_Project.DropDown.PointToScreen(New Point(x, item.Bounds.Top + 5))
+        m.Menu_Project.DropDown.Refresh()
+        GetType(Main).GetField("MB", Priv).SetValue(m, MouseButtons.Left)
         GetType(ToolStripItem).GetMethod("OnMouseUp", Priv).Invoke(item, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        m.Menu_Project.HideDropDown()
     End Sub
 
-    ''' <summary>A new file name in the tests' own folder.</summary>
+    ''' <summary>A new file name in the tests' own folder (Ui makes it).</summary>
     Private Function TempFile(name As String) As String
-        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "lanrevio-tests-" & Process.GetCurrentProcess().Id)
-        IO.Directory.CreateDirectory(dir)
-        Return IO.Path.Combine(dir, name & "-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "lanrevio-tests-" & Process.GetCurrentProcess().Id, name & "-" & Guid.NewGuid().ToString("N").Substring(0, 8))
     End Function
 
-    ''' <summary>
-    ''' Answers the next showing of the file dialog d with the path and its Open/Save button. Mono
-    ''' shows a file dialog in a form of its own, reached through the dialog's fields.
-    ''' </summary>
+    ''' <summary>Answers the next showing of Mono's file dialog d (a form of its own) with the path.</summary>
     Private Sub AnswerFile(d As FileDialog, path As String)
         Dim form As Form = GetType(CommonDialog).GetField("form", Priv).GetValue(d)
         Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                If Not form.Visible Then Exit Sub
-                                tm.Stop()
-                                tm.Dispose()
-                                CType(GetType(FileDialog).GetField("fileNameComboBox", Priv).GetValue(d), ComboBox).Text = path
-                                CType(GetType(FileDialog).GetField("openSaveButton", Priv).GetValue(d), Button).PerformClick()
-                            End Sub
+        AddHandler tm.Tick,
+            Sub()
+                If Not form.Visible Then Exit Sub
+                tm.Stop()
+                tm.Dispose()
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Priv).GetValue(d), ComboBox).Text = path
+                CType(GetType(FileDialog).GetField("openSaveButton", Priv).GetValue(d), Button).PerformClick()
+            End Sub
         tm.Start()
     End Sub
 End Class

@@ -20,15 +20,19 @@ Public Class StartTests
 
     <Fact>
     Public Sub A_second_copy_of_the_program_closes_itself()
-        Dim exe As String = GetType(Main).Assembly.Location
-        Dim first As Process = Process.Start(New ProcessStartInfo("mono", ControlChars.Quote & exe & ControlChars.Quote) With {.UseShellExecute = False})
+        Dim first As Process = Process.Start(Copy())
         Try
             Threading.Thread.Sleep(8000)
-            Dim second As Process = Process.Start(New ProcessStartInfo("mono", ControlChars.Quote & exe & ControlChars.Quote) With {.UseShellExecute = False})
+            Dim second As Process = Process.Start(Copy())
             Assert.True(second.WaitForExit(30000), "the second copy still runs")
             Assert.False(first.HasExited, "the first copy closed")
         Finally
             If Not first.HasExited Then first.Kill()
         End Try
     End Sub
+
+    ''' <summary>The program as a process of its own.</summary>
+    Private Shared Function Copy() As ProcessStartInfo
+        Return New ProcessStartInfo("mono", ControlChars.Quote & GetType(Main).Assembly.Location & ControlChars.Quote) With {.UseShellExecute = False}
+    End Function
 End Class

@@ -38,13 +38,24 @@ Public Module Ui
             Start()
             Dim failure As Exception = Nothing
             LoopFailures.Clear()
-            Marshaller.Invoke(Sub()
-                                  Try
-                                      action()
-                                  Catch ex As Exception
-                                      failure = ex
-                                  End Try
-                              End Sub)
+            Dim pending As IAsyncResult = Marshaller.BeginInvoke(Sub()
+                                                                Try
+                                                                    action()
+                                                                Catch ex As Exception
+                                                                    failure = ex
+                                                                End Try
+                                                            End Sub)
+            If Not pending.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(120)) Then
+                ' A window nobody answered: the message loop of its ShowDialog still runs posted
+                ' calls, so close every window but the main one and let the test fail.
+                Marshaller.BeginInvoke(Sub()
+                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                               If f IsNot Global.LANREVIO.My.MyProject.Forms.Main AndAlso f.Visible Then f.Close()
+                                           Next
+                                       End Sub)
+                pending.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30))
+                Throw New TimeoutException("the test's UI code did not finish within 120 s")
+            End If
             If failure Is Nothing AndAlso LoopFailures.Count > 0 Then failure = LoopFailures(0)
             If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
         End SyncLock

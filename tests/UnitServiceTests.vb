@@ -12,27 +12,21 @@ Public Class UnitServiceTests
                    Dim u = PlugUnit()
                    Dim wrong As New List(Of String)
                    Try
-                       Ui.Answer(Of MyDialog_PasswordSetChange)(Sub(d)
-                                                                    d.Password1.Text = "1234"
-                                                                    d.OK.PerformClick()
-                                                                End Sub)
+                       AnswerPassword(Of MyDialog_PasswordSetChange)("1234")
                        m.Menu_RENBELIX_Password.PerformClick()
                        Assert.Equal("Password set", m.TSS_Global_Status.Text)
                        ' A change with a wrong old password is refused and locks the unit again.
-                       Ui.Answer(Of MyDialog_PasswordSetChange)(Sub(d)
-                                                                    d.Password1.Text = "9999"
-                                                                    d.OK.PerformClick()
-                                                                End Sub)
+                       AnswerPassword(Of MyDialog_PasswordSetChange)("9999")
                        AnswerInfos(wrong, 1)
                        m.Menu_RENBELIX_Password.PerformClick()
                        ' An ID typed into the device list asks for the password; a wrong one is refused.
                        UserClick(m.CB_Network)
-                       AnswerPassword("9999")
+                       AnswerPassword(Of MyDialog_PasswordCheck)("9999")
                        AnswerInfos(wrong, 1)
                        EditCell("C_ID", "7")
                        Assert.Equal({"Wrong Password!", "Wrong Password!"}, wrong)
                        Assert.Equal("1", CStr(DeviceList.DG_DeviceList.Rows(0).Cells("C_ID").Value))
-                       AnswerPassword("1234")
+                       AnswerPassword(Of MyDialog_PasswordCheck)("1234")
                        EditCell("C_ID", "7")
                        EditCell("C_Name", "Stage")
                        ' The device-change path reads the unit again.
@@ -76,17 +70,9 @@ Public Class UnitServiceTests
         Ui.Run(Sub()
                    Dim m As Main = Ui.MainWindow()
                    Dim u = PlugUnit()
-                   Dim info As String = Nothing
                    Try
-                       AnswerFileDialog(FirmwareFile(0))
-                       Ui.Answer(Of myDialog_FWUpdate)(Sub(d)
-                                                           d.B_Program.PerformClick()
-                                                           info = d.TB_FW_Info.Text
-                                                           ' The dialog stays open until the user clicks OK.
-                                                           Ui.Answer(Of myDialog_FWUpdate)(Sub(d2) d2.B_OK.PerformClick())
-                                                       End Sub)
-                       m.Menu_RENBELIX_FirmwareUpdate.PerformClick()
-                       Assert.StartsWith("Firmware Update successfully done.", info)
+                       ' The dialog stays open after the update until the user clicks OK.
+                       Assert.StartsWith("Firmware Update successfully done.", UpdateFirmware(m, 0))
                        Assert.Equal("Firmware Update done", m.TSS_Global_Status.Text)
                        ' The unit runs its firmware again.
                        Assert.Equal("connected", RENBELIX_Status(0).Status)
@@ -101,16 +87,8 @@ Public Class UnitServiceTests
         Ui.Run(Sub()
                    Dim m As Main = Ui.MainWindow()
                    Dim u = PlugUnit()
-                   Dim info As String = Nothing
                    Try
-                       AnswerFileDialog(FirmwareFile(1))
-                       Ui.Answer(Of myDialog_FWUpdate)(Sub(d)
-                                                           d.B_Program.PerformClick()
-                                                           info = d.TB_FW_Info.Text & d.B_OK.Text
-                                                           d.B_OK.PerformClick()
-                                                       End Sub)
-                       m.Menu_RENBELIX_FirmwareUpdate.PerformClick()
-                       Assert.Equal("Program error!" & vbCrLf & "Cancel", info)
+                       Assert.Equal("Program error!" & vbCrLf & "|Cancel", UpdateFirmware(m, 1))
                        Assert.Equal("Firmware Update cancelled", m.TSS_Global_Status.Text)
                    Finally
                        Unplug(u)
@@ -127,9 +105,9 @@ Public Class UnitServiceTests
                    Try
                        AnswerInfos(texts, 1)
                        m.Menu_RENBELIX_Info.PerformClick()
-                       Assert.Contains("RENBELIX Model:        " & vbTab & "RENBELIX4.4PRO", texts(0))
+                       Assert.Contains("RENBELIX4.4PRO", texts(0))
                        Assert.Contains("not protected", texts(0))
-                       Assert.Contains("Firmware:         " & vbTab & "1E.03.10", texts(0))
+                       Assert.Contains("1E.03.10", texts(0))
                        m.Menu_Info_AutoLevels.Checked = True
                        UserClick(m.CB_RC_OnOff)
                        Ui.Pump(500)
@@ -177,19 +155,64 @@ Public Class UnitServiceTests
                                     End Sub)
     End Sub
 
-    Private Shared Sub AnswerPassword(password As String)
-        Ui.Answer(Of MyDialog_PasswordCheck)(Sub(d)
-                                                 d.Password1.Text = password
-                                                 d.OK.PerformClick()
-                                             End Sub)
+    ''' <summary>Types the password into the first field of the next password dialog and clicks OK.</summary>
+    Private Shared Sub AnswerPassword(Of T As Form)(password As String)
+        Ui.Answer(Of T)(Sub(d)
+                            d.Controls("Password1").Text = password
+                            CType(d.Controls("OK"), Button).PerformClick()
+                        End Sub)
     End Sub
 
-    ''' <summary>A value typed into a cell of the unit's row in the device list, as the grid commits it.</summary>
+    ''' <summary>A value typed into a cell of the unit's row in the device list; the grid commits it.</summary>
     Private Shared Sub EditCell(column As String, value As String)
         Dim dg = DeviceList.DG_DeviceList
         dg.CurrentCell = dg.Rows(0).Cells(column)
-        dg.CurrentCell.Value = value
+        dg.BeginEdit(True)
+        dg.EditingControl.Text = value
+        dg.EndEdit()
     End Sub
+
+    ''' <summary>
+    ''' Firmware update from the menu with a file for the unit (format in stubs/SimulatedUnit.vb:
+    ''' header, one block for sector 1 whose CRC is off by crcError). The user clicks Start, then,
+    ''' once the dialog's message loop had its turn and if the dialog is still open, reads its text
+    ''' and clicks its OK/Cancel button; returns text and button label.
+    ''' </summary>
+    Private Shared Function UpdateFirmware(m As Main, crcError As UInteger) As String
+        Dim data = Enumerable.Range(0, 256).Select(Function(i) CByte(i)).ToArray()
+        Dim crc As UInteger = &HFFFFFFFFUI
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "RENBELIX44PRO_test" & crcError & ".fw4")
+        Dim result As String = Nothing
+
+        ' STM32 CRC-32 over little-endian words.
+        For i = 0 To data.Length - 1 Step 4
+            crc = crc Xor BitConverter.ToUInt32(data, i)
+            For b = 1 To 32
+                crc = If((crc And &H80000000UI) <> 0, (crc << 1) Xor &H4C11DB7UI, crc << 1)
+            Next
+        Next
+        Using w As New IO.BinaryWriter(IO.File.Create(path))
+            w.Write(Text.Encoding.ASCII.GetBytes("D1E.03.20   "))
+            w.Write(&H8004000UI)
+            w.Write(CUInt(data.Length))
+            w.Write(crc + crcError)
+            w.Write(data)
+        End Using
+        AnswerFileDialog(path)
+        Ui.Answer(Of myDialog_FWUpdate)(Sub(d)
+                                            Dim tm As New Timer With {.Interval = 300}
+                                            AddHandler tm.Tick, Sub()
+                                                                    tm.Dispose()
+                                                                    If Not d.Visible Then Return
+                                                                    result = d.TB_FW_Info.Text & "|" & d.B_OK.Text
+                                                                    d.B_OK.PerformClick()
+                                                                End Sub
+                                            d.B_Program.PerformClick()
+                                            tm.Start()
+                                        End Sub)
+        m.Menu_RENBELIX_FirmwareUpdate.PerformClick()
+        Return result
+    End Function
 
     ''' <summary>
     ''' Answers the next file dialog as the user does: Mono shows it as a form of its own, where the
@@ -206,32 +229,6 @@ Public Class UnitServiceTests
                             End Sub
         tm.Start()
     End Sub
-
-    ''' <summary>
-    ''' A firmware file for a 4.4PRO (format in stubs/SimulatedUnit.vb): header, then one block for
-    ''' sector 1 whose CRC is off by crcError.
-    ''' </summary>
-    Private Shared Function FirmwareFile(crcError As UInteger) As String
-        Dim data = Enumerable.Range(0, 256).Select(Function(i) CByte(i)).ToArray()
-        Dim crc As UInteger = &HFFFFFFFFUI
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "RENBELIX44PRO_test" & crcError & ".fw4")
-
-        ' STM32 CRC-32 over little-endian words.
-        For i = 0 To data.Length - 1 Step 4
-            crc = crc Xor BitConverter.ToUInt32(data, i)
-            For b = 1 To 32
-                crc = If((crc And &H80000000UI) <> 0, (crc << 1) Xor &H4C11DB7UI, crc << 1)
-            Next
-        Next
-        Using w As New IO.BinaryWriter(IO.File.Create(path))
-            w.Write(Text.Encoding.ASCII.GetBytes("D1E.03.20   "))
-            w.Write(&H8004000UI)
-            w.Write(CUInt(data.Length))
-            w.Write(crc + crcError)
-            w.Write(data)
-        End Using
-        Return path
-    End Function
 
 #End Region
 

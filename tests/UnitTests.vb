@@ -16,6 +16,13 @@ Public Class UnitTests
                        Assert.Equal("Name: -no name-", m.TSS_RENBELIX_Name.Text)
                        ' Change name and ID as the device list does.
                        Console.WriteLine("P:" & G_NrOfConnectedDSCs & "|" & G_MasterRENBELIX & "|" & (RENBELIX_Status(0).HID_Handle Is Nothing) & "|" & m.TSS_RENBELIX_ID.Text & "|" & Hid.HID_Error.ToString())
+                       Dim inFce As Boolean
+                       AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ev)
+                                                                                     If inFce Then Return
+                                                                                     inFce = True
+                                                                                     Console.WriteLine("FCE:" & ev.Exception.GetType().Name & ":" & ev.Exception.Message & Environment.StackTrace)
+                                                                                     inFce = False
+                                                                                 End Sub
                        HID_Change_RENBELIX_Name(0, "Stage")
                        Console.WriteLine("P:" & G_NrOfConnectedDSCs & "|" & G_MasterRENBELIX & "|" & (RENBELIX_Status(0).HID_Handle Is Nothing) & "|" & m.TSS_RENBELIX_ID.Text & "|" & Hid.HID_Error.ToString() & m.TSS_Global_Status.Text)
                        HID_Change_RENBELIX_ID(0, 7)

@@ -1,0 +1,139 @@
+Imports System.Reflection
+Imports LANREVIO.Communication
+Imports LANREVIO.MyHIDModule
+
+''' <summary>
+''' Jobs 10 and 12 (issues 3 and 5): the limiter and gain popups of the overview, the curves of an
+''' input EQ band and a drag of its marker on the graph.
+''' </summary>
+Public Class EditingTests
+    Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    ''' <summary>The default instances of the forms, those of the UI thread.</summary>
+    Private Shared ReadOnly Property Forms As Global.LANREVIO.My.MyProject.MyForms
+        Get
+            Return Global.LANREVIO.My.MyProject.Forms
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub Limiter_popup_slider_sets_the_channel_limiter_and_sends_it_to_the_unit()
+        SliderReachesUnit(Function(o) o.B_Ch1_Limiter, Function() Forms.PU_Limiter.TB_Threshold, 55,
+                          Function() Preset(0).Channel(1).Limiter.Threshold_dB, 9D)
+    End Sub
+
+    <Fact>
+    Public Sub Gain_popup_slider_sets_the_channel_gain_and_sends_it_to_the_unit()
+        SliderReachesUnit(Function(o) o.B_Ch1_GainDB, Function() Forms.PU_Gain.TB_Gain, 65,
+                          Function() Preset(0).Channel(1).Gain, 6.5D)
+    End Sub
+
+    <Fact>
+    Public Sub Input_EQ_band_set_in_its_popup_shows_in_the_inputs_curve()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   SetInputBand(m)
+                   Dim pts = m.UC_Graph1.Chart1.Series("InputSumAmp1").Points
+                   Assert.InRange(Nearest(pts, 1000).YValue, 5.7, 6.3)
+                   Assert.InRange(Nearest(pts, 30).YValue, -0.3, 0.3)
+                   Assert.InRange(Nearest(pts, 15000).YValue, -0.3, 0.3)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Dragging_a_band_marker_moves_its_Fc_and_gain_in_one_undo_step()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   SetInputBand(m)
+                   Undo.Reset_Undo()
+                   Dim area = m.UC_Graph1.Chart1.ChartAreas("ChartArea1")
+                   Dim x0 = area.AxisX.ValueToPixelPosition(1000), y0 = area.AxisY.ValueToPixelPosition(6)
+                   Dim x1 = area.AxisX.ValueToPixelPosition(2000), y1 = area.AxisY.ValueToPixelPosition(9)
+                   ' Hovering selects the nearest band; the left button drags it.
+                   Mouse(m, "OnMouseMove", MouseButtons.None, x0, y0)
+                   Mouse(m, "OnMouseDown", MouseButtons.Left, x0, y0)
+                   Mouse(m, "OnMouseMove", MouseButtons.Left, (x0 + x1) / 2, (y0 + y1) / 2)
+                   Ui.Pump(200)
+                   Mouse(m, "OnMouseMove", MouseButtons.Left, x1, y1)
+                   Ui.Pump(200)
+                   Mouse(m, "OnMouseUp", MouseButtons.None, x1, y1)
+                   Ui.Pump(200)
+                   With Preset(0).Input(1).CoeSet(3)
+                       Assert.InRange(.Fc, 1950D, 2050D)
+                       Assert.InRange(.Gain, 8.5D, 9.5D)
+                   End With
+                   Assert.Equal(1, Undo.Undo_BackCnt)
+                   m.Menu2_Undo.PerformClick()
+                   Assert.Equal({1000D, 6D}, {Preset(0).Input(1).CoeSet(3).Fc, Preset(0).Input(1).CoeSet(3).Gain})
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' With remote control on, opens a channel A popup from the overview, moves its slider as the
+    ''' user does and reads the value back from the unit.
+    ''' </summary>
+    Private Sub SliderReachesUnit(button As Func(Of UC_Overview, Control), slider As Func(Of MyTrackBar), position As Integer,
+                                  value As Func(Of Decimal), expected As Decimal)
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Main_Funktionen.Clear_SettingsModified_F()
+                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Try
+                       Dim t0 = Now
+                       Do
+                           Ui.Pump(50)
+                       Loop Until (G_MasterRENBELIX >= 0 AndAlso G_NrOfConnectedDSCs > 0) OrElse Now > t0.AddSeconds(10)
+                       UserClick(m.CB_RC_OnOff)
+                       Ui.Pump(500)
+                       Assert.True(G_RemoteControlOn_F)
+                       UserClick(button(m.UC_Overview1))
+                       slider().Value = position
+                       Ui.Pump(300)
+                       Assert.Equal(expected, value())
+                       ' Remote control off, Read settings brings back what the unit got.
+                       UserClick(m.CB_RC_OnOff)
+                       SeuerElemente.SetPresetToDefault(0)
+                       m.Menu_RENBELIX_ReadSettings.PerformClick()
+                       Assert.Equal(expected, value())
+                   Finally
+                       DeviceManagement.Unplug(u)
+                       Ui.Pump(500)
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Input 1, band 3 (a Bell) to 1 kHz and +6 dB in the input EQ popup, switched on there and
+    ''' in the overview, as the user types them.
+    ''' </summary>
+    Private Sub SetInputBand(m As Main)
+        SeuerElemente.SetPresetToDefault(0)
+        SeuerElemente.Send_PresetToSteuerelemente(0)
+        UserClick(m.UC_Overview1.B_In1_EQ)
+        Dim band As UC_SingleEQ = Forms.PU_InEQ.UC_EQ3
+        UserClick(band.CB_OnOff)
+        Enter(band.TB_Fc, "1000")
+        Enter(band.TB_Gain, "6")
+        UserClick(m.UC_Overview1.CB_In1_EQOnOff)
+        Ui.Pump(300)
+    End Sub
+
+    Private Shared Sub Enter(tb As TextBox, text As String)
+        tb.Text = text
+        GetType(Control).GetMethod("OnKeyPress", Priv).Invoke(tb, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+    End Sub
+
+    ''' <summary>A click of the user: a check box toggles, then Click runs.</summary>
+    Private Shared Sub UserClick(c As Control)
+        GetType(Control).GetMethod("OnClick", Priv).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A mouse event on the graph with the buttons held (Mono's mouse state).</summary>
+    Private Shared Sub Mouse(m As Main, method As String, held As MouseButtons, x As Double, y As Double)
+        Type.GetType("System.Windows.Forms.XplatUIX11, System.Windows.Forms").GetField("MouseState", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, held)
+        GetType(Control).GetMethod(method, Priv).Invoke(m.UC_Graph1.Chart1, {New MouseEventArgs(held, 1, CInt(x), CInt(y), 0)})
+    End Sub
+
+    Private Shared Function Nearest(points As IEnumerable(Of System.Windows.Forms.DataVisualization.Charting.DataPoint), hz As Double) As System.Windows.Forms.DataVisualization.Charting.DataPoint
+        Return points.OrderBy(Function(p) Math.Abs(Math.Log10(p.XValue / hz))).First()
+    End Function
+End Class
