@@ -20,7 +20,6 @@ Public Class JoinsTests
                    Dim before As Boolean = Preset(0).Channel(1).Mute
                    Dim gain As Decimal = Preset(0).Channel(1).Gain
 
-                   Console.WriteLine("DBGU units=" & DeviceManagement.Units.Count & " master=" & MyHIDModule.G_MasterRENBELIX & " rc=" & Communication.G_RemoteControlOn_F & " forms=" & String.Join(",", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name)))
                    Raise(mute, "OnClick", EventArgs.Empty)    ' the same edit once more
                    Ui.Pump(200)
                    Assert.NotEqual(before, Preset(0).Channel(1).Mute)
