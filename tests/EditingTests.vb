@@ -1,6 +1,7 @@
 Imports System.Reflection
 Imports LANREVIO.Communication
 Imports LANREVIO.MyHIDModule
+Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
 ''' Jobs 10 and 12 (issues 3 and 5): the limiter and gain popups of the overview, the curves of an
@@ -50,12 +51,15 @@ Public Class EditingTests
                    Dim x1 = area.AxisX.ValueToPixelPosition(2000), y1 = area.AxisY.ValueToPixelPosition(9)
                    ' Hovering selects the nearest band; the left button drags it.
                    Mouse(m, "OnMouseMove", MouseButtons.None, x0, y0)
-                   Mouse(m, "OnMouseDown", MouseButtons.Left, x0, y0)
-                   Mouse(m, "OnMouseMove", MouseButtons.Left, (x0 + x1) / 2, (y0 + y1) / 2)
-                   Ui.Pump(200)
-                   Mouse(m, "OnMouseMove", MouseButtons.Left, x1, y1)
-                   Ui.Pump(200)
-                   Mouse(m, "OnMouseUp", MouseButtons.None, x1, y1)
+                   Try
+                       Mouse(m, "OnMouseDown", MouseButtons.Left, x0, y0)
+                       Mouse(m, "OnMouseMove", MouseButtons.Left, (x0 + x1) / 2, (y0 + y1) / 2)
+                       Ui.Pump(200)
+                       Mouse(m, "OnMouseMove", MouseButtons.Left, x1, y1)
+                       Ui.Pump(200)
+                   Finally
+                       Mouse(m, "OnMouseUp", MouseButtons.None, x1, y1)
+                   End Try
                    Ui.Pump(200)
                    With Preset(0).Input(1).CoeSet(3)
                        Assert.InRange(.Fc, 1950D, 2050D)
@@ -133,7 +137,7 @@ Public Class EditingTests
         GetType(Control).GetMethod(method, Priv).Invoke(m.UC_Graph1.Chart1, {New MouseEventArgs(held, 1, CInt(x), CInt(y), 0)})
     End Sub
 
-    Private Shared Function Nearest(points As IEnumerable(Of System.Windows.Forms.DataVisualization.Charting.DataPoint), hz As Double) As System.Windows.Forms.DataVisualization.Charting.DataPoint
+    Private Shared Function Nearest(points As IEnumerable(Of DataPoint), hz As Double) As DataPoint
         Return points.OrderBy(Function(p) Math.Abs(Math.Log10(p.XValue / hz))).First()
     End Function
 End Class

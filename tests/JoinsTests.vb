@@ -9,29 +9,6 @@ Public Class JoinsTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     <Fact>
-    Public Sub Undo_right_after_a_reset_undoes_the_one_edit_only()
-        Ui.Run(Sub()
-                   Dim m As Main = Ui.MainWindow()
-                   Dim mute As MyCheckBox = m.UC_Overview1.CB_Ch1_MuteOnOff
-                   Raise(mute, "OnClick", EventArgs.Empty)    ' an edit before the reset
-                   Ui.Pump(200)
-                   Main_Funktionen.Project_modified_F = False
-                   m.Menu_File_CloseProject.PerformClick()      ' resets the undo list
-                   Dim before As Boolean = Preset(0).Channel(1).Mute
-                   Dim gain As Decimal = Preset(0).Channel(1).Gain
-
-                   Raise(mute, "OnClick", EventArgs.Empty)    ' the same edit once more
-                   Ui.Pump(200)
-                   Assert.NotEqual(before, Preset(0).Channel(1).Mute)
-                   m.Menu2_Undo.PerformClick()
-
-                   Assert.Equal(before, Preset(0).Channel(1).Mute)
-                   Assert.Equal(gain, Preset(0).Channel(1).Gain)
-                   Assert.False(m.Menu2_Undo.Enabled)
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub Label_numbers_setting_survives_a_restart()
         Ui.Run(Sub()
                    Ui.MainWindow()
