@@ -58,6 +58,121 @@ Public Class UnitTests
         Preset(0).Input(1).CoeSet(3).OnOff = onOff
     End Sub
 
+    <Fact>
+    Public Sub Store_settings_to_a_unit_preset_then_load_it_from_the_RENBELIX_menu()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Try
+                       Ui.Pump(1000)
+                       SetSettings(-6.5D, 3.25D, True)
+                       Ui.Answer(Of myDialog_Select1Preset)(Sub(d)
+                                                                d.PresetNr.SelectedIndex = 2
+                                                                d.NewPresetName.Text = "Live"
+                                                                d.OK.PerformClick()
+                                                            End Sub)
+                       m.Menu_RENBELIX_StoreSettingsToPresetList.PerformClick()
+                       Assert.Equal("3: Live", m.Menu_RENBELIX.DropDownItems("3:RENBELIX").Text)
+                       SetSettings(0D, 0D, False)
+                       ClickUnitPreset(m, 3)
+                       Assert.Equal("Load RENBELIX Preset 'Live' done", m.TSS_Global_Status.Text)
+                       Assert.Equal({-6.5D, 3.25D, -12D, 4.5D}, {Preset(0).Channel(2).Gain, Preset(0).Input(3).Delay.ms, Preset(0).Channel(4).Limiter.Threshold_dB, Preset(0).Input(1).CoeSet(3).Gain})
+                   Finally
+                       Unplug(u)
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Store_all_presets_to_the_unit_then_Load_all_brings_them_back()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim loaded As Boolean = Project_loaded_F
+                   Dim model = Project_RENBELIX_Model
+                   ' An open 4.4PRO project: the Project menu offers these items only then.
+                   Project_loaded_F = True
+                   Project_RENBELIX_Model = Communication.RENBELIX_Model_e.RENBELIX_4_4_PRO
+                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Try
+                       Ui.Pump(1000)
+                       SetPreset1To20ToDefault()
+                       SetSettings(-6.5D, 3.25D, True)
+                       ClonePreset(Preset(0), Preset(2))
+                       Preset(2).Name = "Two"
+                       SetSettings(-3D, 1.5D, True)
+                       ClonePreset(Preset(0), Preset(5))
+                       Preset(5).Name = "Five"
+                       Ui.Answer(Of myDialog_SelectPreset)(Sub(d) d.OK.PerformClick())
+                       m.Menu_Project_StoreAllPresetToRENBELIX.PerformClick()
+                       Assert.Equal("Store all Presets to RENBELIX done", m.TSS_Global_Status.Text)
+                       SetPreset1To20ToDefault()
+                       Project_modified_F = False
+                       Ui.Answer(Of myDialog_Info)(Sub(d) d.OK.PerformClick())
+                       m.Menu_Project_LoadAllPresetFromRENBELIX.PerformClick()
+                       Assert.Equal("Load all Presets from RENBELIX done", m.TSS_Global_Status.Text)
+                       Assert.Equal({"Two", "-empty-", "Five"}, {Preset(2).Name.Trim(), Preset(3).Name.Trim(), Preset(5).Name.Trim()})
+                       Assert.Equal({-6.5D, 3.25D, -3D, 1.5D}, {Preset(2).Channel(2).Gain, Preset(2).Input(3).Delay.ms, Preset(5).Channel(2).Gain, Preset(5).Input(3).Delay.ms})
+                   Finally
+                       Unplug(u)
+                       Project_loaded_F = loaded
+                       Project_RENBELIX_Model = model
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Power_on_preset_choose_read_back_and_clear()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Try
+                       Ui.Pump(1000)
+                       Ui.Answer(Of myDialog_Select1Preset)(Sub(d)
+                                                                d.PresetNr.SelectedIndex = 1
+                                                                d.NewPresetName.Text = "Hall"
+                                                                d.OK.PerformClick()
+                                                            End Sub)
+                       m.Menu_RENBELIX_StoreSettingsToPresetList.PerformClick()
+                       ' Choose preset 2, confirm that it becomes audible.
+                       Ui.Answer(Of myDialog_PowerOnPreset)(Sub(d)
+                                                                d.PresetNr.SelectedItem = d.PresetNr.Items.Cast(Of String)().First(Function(s) s.StartsWith("2:"))
+                                                                Ui.Answer(Of myDialog_Info)(Sub(i) i.OK.PerformClick())
+                                                                d.OK.PerformClick()
+                                                            End Sub)
+                       m.Menu_RENBELIX_LoadPowerOnPreset.PerformClick()
+                       Assert.Equal("Set PowerOn Preset '2: Hall' done", m.TSS_Global_Status.Text)
+                       Assert.Equal({"2: Hall (PowerOn)"}, PowerOnItems(m))
+                       Ui.Answer(Of myDialog_Info)(Sub(i) i.OK.PerformClick())
+                       m.Menu_RENBELIX_ClearPowerOnPreset.PerformClick()
+                       Assert.Equal("PowerOn Preset cleared", m.TSS_Global_Status.Text)
+                       Assert.Equal({"2: Hall"}, PowerOnItems(m))
+                   Finally
+                       Unplug(u)
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>The presets the power-on dialog offers (the unit's power-on preset marked); cancelled.</summary>
+    Private Shared Function PowerOnItems(m As Main) As String()
+        Dim items As String() = Nothing
+        Ui.Answer(Of myDialog_PowerOnPreset)(Sub(d)
+                                                 items = d.PresetNr.Items.Cast(Of String)().ToArray()
+                                                 d.Cancle.PerformClick()
+                                             End Sub)
+        m.Menu_RENBELIX_LoadPowerOnPreset.PerformClick()
+        Return items
+    End Function
+
+    ''' <summary>
+    ''' A left click on a preset item of the RENBELIX menu: MouseDown keeps the button in MB,
+    ''' MouseUp acts on it.
+    ''' </summary>
+    Private Shared Sub ClickUnitPreset(m As Main, nr As Integer)
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(Main).GetField("MB", f).SetValue(m, MouseButtons.Left)
+        GetType(Main).GetMethod("Menu_RENBELIX_MouseUp", f).Invoke(m, {m.Menu_RENBELIX.DropDownItems(nr & ":RENBELIX"), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
     Private Shared Sub Unplug(ParamArray units As SimulatedUnit())
         For Each u In units
             If u IsNot Nothing Then DeviceManagement.Unplug(u)
