@@ -9,6 +9,36 @@ Public Class JoinsTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     <Fact>
+    Public Sub Undo_right_after_a_reset_undoes_the_one_edit_only()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Try
+                       Ui.Pump(1000)
+                       Dim mute As MyCheckBox = m.UC_Overview1.CB_Ch1_MuteOnOff
+                       Raise(mute, "OnClick", EventArgs.Empty)    ' an edit before the reset
+                       Ui.Pump(200)
+                       Ui.Answer(Of myDialog_Info)(Sub(d) d.OK.PerformClick())    ' "Settings on Screen have changed"
+                       m.Menu_RENBELIX_ReadSettings.PerformClick()  ' loads the unit's preset, resets the undo list
+                       Dim before As Boolean = Preset(0).Channel(1).Mute
+                       Dim gain As Decimal = Preset(0).Channel(1).Gain
+
+                       Raise(mute, "OnClick", EventArgs.Empty)    ' the same edit once more
+                       Ui.Pump(200)
+                       Assert.NotEqual(before, Preset(0).Channel(1).Mute)
+                       m.Menu2_Undo.PerformClick()
+
+                       Assert.Equal(before, Preset(0).Channel(1).Mute)
+                       Assert.Equal(gain, Preset(0).Channel(1).Gain)
+                       Assert.False(m.Menu2_Undo.Enabled)
+                   Finally
+                       DeviceManagement.Unplug(u)
+                       Ui.Pump(500)
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Label_numbers_setting_survives_a_restart()
         Ui.Run(Sub()
                    Ui.MainWindow()

@@ -164,11 +164,15 @@ Public Class UnitTests
     End Function
 
     ''' <summary>
-    ''' A left click on a preset item of the RENBELIX menu: MouseDown keeps the button in MB,
-    ''' MouseUp acts on it.
+    ''' A left click on a preset item of the RENBELIX menu, away from the buttons MyRenderer draws
+    ''' in it: MouseDown keeps the button in MB, MouseUp acts on it.
     ''' </summary>
     Private Shared Sub ClickUnitPreset(m As Main, nr As Integer)
         Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        m.MMB_Clear.Selected = False
+        m.MMB_Copy.Selected = False
+        m.MMB_Rename.Selected = False
+        m.MMB_Protected.Selected = False
         GetType(Main).GetField("MB", f).SetValue(m, MouseButtons.Left)
         GetType(Main).GetMethod("Menu_RENBELIX_MouseUp", f).Invoke(m, {m.Menu_RENBELIX.DropDownItems(nr & ":RENBELIX"), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
