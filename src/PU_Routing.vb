@@ -123,14 +123,16 @@ Public Class PU_Routing
             End If
             L_Channel.Execute_Input_Routing(CType(L_TempByte, FilterRoutines.eInput_Routing))
         Else
+            ' The older format stores the input's index (0 for input 1), the index into Input2Bit,
+            ' as SetChannelRoutingToDefault does.
             If sender Is CB_1 Then
-                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0001)
+                L_Channel.Execute_Input_Routing(0)
             ElseIf sender Is CB_2 Then
-                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0010)
+                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0001)
             ElseIf sender Is CB_3 Then
-                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0100)
+                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0010)
             ElseIf sender Is CB_4 Then
-                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_1000)
+                L_Channel.Execute_Input_Routing(FilterRoutines.eInput_Routing.eInRouting_0011)
             End If
         End If
         Main.UC_Overview1.RefreshOverview = True

@@ -3,7 +3,7 @@ Imports LANREVIO.Filterkurven
 
 ''' <summary>
 ''' Issue 8: joins and plain slips: undo after a reset, the label-numbers setting in the settings
-''' file, renaming an input from its right-click popup.
+''' file, renaming an input from its right-click popup, routing a channel from its popup.
 ''' </summary>
 Public Class JoinsTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -70,6 +70,21 @@ Public Class JoinsTests
                    Assert.Equal("Vocals", box.MyText)
                    Assert.False(popup.Visible)
                    m.UC_Overview1.Set_InputOrChannel_Text(box, old)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Routing_a_channel_to_an_input_from_its_popup()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim popup As PU_Routing = Global.LANREVIO.My.MyProject.Forms.PU_Routing
+                   For Each pick In {(popup.CB_4, 3, "4"), (popup.CB_1, 0, "1")}
+                       Raise(m.UC_Overview1.MB_Ch1_Routing, "OnClick", EventArgs.Empty)
+                       Raise(pick.Item1, "OnClick", EventArgs.Empty)
+                       Ui.Pump(200)
+                       Assert.Equal(pick.Item2, CInt(Preset(0).Channel(1).Input_Routing))
+                       Assert.Equal(pick.Item3, m.UC_Overview1.MB_Ch1_Routing.MyText)
+                   Next
                End Sub)
     End Sub
 
