@@ -40,7 +40,7 @@ Public Class UnitTests
                        m.Menu_RENBELIX_ReadSettings.PerformClick()
                        Assert.Equal("Read Settings done", m.TSS_Global_Status.Text)
                        Assert.Equal({-6.5D, 3.25D, -12D, 4.5D}, {Preset(0).Channel(2).Gain, Preset(0).Input(3).Delay.ms, Preset(0).Channel(4).Limiter.Threshold_dB, Preset(0).Input(1).CoeSet(3).Gain})
-                       Assert.Equal({True, True}, {Preset(0).Input(3).Delay.OnOff, Preset(0).Channel(4).Limiter.OnOff})
+                       Assert.Equal({True, True, True}, {Preset(0).Input(3).Delay.OnOff, Preset(0).Channel(4).Limiter.OnOff, Preset(0).Input(1).CoeSet(3).OnOff})
                    Finally
                        Unplug(u)
                    End Try
@@ -56,6 +56,8 @@ Public Class UnitTests
         Preset(0).Channel(4).Limiter.OnOff = onOff
         Preset(0).Input(1).CoeSet(3).Gain = If(onOff, 4.5D, 0D)
         Preset(0).Input(1).CoeSet(3).OnOff = onOff
+        ' A band's type goes with its on/off, as the popup sets them (an off band reads back as type 0).
+        Preset(0).Input(1).CoeSet(3).Type = If(onOff, FilterRoutines.eFilterAndEQCharacteristic.Bell, FilterRoutines.eFilterAndEQCharacteristic.eBypass)
     End Sub
 
     <Fact>
