@@ -238,7 +238,7 @@ Partial Public Class Main
 
                     If myDialog_CopyPreset.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         Dim MyPresetNrFrom As Byte = PresetNr
-                        ' The list holds a prompt at index 0, so the index is the preset number;
+                        ' Here the list index is used as the preset number without adding 1, so
                         ' index 0 fails the check below and nothing is copied.
                         Dim MyPresetNrTo As Byte = CByte(myDialog_CopyPreset.PresetNrTo.SelectedIndex)
                         Dim MyPresetNewName As String = myDialog_CopyPreset.TB_NewPresetName.Text
