@@ -372,6 +372,7 @@ Public Class MyButton
         End Get
         Set(ByVal value As String)
             L_MyText = value
+            Invalidate()
         End Set
     End Property
 

@@ -782,6 +782,8 @@ Module File
             Else
                 G_StatusText = "No Presets available"
             End If
+        Else
+            G_StatusText = "Import Single Preset cancelled"
         End If
         Return (0)
 
@@ -880,7 +882,6 @@ Module File
             G_Filename = Main.OpenFileDialog1.FileName
             Return (True)
         Else
-            G_StatusText = "Import Single Preset cancelled"
             Return (0)
         End If
 
@@ -1454,7 +1455,7 @@ Module File
             Else
                 ' Save reuses the last used location. DlgResult stays OK, so the file is written
                 ' without a dialog.
-                G_Filename = Ini_LastUsedPath & "\" & Ini_LastUsedName
+                G_Filename = Path.Combine(Ini_LastUsedPath, Ini_LastUsedName)
 
             End If
 

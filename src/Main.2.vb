@@ -286,6 +286,25 @@ Partial Public Class Main
         ToolTipMain.SetToolTip(CloseB, "Close")
     End Sub
 
+    ''' <summary>
+    ''' Attaches again what Remove_MyHandler detaches.
+    ''' </summary>
+    Private Sub Add_MyHandler()
+        AddHandler SystemEvents.SessionEnding, AddressOf Handler_SessionEnding
+        AddHandler SystemEvents.PowerModeChanged, AddressOf SystemEvents_PowerModeChanged
+        AddHandler SystemEvents.SessionSwitch, AddressOf SystemEvents_SessionSwitch
+
+        For ProjectNr = 1 To 20
+            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseUp, AddressOf Menu_Presets_MouseUp
+            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseDown, AddressOf Menu_Presets_MouseDown
+            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseUp, AddressOf Menu_RENBELIX_MouseUp
+            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseDown, AddressOf Menu_RENBELIX_MouseDown
+            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            AddHandler Me.GetItem(4)(ProjectNr + 2).Click, AddressOf Menu_FP_Click
+        Next
+    End Sub
+
     Private Sub Remove_MyHandler()
 
         RemoveHandler SystemEvents.SessionEnding, AddressOf Handler_SessionEnding
@@ -348,11 +367,17 @@ Partial Public Class Main
     ''' </summary>
     Private Sub DoClose()
         Remove_MyHandler()
+        UC_Volume1.ReleaseBargraph_Backup_F = UC_Volume1.ReleaseBargraph
         UC_Volume1.ReleaseBargraph = False
         Wait_Timer1_finished()
         If G_RemoteControlOn_F Then RemoteControlOff_and_Status()
         Me.Close()
 
+        ' Cancel at the save prompt keeps the form: the program goes on as before.
+        If Not IsDisposed Then
+            Add_MyHandler()
+            UC_Volume1.ReleaseBargraph = UC_Volume1.ReleaseBargraph_Backup_F
+        End If
     End Sub
     Private Sub CloseB_Click(sender As Object, e As EventArgs) Handles CloseB.Click
         DoClose()
@@ -454,6 +479,7 @@ Partial Public Class Main
             myDialog_Info.MyMsgBox(StatusText, MsgBoxStyle.OkOnly, HeaderText, myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12.0F, "px")
         End If
 
+        G_StatusText = StatusText
         TSS_Global_Status.Text = StatusText
     End Sub
 #End Region

@@ -265,7 +265,7 @@ Partial Public Class Main
                                             If MyPresetNrTo < 10 Then
                                                 Preset_Protected_from_RENBELIX(MyPresetNrTo) = Preset_Protected_from_RENBELIX(MyPresetNrFrom)
                                             End If
-                                            TSS_Global_Status.Text = "Copy RENBELIX Preset from " & MyPresetNrFrom & " to " & _
+                                            G_StatusText = "Copy RENBELIX Preset from " & MyPresetNrFrom & " to " & _
                                                         MyPresetNrTo & " done"
                                             G_LastPresetTo = MyPresetNrTo
                                         Else

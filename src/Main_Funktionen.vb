@@ -162,7 +162,7 @@ Module Main_Funktionen
             myDialog_StoreRenamePreset.L_Title.Text = "Export Settings"
             If myDialog_StoreRenamePreset.ShowDialog(Main) = DialogResult.OK Then
                 Preset(0).Name = myDialog_StoreRenamePreset.NewPresetName.Text
-                result = File_Save_Project(0, 1, SaveStyle.SaveAs, False)
+                result = File_Save_Project(0, 1, SaveStyle.SaveAs, True)
                 If result = DialogResult.OK Then
                     Main.TSS_PresetName.Text = "Settings: " & Preset(0).Name
                     G_StatusText = "Export Settings done"

@@ -4,8 +4,8 @@ Imports LANREVIO.MyHIDModule
 Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
-''' Jobs 10 and 12 (issues 3 and 5): the limiter and gain popups of the overview, the curves of an
-''' input EQ band and a drag of its marker on the graph.
+''' Jobs 6, 10 and 12: selecting, switching and linking in the overview, the limiter and gain
+''' popups of the overview, the curves of an input EQ band and a drag of its marker on the graph.
 ''' </summary>
 Public Class EditingTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -71,6 +71,44 @@ Public Class EditingTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Select_switch_and_link_channels_in_the_overview_then_a_change_on_A_reaches_B_and_the_unit()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim o As UC_Overview = m.UC_Overview1
+                   Dim hpf As Func(Of Integer, FilterRoutines.S_FilterSet) = Function(ch) Preset(0).Channel(ch).CoeSet(7)
+                   Dim u = PlugWithRemoteControl(m)
+                   Try
+                       UserClick(o.B_In2)
+                       Assert.Equal({CLng(eTabType.Input), 2L}, {CLng(GlobalInputOrChannel), GlobalInNr})
+                       Assert.Equal("Input 2", m.L_ChartSource.Text)
+                       UserClick(o.B_Ch1)
+                       Assert.Equal({CLng(eTabType.Channel), 1L}, {CLng(GlobalInputOrChannel), GlobalChNr})
+                       Dim before As Boolean = hpf(1).OnOff
+                       UserClick(o.CB_Ch1_HPFOnOff)
+                       Ui.Pump(200)
+                       Assert.NotEqual(before, hpf(1).OnOff)
+                       UserClick(o.CB_Ch1_HPFOnOff)
+                       Ui.Pump(200)
+                       Assert.Equal(before, hpf(1).OnOff)
+
+                       UserClick(o.B_LinkAB)
+                       Assert.True(o.B_LinkAB.Checked)
+                       UserClick(o.B_Ch1_HPF)
+                       Enter(Forms.PU_Filter_HPF.TB_Fc, "5000")
+                       Ui.Pump(300)
+                       Assert.Equal({5000D, 5000D}, {hpf(1).Fc, hpf(2).Fc})
+                       Assert.Contains("5.0 kHz", o.B_Ch2_HPF.MyText)
+                       ReadBack(m)
+                       Assert.Equal(5000D, hpf(2).Fc)
+                   Finally
+                       If o.B_LinkAB.Checked Then UserClick(o.B_LinkAB)
+                       DeviceManagement.Unplug(u)
+                       Ui.Pump(500)
+                   End Try
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' With remote control on, opens a channel A popup from the overview, moves its slider as the
     ''' user does and reads the value back from the unit.
@@ -79,30 +117,40 @@ Public Class EditingTests
                                   value As Func(Of Decimal), expected As Decimal)
         Ui.Run(Sub()
                    Dim m As Main = Ui.MainWindow()
-                   Main_Funktionen.Clear_SettingsModified_F()
-                   Dim u = DeviceManagement.Plug("4.4PRO")
+                   Dim u = PlugWithRemoteControl(m)
                    Try
-                       Dim t0 = Now
-                       Do
-                           Ui.Pump(50)
-                       Loop Until (G_MasterRENBELIX >= 0 AndAlso G_NrOfConnectedDSCs > 0) OrElse Now > t0.AddSeconds(10)
-                       UserClick(m.CB_RC_OnOff)
-                       Ui.Pump(500)
-                       Assert.True(G_RemoteControlOn_F)
                        UserClick(button(m.UC_Overview1))
                        slider().Value = position
                        Ui.Pump(300)
                        Assert.Equal(expected, value())
-                       ' Remote control off, Read settings brings back what the unit got.
-                       UserClick(m.CB_RC_OnOff)
-                       SeuerElemente.SetPresetToDefault(0)
-                       m.Menu_RENBELIX_ReadSettings.PerformClick()
+                       ReadBack(m)
                        Assert.Equal(expected, value())
                    Finally
                        DeviceManagement.Unplug(u)
                        Ui.Pump(500)
                    End Try
                End Sub)
+    End Sub
+
+    ''' <summary>Plugs a 4.4 PRO and switches remote control on, as the user does.</summary>
+    Private Function PlugWithRemoteControl(m As Main) As SimulatedUnit
+        Main_Funktionen.Clear_SettingsModified_F()
+        Dim u = DeviceManagement.Plug("4.4PRO")
+        Dim t0 = Now
+        Do
+            Ui.Pump(50)
+        Loop Until (G_MasterRENBELIX >= 0 AndAlso G_NrOfConnectedDSCs > 0) OrElse Now > t0.AddSeconds(10)
+        UserClick(m.CB_RC_OnOff)
+        Ui.Pump(500)
+        Assert.True(G_RemoteControlOn_F)
+        Return u
+    End Function
+
+    ''' <summary>Remote control off, then Read settings brings back what the unit got.</summary>
+    Private Sub ReadBack(m As Main)
+        UserClick(m.CB_RC_OnOff)
+        SeuerElemente.SetPresetToDefault(0)
+        m.Menu_RENBELIX_ReadSettings.PerformClick()
     End Sub
 
     ''' <summary>

@@ -4,9 +4,8 @@ Imports LANREVIO.Communication
 Imports LANREVIO.MyHIDModule
 
 ''' <summary>
-''' Issue 4: File > New project, File > Import preset, and a project preset's own copy and rename,
-''' through myDialog_SelectRENBELIX, myDialog_Select2Preset, myDialog_CopyPreset and
-''' myDialog_StoreRenamePreset.
+''' Jobs 2, 3, 4 and 14: Close with its save prompt, File > New project, Save, Import preset and
+''' Export settings, and a project preset's own load, copy and rename.
 ''' </summary>
 Public Class ProjectPresetTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -95,6 +94,61 @@ Public Class ProjectPresetTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Cancel_at_the_close_prompt_keeps_the_program_working_and_No_closes_it_without_saving()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   NewProject(m, 3)
+                   Dim projectFile As String = File.G_Filename
+                   Dim saved As Byte() = IO.File.ReadAllBytes(projectFile)
+                   SetPreset(m, 4, "Four", -2D)
+                   Main_Funktionen.Set_ProjectModified_F()
+                   m.UC_Volume1.ReleaseBargraph = True    ' the level meter runs
+                   Ui.Answer(Of myDialog_Info)(Sub(d) d.Cancle.PerformClick())
+                   m.Menu_File_Exit.PerformClick()
+
+                   Assert.False(m.IsDisposed)
+                   Main_Funktionen.Clear_SettingsModified_F()
+                   PresetButton(m, 4, "")
+                   Assert.Equal("Load Preset 'Four' done", m.TSS_Global_Status.Text)
+                   Assert.Equal(-2D, Preset(0).Channel(1).Gain)
+                   Assert.True(m.UC_Volume1.ReleaseBargraph)
+                   m.UC_Volume1.ReleaseBargraph = False
+
+                   Ui.Answer(Of myDialog_Info)(Sub(d) d.No.PerformClick())
+                   m.Menu_File_Exit.PerformClick()
+                   Assert.True(m.IsDisposed)
+                   Assert.Equal(saved, IO.File.ReadAllBytes(projectFile))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Export_settings_then_Save_writes_the_open_project_once_and_leaves_the_settings_file()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   NewProject(m, 3)
+                   Dim projectFile As String = File.G_Filename
+                   Ui.Answer(Of myDialog_StoreRenamePreset)(
+                       Sub(d)
+                           d.NewPresetName.Text = "Stage"
+                           d.OK.PerformClick()
+                       End Sub)
+                   AnswerFile(m.SaveFileDialog1, TempFile("settings"))
+                   m.Menu_File_ExportSettings.PerformClick()
+                   Assert.Equal("Export Settings done", m.TSS_Global_Status.Text)
+                   Dim settingsFile As String = File.G_Filename
+                   Dim exported As String = IO.File.ReadAllText(settingsFile)
+
+                   SetPreset(m, 4, "Changed", -2D)
+                   m.Menu_File_SaveProject.PerformClick()
+
+                   Assert.Equal("Save Project done", m.TSS_Global_Status.Text)
+                   Assert.Contains("Changed", IO.File.ReadAllText(projectFile))
+                   Assert.Equal(exported, IO.File.ReadAllText(settingsFile))
+                   Assert.Equal({projectFile}, File.RecentProjectsFilename.Where(Function(f) f IsNot Nothing AndAlso f.EndsWith(IO.Path.GetFileName(projectFile))))
+               End Sub)
+    End Sub
+
     ''' <summary>File > New project with the offered model at index model; returns how many were offered.</summary>
     Private Function NewProject(m As Main, model As Integer, Optional ByRef file As String = Nothing) As Integer
         Dim offered As Integer
@@ -121,13 +175,14 @@ Public Class ProjectPresetTests
 
     ''' <summary>
     ''' Releases the left button over the "copy" or "rename" button that MyRenderer draws in preset
-    ''' nr's menu item (81 and 50 pixels left of its end); MouseDown would keep the button in MB.
+    ''' nr's menu item (81 and 50 pixels left of its end), or for "" over its name, which loads it;
+    ''' MouseDown would keep the button in MB.
     ''' </summary>
     Private Sub PresetButton(m As Main, nr As Integer, button As String)
         Dim item As ToolStripItem = m.Menu_Project.DropDownItems(nr & ":Preset")
         m.Menu_Project.ShowDropDown()
         item.Select()
-        Dim x As Integer = item.Bounds.Right - If(button = "copy", 81, 50) + 8
+        Dim x As Integer = If(button = "", item.Bounds.Left + 30, item.Bounds.Right - If(button = "copy", 81, 50) + 8)
         Cursor.Position = m.Menu_Project.DropDown.PointToScreen(New Point(x, item.Bounds.Top + 5))
         m.Menu_Project.DropDown.Refresh()
         GetType(Main).GetField("MB", Priv).SetValue(m, MouseButtons.Left)

@@ -57,6 +57,7 @@ Public Class UnitServiceTests
                        AnswerInfos(texts, 2)
                        m.Menu_RENBELIX_FactoryDefault.PerformClick()
                        Assert.Equal("Factory default successfully done." & vbCrLf & "Device will be reconnected.", texts(1))
+                       Assert.Equal(texts(1), m.TSS_Global_Status.Text)
                        ' The preset names were read from the unit again.
                        Assert.Null(Global.LANREVIO.File.Preset_Names_from_RENBELIX(1))
                    Finally
