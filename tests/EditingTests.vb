@@ -4,8 +4,9 @@ Imports LANREVIO.MyHIDModule
 Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
-''' Jobs 6, 10 and 12: selecting, switching and linking in the overview, the limiter and gain
-''' popups of the overview, the curves of an input EQ band and a drag of its marker on the graph.
+''' Jobs 6, 8, 9, 10 and 12: selecting, switching and linking in the overview, the crossover,
+''' delay, limiter and gain popups of the overview, the curves of an input EQ band and a drag of its
+''' marker on the graph.
 ''' </summary>
 Public Class EditingTests
     Private Const Priv As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -106,6 +107,54 @@ Public Class EditingTests
                        DeviceManagement.Unplug(u)
                        Ui.Pump(500)
                    End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HPF_popup_sets_type_slope_and_Fc_of_channel_A_its_curve_and_the_unit()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim u = PlugWithRemoteControl(m)
+                   Try
+                       If Not Preset(0).Channel(1).CoeSet(7).OnOff Then UserClick(m.UC_Overview1.CB_Ch1_HPFOnOff)
+                       UserClick(m.UC_Overview1.B_Ch1_HPF)
+                       Dim popup As PU_Filter_HPF = Forms.PU_Filter_HPF
+                       ' One at a time, as the user does: each edit goes to the unit on its own.
+                       For Each edit As Action In {Sub() UserClick(popup.CB_LW), Sub() UserClick(popup.CB_12dB), Sub() Enter(popup.TB_Fc, "200")}
+                           edit()
+                           Ui.Pump(300)
+                       Next
+                       Dim expected = {CInt(FilterRoutines.eFilterAndEQCharacteristic.Linkwitz), 1, 200}
+                       Dim stored = Function() {CInt(Preset(0).Channel(1).CoeSet(7).Type), CInt(Preset(0).Channel(1).CoeSet(7).Slope), CInt(Preset(0).Channel(1).CoeSet(7).Fc)}
+                       Assert.Equal(expected, stored())
+                       ' A 12 dB Linkwitz high pass: -6 dB at Fc, about -24.6 dB two octaves below, flat a decade above.
+                       Dim pts = m.UC_Graph1.Chart1.Series("SingleChannel1").Points
+                       Assert.InRange(Nearest(pts, 200).YValue, -7.0, -5.0)
+                       Assert.InRange(Nearest(pts, 50).YValue, -27.0, -22.0)
+                       Assert.InRange(Nearest(pts, 2000).YValue, -0.5, 0.5)
+                       ReadBack(m)
+                       Assert.Equal(expected, stored())
+                   Finally
+                       DeviceManagement.Unplug(u)
+                       Ui.Pump(500)
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Delay_popup_converts_metres_to_ms_feet_and_samples_and_stores_the_delay()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   UserClick(m.UC_Overview1.B_In1_Delay)
+                   Dim popup As PU_Delay_In = Forms.PU_Delay_In
+                   UserClick(popup.CB_meter)
+                   Enter(popup.TB_Delay, "5")
+                   Ui.Pump(300)
+                   ' 5 m / (0.343 m/ms / 48 samples/ms) = 699.7, snapped to 700 samples: 5.002 m,
+                   ' 16.411 ft, 14.583 ms.
+                   Assert.Equal({"5.0", "5.0 Meter", "16.4 Feet", "14.6 ms", "700 S"},
+                                {popup.TB_Delay.Text, popup.CB_meter.MyText, popup.CB_feet.MyText, popup.CB_ms.MyText, popup.CB_Sample.MyText})
+                   Assert.Equal(14.583D, Math.Round(Preset(0).Input(1).Delay.ms, 3))
                End Sub)
     End Sub
 

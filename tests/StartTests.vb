@@ -1,6 +1,9 @@
 Imports System.Reflection
 Imports Microsoft.VisualBasic.ApplicationServices
 
+''' <summary>
+''' Jobs 1 and 23: the start, a second copy, and the Info menu's options in the settings file.
+''' </summary>
 Public Class StartTests
 
     <Fact>
@@ -29,6 +32,37 @@ Public Class StartTests
         Finally
             If Not first.HasExited Then first.Kill()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Expert_menu_shows_Write_settings_and_the_Info_options_survive_a_restart()
+        Ui.Run(Sub()
+                   Dim m As Main = Ui.MainWindow()
+                   Dim options = {m.Menu_Info_ExpertMenu, m.Menu_Info_RemeberSettings, m.Menu_Multiple_Input_Routing, m.Menu_Info_AutoLevels}
+                   Dim was = options.Select(Function(o) o.Checked).ToArray()
+                   Dim speed As Integer = m.Menu_Info_LevelSpeed.SelectedIndex
+                   Try
+                       ' Write settings shows exactly while the expert menu is on.
+                       For Each expert In {Not was(0), was(0)}
+                           m.Menu_Info_ExpertMenu.PerformClick()
+                           Assert.Equal({expert, expert}, {m.Menu_Info_ExpertMenu.Checked, m.Menu_RENBELIX_WriteSettings.Available})
+                       Next
+                       Dim saved = was.Select(Function(c) Not c).ToArray()
+                       For i = 0 To 3 : options(i).Checked = saved(i) : Next
+                       m.Menu_Info_LevelSpeed.SelectedIndex = 2
+                       File.SaveIni_XML()
+                       For i = 0 To 3 : options(i).Checked = Not saved(i) : Next
+                       m.Menu_Info_LevelSpeed.SelectedIndex = 1
+                       Assert.True(File.LoadIni_XML())
+                       Assert.Equal(saved, options.Select(Function(o) o.Checked).ToArray())
+                       Assert.Equal(2, m.Menu_Info_LevelSpeed.SelectedIndex)
+                   Finally
+                       For i = 1 To 3 : options(i).Checked = was(i) : Next
+                       m.Menu_Info_LevelSpeed.SelectedIndex = speed
+                       If m.Menu_Info_ExpertMenu.Checked <> was(0) Then m.Menu_Info_ExpertMenu.PerformClick()
+                       File.SaveIni_XML()
+                   End Try
+               End Sub)
     End Sub
 
     ''' <summary>The program as a process of its own.</summary>
