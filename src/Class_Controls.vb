@@ -409,6 +409,7 @@ Public Class MyButton
         End Get
         Set(ByVal value As Boolean)
             _MyEnabled = value
+            Invalidate()
         End Set
     End Property
 

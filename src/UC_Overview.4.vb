@@ -437,7 +437,7 @@ Partial Public Class UC_Overview
         ' "all" reopens both the channel and the input popups; reopening loads the newly selected
         ' channel's or input's data into a window that is already visible.
         If value.Contains("Ch") Or value.Contains("all") Then
-            If PU_Filter_HPF.Visible Then PU_Filter_HPF.Open(ArrayFilterEQ(GlobalChNr).A_FilterAndEQ(7), True)
+            If PU_Filter_HPF.Visible Then PU_Filter_HPF.Open(ArrayFilterEQ(GlobalChNr).A_FilterAndEQ(7), False)
             If PU_Filter_LPF.Visible Then PU_Filter_LPF.Open(ArrayFilterEQ(GlobalChNr).A_FilterAndEQ(6), True)
             If PU_Limiter.Visible Then PU_Limiter.Open(ArrayLimiter(GlobalChNr), B_Ch1_Limiter)
             If PU_Gain.Visible Then PU_Gain.Open(ArrayChannel(GlobalChNr))

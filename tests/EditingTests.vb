@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports LANREVIO.Filterkurven
 Imports LANREVIO.Communication
 Imports LANREVIO.MyHIDModule
 Imports System.Windows.Forms.DataVisualization.Charting
@@ -132,6 +133,9 @@ Public Class EditingTests
                        Assert.InRange(Nearest(pts, 200).YValue, -7.0, -5.0)
                        Assert.InRange(Nearest(pts, 50).YValue, -27.0, -22.0)
                        Assert.InRange(Nearest(pts, 2000).YValue, -0.5, 0.5)
+                       ' Selecting channel B with the popup open reopens it on B's high-pass band.
+                       UserClick(m.UC_Overview1.B_Ch2)
+                       Assert.Equal({"Channel B - HPF", "7"}, {popup.L_Header.Text, CStr(ChartVar.FilterNrLast)})
                        ReadBack(m)
                        Assert.Equal(expected, stored())
                    Finally
