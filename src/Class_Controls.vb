@@ -28,14 +28,18 @@ Public Class MyLabel
         Rect.Width -= 2
         Rect.Height -= 2
 
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), Rect)
+        Using BackBrush As New SolidBrush(BackColor)
+            e.Graphics.FillRectangle(BackBrush, Rect)
+        End Using
 
         RectText.X = (Width - Textsize.Width) / 2
         ' The text box is moved up 1 pixel and made 1 pixel taller than the measured text.
         RectText.Y = (Height - Textsize.Height) / 2 - 1
         RectText.Width = Textsize.Width
         RectText.Height = Textsize.Height + 1
-        e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), RectText)
+        Using TextBrush As New SolidBrush(ForeColor)
+            e.Graphics.DrawString(Text, Font, TextBrush, RectText)
+        End Using
     End Sub
 End Class
 
@@ -187,7 +191,9 @@ Public Class MyLabel2
 
         Rect = ClientRectangle
 
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), Rect)
+        Using BackBrush As New SolidBrush(BackColor)
+            e.Graphics.FillRectangle(BackBrush, Rect)
+        End Using
 
         ' The border is shown only while the mouse is inside the control.
         If MouseInForm Then
@@ -238,7 +244,9 @@ Public Class MyGroupBox
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' The base OnPaint is not called, so neither the frame nor the caption is drawn, only the
         ' background of the clipped area.
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), e.ClipRectangle)
+        Using BackBrush As New SolidBrush(BackColor)
+            e.Graphics.FillRectangle(BackBrush, e.ClipRectangle)
+        End Using
     End Sub
 End Class
 
@@ -339,6 +347,7 @@ Public Class MyButton
     Private _MySpecialBrush As Brush = Brushes.OliveDrab
     Private _MySpecialColor As Color = Color.OliveDrab
     Private _MySpecialColorEQandP As Color = Color.OliveDrab
+    Private _BrushEQandP As SolidBrush
     Private _MyCheckPW As Boolean
 
     Private NormalTextColor, SpecialTextColor As Color
@@ -457,7 +466,11 @@ Public Class MyButton
     ''' </summary>
     Private Sub Get_Special_Text_and_Rect_Colors(ByVal OnOff As Boolean)
 
-        Dim Brush_EQandP As Brush = New SolidBrush(_MySpecialColorEQandP)
+        If _BrushEQandP Is Nothing OrElse _BrushEQandP.Color <> _MySpecialColorEQandP Then
+            If _BrushEQandP IsNot Nothing Then _BrushEQandP.Dispose()
+            _BrushEQandP = New SolidBrush(_MySpecialColorEQandP)
+        End If
+        Dim Brush_EQandP As Brush = _BrushEQandP
 
         If OnOff = False Then
             If state = VisualStyles.PushButtonState.Normal Then
@@ -525,7 +538,9 @@ Public Class MyButton
         End If
 
         e.Graphics.Clear(c)
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Me.FlatAppearance.BorderColor, BorderWidth), Rect)
+        Using BorderPen As New System.Drawing.Pen(Me.FlatAppearance.BorderColor, BorderWidth)
+            e.Graphics.DrawRectangle(BorderPen, Rect)
+        End Using
 
     End Sub
 
