@@ -304,7 +304,7 @@ Public Class Class_Delay
                 If Distance_ms > MaxMS Then Distance_ms = MaxMS : NUD_Distance_Value = Distance_ms
             Case eUnit.Samples
                 NUD_Distance_Maximum = MaxSample
-                If Distance_Samples > MaxSample Then Distance_Samples = MaxSample : NUD_Distance_Value = Distance_Samples
+                If Distance_Samples > MaxSample Then NUD_Distance_Value = MaxSample
         End Select
     End Sub
 
