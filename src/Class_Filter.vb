@@ -351,12 +351,16 @@ Public Class Class_Filter
                 Select Case SlopeBW_SelectedItem
                     Case "6dB", "12dB"
                         SlopeLW_SelectedItem = "12dB"
+                        SlopeLW_SelectedIndex = 0
                     Case "18dB", "24dB"
                         SlopeLW_SelectedItem = "24dB"
+                        SlopeLW_SelectedIndex = 1
                     Case "30dB", "36dB"
                         SlopeLW_SelectedItem = "36dB"
+                        SlopeLW_SelectedIndex = 2
                     Case "42dB", "48dB"
                         SlopeLW_SelectedItem = "48dB"
+                        SlopeLW_SelectedIndex = 3
                 End Select
                 SetPoperty_DoNotRaiseEvent = PropertyExit 'Den alten Wert wieder herstellen
             End If
@@ -376,8 +380,9 @@ Public Class Class_Filter
             If SlopeBW_SelectedItem <> SlopeLW_SelectedItem Then
                 Dim PropertyExit = SetPoperty_DoNotRaiseEvent 'Setzen aber nicht lesen
                 SetPoperty_DoNotRaiseEvent = True
-                ' Only the item text is copied. SlopeBW_SelectedIndex stays as it was.
+                ' The item text is copied and SlopeBW_SelectedIndex is set to the matching slope index.
                 SlopeBW_SelectedItem = SlopeLW_SelectedItem
+                SlopeBW_SelectedIndex = 2 * SlopeLW_SelectedIndex + 1
                 SetPoperty_DoNotRaiseEvent = PropertyExit 'Den alten Wert wieder herstellen
             End If
         End If
