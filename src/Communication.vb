@@ -617,6 +617,8 @@ Partial Module Communication
                'if filter Fc A-C or b-D, but routing is different, do not link.
                G_FxLink = FxLink_te.eABCDnothing
             End If
+         Else
+            G_FxLink = FxLink_te.eABCDnothing
          End If
       Else
          G_FxLink = FxLink_te.eABCDnothing
@@ -1352,6 +1354,7 @@ Partial Module Communication
          End If
          G_SendRequest_ongoing_F = False
       Catch ex As Exception
+         G_SendRequest_ongoing_F = False
       End Try
 
       Return ReturnValue
@@ -1782,7 +1785,7 @@ Partial Module Communication
    Private Function WriteAll_Channels(ByVal PresetNr As Long, ByVal Adder As Long, ByVal USBNr As Byte) As Boolean
       Dim ChNr As Integer
 
-      Send_PresetName_to_DC_Shadow(CByte(PresetNr), Preset(PresetNr).Name, Preset(PresetNr).PresetProtected, Adder, USBNr)
+      If Send_PresetName_to_DC_Shadow(CByte(PresetNr), Preset(PresetNr).Name, Preset(PresetNr).PresetProtected, Adder, USBNr) = False Then Return False
 
       'Successiv Write Channels to screen
       For ChNr = 1 To NrOfAvailableChannels
@@ -1880,6 +1883,8 @@ Partial Module Communication
             Application.DoEvents()
 
             If G_MasterRENBELIX = -1 Then
+               Main.T_Timer1_Send.Start()
+               ReadOrWriteAllInputsAndChannels_F = False
                Return False
             End If
 
@@ -1938,6 +1943,8 @@ Partial Module Communication
          Return RxErr
 
       Catch ex As Exception
+         Main.T_Timer1_Send.Start()
+         ReadOrWriteAllInputsAndChannels_F = False
          Return False
       End Try
 
@@ -2151,6 +2158,7 @@ Partial Module Communication
       ' ********** Load Preset and Set Startup Preset in RENBELIX ******************************
       'Read Preset Flashnr x to Reg Flashnr y if No Error
       If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCPreset, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then
+         Main.T_Timer1_Send.Start()
          Return False
       ElseIf MyInputReportBuffer(1) = 0 Then
          G_PresetNr_LastUsed_Preset = PresetNrFrom
@@ -2165,9 +2173,9 @@ Partial Module Communication
 
          ' ********** Read Preset   *******************************************************
          ' ********************************************************************************
-         If ReadAll_Mono(PresetNrTo, &H80, USBNr) = False Then Return False
-         If ReadAll_Inputs(PresetNrTo, &H80, USBNr) = False Then Return False
-         If ReadAll_Channels(PresetNrTo, &H80, USBNr, UPorFP) = False Then Return False
+         If ReadAll_Mono(PresetNrTo, &H80, USBNr) = False Then Main.T_Timer1_Send.Start() : Return False
+         If ReadAll_Inputs(PresetNrTo, &H80, USBNr) = False Then Main.T_Timer1_Send.Start() : Return False
+         If ReadAll_Channels(PresetNrTo, &H80, USBNr, UPorFP) = False Then Main.T_Timer1_Send.Start() : Return False
          If Style = True Then
             Main.MenuItem_Project_Set_Name(PresetNrTo, CStr(PresetNrTo) & ": " & Preset(PresetNrTo).Name, Preset(PresetNrTo).Description)
          End If
@@ -2224,15 +2232,17 @@ Partial Module Communication
       Main.Wait_Timer1_finished_and_Stop()
 
       ' ********** Update RENBELIX_Buf_1..20  Preset
-      If WriteAll_Mono(PresetNrFrom, &H80, USBNr) = False Then Return False
-      If WriteAll_Inputs(PresetNrFrom, &H80, USBNr) = False Then Return False
-      If WriteAll_Channels(PresetNrFrom, &H80, USBNr) = False Then Return False
+      If WriteAll_Mono(PresetNrFrom, &H80, USBNr) = False Then Main.T_Timer1_Send.Start() : Return False
+      If WriteAll_Inputs(PresetNrFrom, &H80, USBNr) = False Then Main.T_Timer1_Send.Start() : Return False
+      If WriteAll_Channels(PresetNrFrom, &H80, USBNr) = False Then Main.T_Timer1_Send.Start() : Return False
 
       MyOutputReportBuffer(5) = CByte(PresetNrTo + 128)  'Prä = 128, Aut = 128
       'Copy DCPreset x Buffer as new presetnr 21(Aut), 78 (Prä)
-      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_SetDCPreset, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.CheckPW) = False Then Return False
+      If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_SetDCPreset, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.CheckPW) = False Then Main.T_Timer1_Send.Start() : Return False
       If MyInputReportBuffer(1) <> 0 Then
          ShowErrorEE()
+         Main.T_Timer1_Send.Start()
+         Return False
       End If
 
       Main.T_Timer1_Send.Start()
