@@ -104,9 +104,10 @@ Public Class EVAL_WIINDOW
             Exit Sub
         End If
         If sender Is B_Reset_Amp Then
-            ' Setting Value in code does not raise Scroll, so the reset only moves the bar and
-            ' sends no report.
+            ' Setting Value in code does not raise Scroll, so the handler is called directly to
+            ' send the report and update the text box.
             SB_Amplitude.Value = 0
+            VScrollBar1_Scroll(SB_Amplitude, New ScrollEventArgs(ScrollEventType.EndScroll, 0))
         End If
 
     End Sub
