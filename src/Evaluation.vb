@@ -55,11 +55,11 @@ Module Evaluation
             ' Any ratio error of 1 or more in size is left out, such as a sign flip or a PC
             ' coefficient of zero.
             If Math.Abs(Err(Idx)) < 1 Then
-                ' The signed value is compared, so only positive errors (device value smaller than
-                ' PC) can raise the maximum. For example, PC a0 = 2.0 and device 1.98 give 0.01,
+                ' The size of the error is compared, so errors of either sign can raise the
+                ' maximum. For example, PC a0 = 2.0 and device 1.98 give 0.01,
                 ' shown as 1%.
-                If EVAL_MaxError < Err(Idx) Then
-                    EVAL_MaxError = Err(Idx)
+                If EVAL_MaxError < Math.Abs(Err(Idx)) Then
+                    EVAL_MaxError = Math.Abs(Err(Idx))
                 End If
             End If
         Next Idx
