@@ -523,7 +523,7 @@ Public Module FilterRoutines
                     'g=(0.5-Alpha)/2
                     'B=-(0.5+Alpha)*COS(omega0)
 
-                    ZB = 0.5 * (1 - System.Math.Atan((WcNorm / 2) / Q)) / (1 + System.Math.Atan((WcNorm / 2) / Q))
+                    ZB = 0.5 * (1 - System.Math.Tan((WcNorm / 2) / Q)) / (1 + System.Math.Tan((WcNorm / 2) / Q))
                     g = (0.5 - ZB) / 2
                     NB = -(0.5 + ZB) * System.Math.Cos(WcNorm)
 
