@@ -361,7 +361,7 @@ Module Filterkurven
                     End Select
                 End If
             Next I
-            Main.UC_Graph1.Change_Y2_Scaling(CDbl(Preset(0).Channel(GlobalChNr).Gain) + 20 * Math.Log10(QuadSum))
+            Main.UC_Graph1.Change_Y2_Scaling(CDbl(Preset(0).Channel(GlobalChNr).Gain) + If(QuadSum > 0, 20 * Math.Log10(QuadSum), 0))
         ElseIf GlobalInputOrChannel = eTabType.Input Then
             Select Case GlobalInNr
                 Case 1, 2
@@ -425,8 +425,8 @@ Module Filterkurven
             ' floor instead of Log10(0).
             InSumA.Data(I) = CSng(Math.Sqrt(Math.Pow(re, 2) + Math.Pow(im, 2)))
             If InSumA.Data(I) > 0 Then InSumA.Data(I) = CSng(20 * Math.Log10(Math.Sqrt(Math.Pow(re, 2) + Math.Pow(im, 2)))) Else InSumA.Data(I) = -100
-            ' Atan of im/re only returns angles between -90 and +90 degrees.
-            InSumP.Data(I) = CSng(Math.Atan(im / re) * 180 / Math.PI)
+            ' Atan2 of im and re returns angles between -180 and +180 degrees.
+            InSumP.Data(I) = CSng(Math.Atan2(im, re) * 180 / Math.PI)
         Next
     End Sub
 
@@ -466,7 +466,7 @@ Module Filterkurven
             Next ChNr
             ChSumA.Data(I) = CSng(Math.Sqrt(Math.Pow(re, 2) + Math.Pow(im, 2)))
             If ChSumA.Data(I) > 0 Then ChSumA.Data(I) = CSng(20 * Math.Log10(Math.Sqrt(Math.Pow(re, 2) + Math.Pow(im, 2)))) Else ChSumA.Data(I) = -100
-            ChSumP.Data(I) = CSng(Math.Atan(im / re) * 180 / Math.PI)
+            ChSumP.Data(I) = CSng(Math.Atan2(im, re) * 180 / Math.PI)
         Next I
         ' Index picks the series: 1 is "All_Channels1" (same input) and 2 is "All_Channels2" (all
         ' channels).
@@ -560,8 +560,10 @@ Module Filterkurven
         If File.Ini_Label_Name Then LableValue += LableName
         Select Case InputOrChannel
             Case eTabType.Input  'input screen
-                Preset(0).Input(InOrChNr).CoeSet(CoeSetNr).Lable = LableValue
-                Preset(0).Input(InOrChNr).CoeSet(CoeSetNr).PointFc = CUInt(PointFc)
+                If PointFc >= 0 Then
+                    Preset(0).Input(InOrChNr).CoeSet(CoeSetNr).Lable = LableValue
+                    Preset(0).Input(InOrChNr).CoeSet(CoeSetNr).PointFc = CUInt(PointFc)
+                End If
             Case eTabType.Channel
                 ' A negative point (Fc below the chart start, or the notch shift) leaves the
                 ' previous label and point of that channel filter unchanged.
