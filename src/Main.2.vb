@@ -15,9 +15,12 @@ Partial Public Class Main
 
         key = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
         subkey = key.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
+        Dim NetRelease As Integer = CInt(subkey.GetValue("Release"))
+        subkey.Close()
+        key.Close()
         ' A Release value below 378389 means older than .NET 4.5. The rest of the setup is then
         ' skipped.
-        If CInt(subkey.GetValue("Release")) < 378389 Then 'for .net 4.5
+        If NetRelease < 378389 Then 'for .net 4.5
             MsgBox("This Software requires Microsoft .Net Framework to 4.5 or higher!")
             Exit Sub
         End If
@@ -425,6 +428,7 @@ Partial Public Class Main
         Dim pen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(100, 60, 20))
 
         e.Graphics.DrawRectangle(pen, MeRect)
+        pen.Dispose()
     End Sub
 
     ''' <summary>
