@@ -32,6 +32,9 @@ Partial Public Class Main
         ' Default model number used when no master RENBELIX is connected.
         Dim RENBELIX As Integer = 4
         Dim Temp_MasterRENBELIX As Integer = MyHIDModule.G_MasterRENBELIX
+        Dim Temp_Project_loaded_F As Boolean = Project_loaded_F
+        Dim Temp_Project_RENBELIX_Model As RENBELIX_Model_e = Project_RENBELIX_Model
+        Dim Temp_Ini_LastUsedName As String = Ini_LastUsedName
 
         G_StatusText = ""
         Protocol = ProjectModified_then_SaveProject()
@@ -75,6 +78,7 @@ Partial Public Class Main
                     ' leaves the current presets untouched.
                     Delete_All_Presets()
                     SetRENBELIXModelAfterNewOrOpenProject(Temp_MasterRENBELIX)
+                    File_Save_Project(1, 20, SaveStyle.Save, False)
                     L_ProjectName.Text = "Project: " & File.Ini_LastUsedName
 
                     UC_Overview1.My_Refresh_Overview(True)
@@ -95,10 +99,12 @@ Partial Public Class Main
             G_StatusText = "New Project cancelled"
         End If
 
-        ' Every path except a successful save clears Project_loaded_F, including a cancel at the
-        ' first prompt.
+        ' Every path except a successful save restores the previous Project_loaded_F, model and
+        ' file name, including a cancel at the first prompt.
         If Not OkF Then
-            Project_loaded_F = False
+            Project_loaded_F = Temp_Project_loaded_F
+            Project_RENBELIX_Model = Temp_Project_RENBELIX_Model
+            Ini_LastUsedName = Temp_Ini_LastUsedName
         End If
         TSS_Global_Status.Text = File.G_StatusText
     End Sub
@@ -171,15 +177,16 @@ Partial Public Class Main
             L_Header.Text = Header_Text
             L_ProjectName.Text = "no project open"
 
+            ' The overview, link and undo resets run only when the project was closed.
+            UC_Overview1.My_Refresh_Overview(True)
+            UC_Overview1.Link_Reset_All()
+            Reset_Undo()
+
             G_StatusText = "Close Project done"
         Else    'Procteol = Cancel
             G_StatusText = "Close Project cancelled"
         End If
 
-        ' The overview, link and undo resets run even when closing was cancelled.
-        UC_Overview1.My_Refresh_Overview(True)
-        UC_Overview1.Link_Reset_All()
-        Reset_Undo()
         TSS_Global_Status.Text = G_StatusText
     End Sub
 
@@ -289,7 +296,7 @@ Partial Public Class Main
             G_Make_Undo = Undo.eUndoPosition.eNext
 
         Else
-            CB_MasterMute.Checked = False
+            CB_MasterMute.Checked = Not Temp
             Set_MuteButton_Font_and_Color()
         End If
     End Sub
@@ -603,8 +610,8 @@ Partial Public Class Main
                             ShowMsgBoxAndStatus("No FactoryPresets on RENBELIX!         ", MsgBox_e.Show, "Load All Factory Presets from RENBELIX")
                         End If
                     End If
-                    ' The project is flagged unmodified after presets were read from the RENBELIX.
-                    Clear_ProjectModified_F()
+                    ' The project is flagged modified after presets were read from the RENBELIX.
+                    Set_ProjectModified_F()
                 End If
             End If
 
