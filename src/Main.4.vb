@@ -251,7 +251,9 @@ Partial Public Class Main
                             If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCPreset, MasterRENBELIX, ChkInOrCh.CheckInOrCh, ePWCheck.CheckPW) Then
                                 ' The target receives the new name together with the source
                                 ' preset's protection flag.
-                                If Send_PresetName_to_DC_Shadow(MyPresetNrTo, MyPresetNewName, Preset_Protected_from_RENBELIX(MyPresetNrFrom), 128, MasterRENBELIX) Then
+                                If MyInputReportBuffer(1) <> 0 Then
+                                    ShowErrorEE()
+                                ElseIf Send_PresetName_to_DC_Shadow(MyPresetNrTo, MyPresetNewName, Preset_Protected_from_RENBELIX(MyPresetNrFrom), 128, MasterRENBELIX) Then
 
                                     ' set DC Preset Info form MyPresetNrTo
                                     MyOutputReportBuffer(5) = CByte(MyPresetNrTo + 128)
@@ -260,11 +262,9 @@ Partial Public Class Main
 
                                             MenuItem_RENBELIX_Set_Name_and_Enable(MyPresetNrTo, MyPresetNewName)
                                             Preset_Names_from_RENBELIX(MyPresetNrTo) = MyPresetNewName
-                                            ' The cached protection flag is copied only for target
-                                            ' presets below 10.
-                                            If MyPresetNrTo < 10 Then
-                                                Preset_Protected_from_RENBELIX(MyPresetNrTo) = Preset_Protected_from_RENBELIX(MyPresetNrFrom)
-                                            End If
+                                            ' The cached protection flag of the target follows the
+                                            ' source preset.
+                                            Preset_Protected_from_RENBELIX(MyPresetNrTo) = Preset_Protected_from_RENBELIX(MyPresetNrFrom)
                                             G_StatusText = "Copy RENBELIX Preset from " & MyPresetNrFrom & " to " & _
                                                         MyPresetNrTo & " done"
                                             G_LastPresetTo = MyPresetNrTo
