@@ -58,8 +58,6 @@ Partial Public Class Main
                     PresetNr = myDialog_Select1Preset.PresetNr.SelectedIndex + 1
                     Preset(0).Name = myDialog_Select1Preset.NewPresetName.Text
 
-                    Preset_Names_from_RENBELIX(PresetNr) = Preset(0).Name
-
                     TSS_PresetName.Text = "RENBELIX Preset " & PresetNr & ": " & myDialog_Select1Preset.NewPresetName.Text
 
                     B_Success = True
@@ -82,9 +80,9 @@ Partial Public Class Main
 
                         G_StatusText = "Store Settings to RENBELIX Preset List done"
 
-                    End If
+                        Clear_SettingsModified_F()
 
-                    Clear_SettingsModified_F()
+                    End If
 
                     ' Preselects this preset the next time the dialog opens. Preset numbers run 1
                     ' to 20, so they fit in a Byte.
@@ -323,7 +321,7 @@ Partial Public Class Main
 
         USBNr = CByte(G_MasterRENBELIX)
 
-        sRENBELIX_Or_SM = IIf(DSCname.Contains(DSCname), "RENBELIX Model:", "SM Model: ")
+        sRENBELIX_Or_SM = IIf(DSCname.Contains("RENBELIX"), "RENBELIX Model:", "SM Model: ")
 
         '2 Leerschläge, damit es neben Info richtig dasteht Nov2013
         info = info & sRENBELIX_Or_SM & "        " & vbTab & HID_Get_RENBELIX_Model_String(USBNr, False) & vbCrLf & vbCrLf
