@@ -146,7 +146,7 @@ Partial Public Class Main
             L_Filter_Values_B4.Visible = False
             L_Filter_Values_A4.BringToFront()
             L_Filter_Values_B4.BringToFront()
-            TB_Filter_Values_Frame.Size = New Size(131, 56)
+            TB_Filter_Values_Frame.Size = New Size(131, 43)
 
         ElseIf DoVisible And (Type = eFilterAndEQCharacteristic.VariQ_Lo Or Type = eFilterAndEQCharacteristic.VariQ_Hi) Then
             L_Filter_Values_A3.Visible = False
