@@ -18,7 +18,9 @@ Public Class MyDialog
         Dim MyRect As Rectangle
         ' The 30-pixel title strip uses the same colour as the L_Title background.
         MyRect = New Rectangle(0, 0, Me.ClientSize.Width - 1, 30)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(100, 60, 20)), MyRect)
+        Using TitleBrush As New SolidBrush(Color.FromArgb(100, 60, 20))
+            e.Graphics.FillRectangle(TitleBrush, MyRect)
+        End Using
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
@@ -28,7 +30,9 @@ Public Class MyDialog
         ' DrawRectangle covers the right and bottom edges, so the size is reduced by 1. For a
         ' 261x160 client area, the border ends on pixels 260 and 159.
         MyRect = New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(100, 60, 20)), MyRect)
+        Using BorderPen As New Pen(Color.FromArgb(100, 60, 20))
+            e.Graphics.DrawRectangle(BorderPen, MyRect)
+        End Using
 
     End Sub
 
