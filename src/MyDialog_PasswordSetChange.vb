@@ -129,6 +129,7 @@ Public Class MyDialog_PasswordSetChange          ' fürs Passwort erstellen
 
     End Sub
     Protected Overrides Sub OnShown(ByVal e As System.EventArgs)
+        MyBase.OnShown(e)
 
         Password1.SelectAll()
         Password1.Focus()
@@ -218,6 +219,9 @@ Public Class MyDialog_PasswordSetChange          ' fürs Passwort erstellen
 
         AddHandler MyHIDModule.MasterLost, AddressOf MyMasterLost
 
+    End Sub
+    Private Sub MyDialog_PasswordSetChange_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        RemoveHandler MyHIDModule.MasterLost, AddressOf MyMasterLost
     End Sub
     Public Sub New()
 
