@@ -9,6 +9,7 @@ Partial Public Class MyForm
     Private aeroEnabled As Boolean
     Private TimerTickCounter As Integer
     Private WaitEnterForm As Boolean
+    Private ShowMiddle As Boolean
 
     Private Declare Function GetActiveWindow Lib "user32.dll" () As Long
     Private Declare Function GetFocus Lib "user32.dll" () As Long
@@ -58,6 +59,7 @@ Partial Public Class MyForm
 
             If B_Pin_state = False Then
                 PositionWindow(Middle)
+                ShowMiddle = Middle
             Else
             End If
 
@@ -71,7 +73,7 @@ Partial Public Class MyForm
     End Sub
 
     Private Sub MyForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        PositionWindow()
+        PositionWindow(ShowMiddle)
 
     End Sub
 
