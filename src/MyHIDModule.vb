@@ -529,6 +529,10 @@ Module MyHIDModule
 
         HID_Send_Command_and_Receive_with_Timeout_ASYNC(command, USBNr, CheckInOrCh, SkipPWCheck)
 
+        Do While A_SendCommandAndReceiveWithTimeout_ongoing_F
+            Application.DoEvents()
+        Loop
+
         If Not TransmitSuccess Then
             TransmitSuccess = False
         End If
@@ -656,6 +660,7 @@ Module MyHIDModule
 
     Public Sub HID_Change_RENBELIX_Name(USBNr As Integer, NewName As String)
         Dim RemoteControlOn_F As Boolean
+        Dim OldName As String = RENBELIX_Status(USBNr).RENBELIX_Name
 
         RemoteControlOn_F = RENBELIX_Status(USBNr).RemoteControlOn
 
@@ -670,6 +675,7 @@ Module MyHIDModule
         Write_RENBELIX_Name_To_OutBuf(NewName)
 
         If Not HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetSetName, CByte(USBNr), ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW) Then
+            RENBELIX_Status(USBNr).RENBELIX_Name = OldName
             Exit Sub
         End If
 
@@ -1615,7 +1621,9 @@ Module MyHIDModule
         Dim Dummy As Boolean
 
 
-        HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_ReadJumper, CByte(USBNr), ChkInOrCh.DoNotCheckInOrCh, ePWCheck.SkipPWCheck)
+        If Not HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_ReadJumper, CByte(USBNr), ChkInOrCh.DoNotCheckInOrCh, ePWCheck.SkipPWCheck) Then
+            Return False
+        End If
 
         ' Each port is a little-endian pair starting at byte 1. Example: bytes 1 and 2 holding
         ' 0x34 and 0x12 give 0x1234. Jumpers sit on the even bytes 18-24.
@@ -1629,6 +1637,8 @@ Module MyHIDModule
         RENBELIX_Status(USBNr).JP_2 = MyInputReportBuffer(20)
         RENBELIX_Status(USBNr).JP_3 = MyInputReportBuffer(22)
         RENBELIX_Status(USBNr).JP_4 = MyInputReportBuffer(24)
+
+        Return True
 
     End Function
 
