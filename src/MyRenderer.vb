@@ -222,7 +222,9 @@ Public Class MyRenderer
         If e.Item.Selected And e.Item.Enabled Then
             bounds1.Width -= 3
             bounds1.X += 2
-            e.Graphics.FillRectangle(New SolidBrush(MyBack), bounds1)
+            Using MyBrush As New SolidBrush(MyBack)
+                e.Graphics.FillRectangle(MyBrush, bounds1)
+            End Using
         End If
 
         If e.Item.Name.Contains(":Preset") Or e.Item.Name.Contains(":RENBELIX") Then
@@ -249,6 +251,7 @@ Public Class MyRenderer
         Dim MyPen As New Pen(Color.Gainsboro)
         MyPen.Width = 2
         e.Graphics.DrawLine(MyPen, 0, 3, e.Item.Size.Width, 3)
+        MyPen.Dispose()
         bounds.Width = 25
 
         e.Graphics.FillRectangle(Brushes.Gainsboro, bounds)
