@@ -27,12 +27,16 @@ Public Class PU_Delay_In
         Select Case L_Delay.UnitValue
             Case Class_Delay.eUnit.Meter
                 CB_meter.Checked = True
+                L_DelayValue.Text = "Delay [m]"
             Case Class_Delay.eUnit.Feet
                 CB_feet.Checked = True
+                L_DelayValue.Text = "Delay [ft]"
             Case Class_Delay.eUnit.ms
                 CB_ms.Checked = True
+                L_DelayValue.Text = "Delay [ms]"
             Case Class_Delay.eUnit.Samples
                 CB_Sample.Checked = True
+                L_DelayValue.Text = "Delay [S]"
 
         End Select
 
