@@ -19,9 +19,9 @@ Public Class PU_Gain
         ' beim Runterdrehen mit diesem Wert begonnen und entsprechend auf den nächst kleineren bzw. größeren 0,2dB-Wert gesetzt
         If Math.Abs(LL_Channel.GainValue - Math.Round(LL_Channel.GainValue, 0)) > 0.001 Then
             If sign > 0 Then
-                X = Math.Truncate(LL_Channel.GainValue) + 1
+                X = Math.Ceiling(LL_Channel.GainValue)
             Else
-                X = Math.Truncate(LL_Channel.GainValue)
+                X = Math.Floor(LL_Channel.GainValue)
             End If
         Else
             X += (sign * 5)
