@@ -413,7 +413,7 @@ Partial Module SeuerElemente
     ''' CoeSet(7) holds the high pass. Within the available channels, the corner comes from the Hi
     ''' table for that channel count. With 2 channels, channel 1 gets 800 and channel 2 gets 20.
     ''' With 4 channels, the corners are 3000, 800, 100 and 20. Channels above the available count
-    ''' take their corner from Fc4ChLo. With 2 or 4 channels available, ChNr - 1 stays inside the
+    ''' take their corner from Fc4ChHi. With 2 or 4 channels available, ChNr - 1 stays inside the
     ''' tables.
     ''' </summary>
     Public Sub SetChannelHPFToDefault(ByVal PresetNr As Long, ByVal ChNr As Byte)
@@ -429,7 +429,7 @@ Partial Module SeuerElemente
 
         Else
 
-            Preset(PresetNr).Channel(ChNr).CoeSet(7).Fc = Fc4ChLo(ChNr - 1)
+            Preset(PresetNr).Channel(ChNr).CoeSet(7).Fc = Fc4ChHi(ChNr - 1)
 
         End If
 
@@ -584,12 +584,12 @@ Partial Module SeuerElemente
 
     Public Sub Send_InputEQToSteuerlemente(ByVal PresetNr As Long, ByVal InNr As Long)
 
-        ArrayInputEQ(InNr).EQOnOffChecked = Preset(0).Input(InNr).AllEQOnOff
+        ArrayInputEQ(InNr).EQOnOffChecked = Preset(PresetNr).Input(InNr).AllEQOnOff
 
         For J As Integer = 1 To 7
 
-            ArrayInputEQ(InNr).A_InputEQ(J).EQOnOffChecked = Preset(0).Input(InNr).CoeSet(J).OnOff
-            ArrayInputEQ(InNr).A_InputEQ(J).FilterTypeIndex = Preset(0).Input(InNr).CoeSet(J).FilterTypeIndex
+            ArrayInputEQ(InNr).A_InputEQ(J).EQOnOffChecked = Preset(PresetNr).Input(InNr).CoeSet(J).OnOff
+            ArrayInputEQ(InNr).A_InputEQ(J).FilterTypeIndex = Preset(PresetNr).Input(InNr).CoeSet(J).FilterTypeIndex
             ArrayInputEQ(InNr).A_InputEQ(J).FcValue = Preset(PresetNr).Input(InNr).CoeSet(J).Fc
             ArrayInputEQ(InNr).A_InputEQ(J).QValue = Preset(PresetNr).Input(InNr).CoeSet(J).Q
             ArrayInputEQ(InNr).A_InputEQ(J).GainValue = Preset(PresetNr).Input(InNr).CoeSet(J).Gain
