@@ -120,7 +120,11 @@ Public Class UC_Delay
         End Get
 
         Set(ByVal value As Decimal)
+            If value < NUD_Distance.Minimum Then value = NUD_Distance.Minimum
+            If value > NUD_Distance.Maximum Then value = NUD_Distance.Maximum
+            NUD_Distance.Value = value
             ConvertDistances(value)
+            Handle_CB_Text(eCB_Text_Style.elong)
 
         End Set
     End Property
@@ -191,17 +195,17 @@ Public Class UC_Delay
 
             ' Channel labels are always in cm, or in mm below 0.01 m.
             Case eInputOrChannel.eChannel
+                Dim str As String = IIf(style = eCB_Text_Style.eOhneUnit, "", IIf(style = eCB_Text_Style.elong, " cm", " cm"))
                 Select Case Distance_Meter
                     Case Is >= 1
-                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 0)) & " cm"
+                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 0)) & str
                     Case Is >= 0.1D
-                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 1)) & " cm"
+                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 1)) & str
                     Case Is >= 0.01D
-                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 1)) & " cm"
+                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 100, 1)) & str
                     Case Else
-                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 1000, 0)) & " mm"
+                        Get_CB_Meter_Text = CStr(Math.Round(Distance_Meter * 1000, 0)) & IIf(style = eCB_Text_Style.eOhneUnit, "", " mm")
                 End Select
-                Dim str As String = IIf(style = eCB_Text_Style.eOhneUnit, "", IIf(style = eCB_Text_Style.elong, " cm", " cm"))
         End Select
 
     End Function
@@ -366,19 +370,21 @@ Public Class UC_Delay
         End If
         If Feet.Checked Then
             Unit = eUnit.Feet
-            ' Maximum is set before Value here, so the clamped value is always inside the range.
-            NUD_Distance.Maximum = MaxFeet
+            ' Maximum is only lowered after Value is set, so the clamped value is always inside the range.
+            If MaxFeet > NUD_Distance.Maximum Then NUD_Distance.Maximum = MaxFeet
 
             If Distance_Feet > MaxFeet Then Distance_Feet = MaxFeet
             NUD_Distance.Value = Distance_Feet
+            NUD_Distance.Maximum = MaxFeet
 
         End If
         If ms.Checked Then
             Unit = eUnit.ms
-            NUD_Distance.Maximum = MaxMS
+            If MaxMS > NUD_Distance.Maximum Then NUD_Distance.Maximum = MaxMS
 
             If Distance_ms > MaxMS Then Distance_ms = MaxMS
             NUD_Distance.Value = Distance_ms
+            NUD_Distance.Maximum = MaxMS
         End If
         If Sample.Checked Then
             Unit = eUnit.Samples
