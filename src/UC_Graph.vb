@@ -584,7 +584,7 @@ Public Class UC_Graph
 
         End If
 
-        If (Control.MouseButtons = Windows.Forms.MouseButtons.Right) And ChartVar.FilterNrLast > 0 Then
+        If (Control.MouseButtons = Windows.Forms.MouseButtons.Right) And (ChartVar.FilterNrLast > 0 Or GlobalInputOrChannel = eTabType.Channel) Then
             If GlobalInputOrChannel = eTabType.Input Then
                 With ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast)
 
@@ -906,6 +906,7 @@ Public Class UC_Graph
                                     dummyValue = ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast).GainValue + (1 * DriveDirection)
 
                                 Case "Allpass 180", "Allpass 360", "VariQ Lo", "VariQ Hi"
+                                    dummyValue = .GainValue
 
                                 Case Else
                                     dummyValue = ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast).GainValue() _
@@ -921,9 +922,14 @@ Public Class UC_Graph
                 Else
 
                     With ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast)
-                        ' Each wheel step scales Fc by 1.5%. Example: 1000 Hz becomes 1015 Hz.
-                        dummyFc = ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast).FcValue() _
-                            * (1 + (DriveDirection * 0.015))
+                        ' Each wheel step scales Fc by 1.5%, or moves it 1 Hz below 34 Hz. Example:
+                        ' 1000 Hz becomes 1015 Hz.
+                        dummyFc = ArrayInputEQ(GlobalInNr).A_InputEQ(ChartVar.FilterNrLast).FcValue()
+                        If dummyFc < 34 Then
+                            dummyFc += DriveDirection
+                        Else
+                            dummyFc *= (1 + (DriveDirection * 0.015))
+                        End If
                         Graph_Change_Value(.FcValue, Math.Round(dummyFc))
                     End With
 
@@ -941,6 +947,7 @@ Public Class UC_Graph
                                     dummyValue = ArrayFilterEQ(GlobalChNr).A_FilterAndEQ(ChartVar.FilterNrLast).GainValue + (1 * DriveDirection)
 
                                 Case "Allpass 180", "Allpass 360", "VariQ Lo", "VariQ Hi"
+                                    dummyValue = .GainValue
 
                                 Case Else
                                     dummyValue = ArrayFilterEQ(GlobalChNr).A_FilterAndEQ(ChartVar.FilterNrLast).GainValue() _
