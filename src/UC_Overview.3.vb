@@ -115,13 +115,13 @@ Partial Public Class UC_Overview
                     MyNewRT.Y = MyNewRT.Y + 1
                     MyNewRT.Width = MyNewRT.Width - 2
                     MyNewRT.Height = MyNewRT.Height - 2
-                    e.FillRectangle(New SolidBrush(Color.WhiteSmoke), MyNewRT)
+                    e.FillRectangle(Brushes.WhiteSmoke, MyNewRT)
                     MyNewRT = LinkWindowRT2
                     MyNewRT.X = MyNewRT.X + 1
                     MyNewRT.Y = MyNewRT.Y + 1
                     MyNewRT.Width = MyNewRT.Width - 2
                     MyNewRT.Height = MyNewRT.Height - 2
-                    e.FillRectangle(New SolidBrush(Color.WhiteSmoke), MyNewRT)
+                    e.FillRectangle(Brushes.WhiteSmoke, MyNewRT)
                 End If
             Else
                 MyNewRT = LinkWindowRT1
@@ -129,7 +129,7 @@ Partial Public Class UC_Overview
                 MyNewRT.Y = MyNewRT.Y + 1
                 MyNewRT.Width = MyNewRT.Width - 2
                 MyNewRT.Height = MyNewRT.Height - 2
-                e.FillRectangle(New SolidBrush(Color.WhiteSmoke), MyNewRT)
+                e.FillRectangle(Brushes.WhiteSmoke, MyNewRT)
             End If
         End If
     End Sub
@@ -171,7 +171,7 @@ Partial Public Class UC_Overview
                     If GlobalChNr = 4 And OldFiNr = 7 Then
                         TestA = False
                     End If
-                    If TestA Then
+                    If TestA And (OldFiNr = 6 Or OldFiNr = 7) Then
                         Select Case OldFiNr
                             Case 6
                                 ' Chr(64 + n) turns the channel number into a letter: 1 gives "A",
@@ -193,6 +193,7 @@ Partial Public Class UC_Overview
                 e.DrawRectangle(myPen, MyNewRT)
             End If
         End If
+        myPen.Dispose()
     End Sub
 
 #End Region
@@ -233,6 +234,7 @@ Partial Public Class UC_Overview
                 End If
             End If
         Next
+        myPen.Dispose()
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
@@ -246,7 +248,7 @@ Partial Public Class UC_Overview
         ' Everything is drawn into an off-screen buffer and copied to the screen in one step, so
         ' partial drawing never shows. The buffer is built for each paint and disposed after
         ' rendering.
-        Dim buffer As BufferedGraphics = context.Allocate(Me.CreateGraphics, Me.DisplayRectangle)
+        Dim buffer As BufferedGraphics = context.Allocate(e.Graphics, Me.DisplayRectangle)
         Dim g As Graphics = buffer.Graphics
         g.Clear(Color.White)
 
@@ -290,6 +292,8 @@ Partial Public Class UC_Overview
 
         buffer.Render(e.Graphics)   'render to the screen
         buffer.Dispose()
+        myPen.Dispose()
+        BlackBrush.Dispose()
     End Sub
 
     '=========================================================================================================================================
