@@ -53,22 +53,22 @@ Partial Public Class UC_Overview
         Ch_EQ(1) = B_Ch1_EQ
         B_Ch1_EQ.FilterAndEQ = ArrayFilterEQ(1)
         B_Ch1_EQ.NrOfEQ = 5
-        B_In1_EQ.Style = MyButton.eMyButtonStyle.EQ
+        B_Ch1_EQ.Style = MyButton.eMyButtonStyle.EQ
 
         Ch_EQ(2) = B_Ch2_EQ
         B_Ch2_EQ.FilterAndEQ = ArrayFilterEQ(2)
         B_Ch2_EQ.NrOfEQ = 5
-        B_In2_EQ.Style = MyButton.eMyButtonStyle.EQ
+        B_Ch2_EQ.Style = MyButton.eMyButtonStyle.EQ
 
         Ch_EQ(3) = B_Ch3_EQ
         B_Ch3_EQ.FilterAndEQ = ArrayFilterEQ(3)
         B_Ch3_EQ.NrOfEQ = 5
-        B_In3_EQ.Style = MyButton.eMyButtonStyle.EQ
+        B_Ch3_EQ.Style = MyButton.eMyButtonStyle.EQ
 
         Ch_EQ(4) = B_Ch4_EQ
         B_Ch4_EQ.FilterAndEQ = ArrayFilterEQ(4)
         B_Ch4_EQ.NrOfEQ = 5
-        B_In4_EQ.Style = MyButton.eMyButtonStyle.EQ
+        B_Ch4_EQ.Style = MyButton.eMyButtonStyle.EQ
 
         ' Button onoff arrays
         In_DelayOnOff(1) = CB_In1_DelayOnOff
@@ -241,7 +241,7 @@ Partial Public Class UC_Overview
                 Width = B_Ch1_EQ.Size.Width + CB_Ch1_EQOnOff.Size.Width + 9
                 X = CB_Ch1_EQOnOff.Location.X - 5
             ElseIf InStr(Name, "Limit") Then
-                Width = B_Ch1_Limiter.Size.Width + CB_Ch1_DelayOnOff.Size.Width + 9
+                Width = B_Ch1_Limiter.Size.Width + CB_Ch1_LimiterOnOff.Size.Width + 9
                 X = CB_Ch1_LimiterOnOff.Location.X - 5
             ElseIf InStr(Name, "Delay") Then
                 Width = B_Ch1_Delay.Size.Width + CB_Ch1_DelayOnOff.Size.Width + 9
