@@ -129,10 +129,12 @@ Partial Public Class UC_Overview
                         Main.Do_Fire_in_View_CheckChanged = True
                         Main.TSS_Global_Status.Text = "Reset Settings done"
                         Main.TSS_PresetName.Text = "" 'kein Preset Name
+                    Else
+                        Exit Sub
                     End If
             End Select
-            ' Runs after every event branch, including a clear-all whose dialog was answered with
-            ' Cancel, so the preset is still sent, an undo step added and the view refreshed.
+            ' Runs after every event branch except a clear-all whose dialog was answered with
+            ' Cancel, so the preset is sent, an undo step added and the view refreshed.
             If_RCon_SendPreset0toDSCandCallPCH("Reset Settings ...")
 
             'Setting an alle Geräte
@@ -185,10 +187,9 @@ Partial Public Class UC_Overview
     End Sub
 
     ''' <summary>
-    ''' Only LPF, HPF and on/off controls are handled here; GainDB controls raise the enter handler
-    ''' but not this one.
+    ''' LPF, HPF, GainDB and on/off controls are handled here, matching the enter handler.
     ''' </summary>
-    Private Sub B_Ch1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles B_Ch1_LPF.MouseLeave, B_Ch2_LPF.MouseLeave, B_Ch3_LPF.MouseLeave, B_Ch4_LPF.MouseLeave, B_Ch1_HPF.MouseLeave, B_Ch2_HPF.MouseLeave, B_Ch3_HPF.MouseLeave, B_Ch4_HPF.MouseLeave, CB_Ch1_LPFOnOff.MouseLeave, CB_Ch2_LPFOnOff.MouseLeave, CB_Ch3_LPFOnOff.MouseLeave, CB_Ch4_LPFOnOff.MouseLeave, CB_Ch1_HPFOnOff.MouseLeave, CB_Ch2_HPFOnOff.MouseLeave, CB_Ch3_HPFOnOff.MouseLeave, CB_Ch4_HPFOnOff.MouseLeave
+    Private Sub B_Ch1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles B_Ch1_LPF.MouseLeave, B_Ch2_LPF.MouseLeave, B_Ch3_LPF.MouseLeave, B_Ch4_LPF.MouseLeave, B_Ch1_HPF.MouseLeave, B_Ch2_HPF.MouseLeave, B_Ch3_HPF.MouseLeave, B_Ch4_HPF.MouseLeave, B_Ch1_GainDB.MouseLeave, B_Ch2_GainDB.MouseLeave, B_Ch3_GainDB.MouseLeave, B_Ch4_GainDB.MouseLeave, CB_Ch1_LPFOnOff.MouseLeave, CB_Ch2_LPFOnOff.MouseLeave, CB_Ch3_LPFOnOff.MouseLeave, CB_Ch4_LPFOnOff.MouseLeave, CB_Ch1_HPFOnOff.MouseLeave, CB_Ch2_HPFOnOff.MouseLeave, CB_Ch3_HPFOnOff.MouseLeave, CB_Ch4_HPFOnOff.MouseLeave
         Handle_XOver_Marker(sender, True)
     End Sub
 
