@@ -230,8 +230,11 @@ Public Class UC_SingleEQ
 
         If e.KeyChar = ChrW(Keys.Enter) Then
 
-            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Convert.ToDouble(TB_Q.Text)), L_SingleEQ.QValue _
+            Dim Parsed As Double
+            If Double.TryParse(TB_Q.Text, Parsed) Then
+            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Parsed), L_SingleEQ.QValue _
                                 , L_SingleEQ.Q_Maximum, L_SingleEQ.Q_Minimum, L_SingleEQ.Q_DecimalPlaces, TB_Q)
+            End If
 
         ElseIf Vorgabe.Contains(e.KeyChar) = False And e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
@@ -275,8 +278,11 @@ Public Class UC_SingleEQ
 
         If e.KeyChar = ChrW(Keys.Enter) Then
 
-            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Convert.ToDouble(TB_Gain.Text)) _
+            Dim Parsed As Double
+            If Double.TryParse(TB_Gain.Text, Parsed) Then
+            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Parsed) _
                 , L_SingleEQ.GainValue, L_SingleEQ.Gain_Maximum, L_SingleEQ.Gain_Minimum, L_SingleEQ.Gain_DecimalPlaces, TB_Gain)
+            End If
 
         ElseIf Vorgabe.Contains(e.KeyChar) = False And e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
@@ -296,8 +302,11 @@ Public Class UC_SingleEQ
 
         If e.KeyChar = ChrW(Keys.Enter) Then
 
-            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Convert.ToDouble(TB_Fc.Text)) _
+            Dim Parsed As Double
+            If Double.TryParse(TB_Fc.Text, Parsed) Then
+            Limit_Set_Value_And_Show_SelectAll_Text_And_Refresh_Overview(CDec(Parsed) _
                     , L_SingleEQ.FcValue, L_SingleEQ.Fc_Maximum, L_SingleEQ.Fc_Minimum, L_SingleEQ.Fc_DecimalPlaces, TB_Fc)
+            End If
 
         ElseIf Vorgabe.Contains(e.KeyChar) = False And e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
