@@ -74,7 +74,8 @@ Public Class UC_Volume
         ' The frame is composed in the buffer first, so the cleared background, lines and bars
         ' reach the screen together.
         Dim gfxContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim bufferedGfx As BufferedGraphics = gfxContext.Allocate(Me.CreateGraphics(), MyBase.DisplayRectangle)
+        Dim targetGfx As Graphics = Me.CreateGraphics()
+        Dim bufferedGfx As BufferedGraphics = gfxContext.Allocate(targetGfx, MyBase.DisplayRectangle)
         gfx = bufferedGfx.Graphics
 
         gfx.Clear(Color.White)
@@ -132,13 +133,15 @@ Public Class UC_Volume
                 richtung = CInt(100 - (AusgangUeberSteuert(n) / 28 * 100))
                 Get_UO_Rectangle(Rectangle_O(n), Rectangle_U(n), New Decimal(richtung / 100), PB_Ch_Clip(n).Location.X + PB_Ch_Clip(n).Size.Width / 2, PB_Ch_Clip(n).Location.Y - 7)
 
-                gfx.FillRectangle(New SolidBrush(Color.FromArgb(&HFF, &HC0, &H0)), Rectangle_U(n))  'jetzt Orange einfärben
+                Using orangeBrush As New SolidBrush(Color.FromArgb(&HFF, &HC0, &H0))
+                    gfx.FillRectangle(orangeBrush, Rectangle_U(n))  'jetzt Orange einfärben
+                End Using
             Next
 
 
-            ' RENBELIX_Status is read with G_MasterRENBELIX unchecked, so G_MasterRENBELIX must be a valid index
-            ' whenever ReleaseBargraph is True. Only GetLevel checks it before drawing.
-            If RENBELIX_Status(G_MasterRENBELIX).DVolume_is_available Then
+            ' RENBELIX_Status is read only when G_MasterRENBELIX is a valid index; otherwise the
+            ' digital volume bars are skipped.
+            If G_MasterRENBELIX >= 0 AndAlso RENBELIX_Status(G_MasterRENBELIX).DVolume_is_available Then
 
                 'Digital Surround Channel Vol-Balken malen
                 For n As Integer = 1 To NrOfAvailableInputs
@@ -162,8 +165,11 @@ Public Class UC_Volume
             DrawVolLines(gfx)
         End If
         bufferedGfx.Render()
-        bufferedGfx.Render(Me.CreateGraphics())
+        Using screenGfx As Graphics = Me.CreateGraphics()
+            bufferedGfx.Render(screenGfx)
+        End Using
         bufferedGfx.Dispose()
+        targetGfx.Dispose()
     End Sub
 
     Public Sub ClearMe()
