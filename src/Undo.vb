@@ -89,11 +89,11 @@ Module Undo
         Undo_G_Index(UndoIndex) = IIf(GlobalInputOrChannel = Communication.eTabType.Input, GlobalInNr, GlobalChNr)
 
         ' When the ring is full, moving the begin forward drops the oldest entry.
-        If UndoIndex = UndoBegin Then IncPointer(UndoBegin)
+        If Postition = eUndoPosition.eNext AndAlso UndoIndex = UndoBegin Then IncPointer(UndoBegin)
         ' Saving a new state discards any redo entries beyond it.
         UndoEnd = UndoIndex
 
-        Main.Menu2_Undo.Enabled = True
+        Main.Menu2_Undo.Enabled = (UndoIndex <> UndoBegin)
         Main.Menu2_Redo.Enabled = False
         Main.MenuStrip2.Invalidate()
     End Sub
