@@ -51,7 +51,7 @@ Public Class W_DeviceList
     End Sub
     Public Sub Change_RENBELIX_ID_and_Name_wo_Event(ByVal USBNr As Integer, ByVal ID As Integer, ByVal Name As String)
 
-        MyHIDModule.HID_Change_RENBELIX_Name(USBNr, G_Device_Name)
+        MyHIDModule.HID_Change_RENBELIX_Name(USBNr, Name)
         Handle_CellValueChanged_Event = False
         If RENBELIX_Status(USBNr).RENBELIX_Name = "" Then
             DG_DeviceList.Rows(USBNr).Cells("C_Name").Value = "-no name-"
@@ -60,7 +60,7 @@ Public Class W_DeviceList
         End If
         Handle_CellValueChanged_Event = True
 
-        MyHIDModule.HID_Change_RENBELIX_ID(USBNr, MyHIDModule.G_Device_ID)
+        MyHIDModule.HID_Change_RENBELIX_ID(USBNr, ID)
         ' This write is left with the event enabled. It holds the stored ID, so the inequality
         ' check in CellValueChanged stops it from sending again.
         DG_DeviceList.Rows(USBNr).Cells("C_ID").Value = RENBELIX_Status(USBNr).RENBELIX_ID
@@ -110,15 +110,15 @@ Public Class W_DeviceList
     Private Sub DG_DeviceList_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DG_DeviceList.CellValueChanged
         If Handle_CellValueChanged_Event And Not IsNothing(DG_DeviceList.CurrentCell) Then
 
-            Dim CurrentRow As Integer = DG_DeviceList.CurrentCell.RowIndex
+            Dim CurrentRow As Integer = e.RowIndex
 
             If e.ColumnIndex = UserNameColumn Then
-                MyHIDModule.HID_Change_RENBELIX_Name(CurrentRow, CStr(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserNameColumn).Value))
+                MyHIDModule.HID_Change_RENBELIX_Name(CurrentRow, Convert.ToString(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserNameColumn).Value))
             ElseIf e.ColumnIndex = UserIDColumn Then
                 ' Whatever was typed, the cell is rewritten below from RENBELIX_Status, so non-numeric
                 ' or out-of-range input reverts. That write fires CellValueChanged again, but the
                 ' value then equals RENBELIX_ID, so this branch stops there.
-                If DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value <> RENBELIX_Status(CurrentRow).RENBELIX_ID Then
+                If Not IsNumeric(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value) OrElse CInt(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value) <> RENBELIX_Status(CurrentRow).RENBELIX_ID Then
                     If IsNumeric(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value) Then
                         Dim anzahl As Integer = Convert.ToInt32(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value)
                         ' IDs are limited to one byte. The column takes up to 3 digits, so input
@@ -217,11 +217,13 @@ Public Class W_DeviceList
 
     Public Sub Name_Changed(ByVal USBNr As Byte)
         If Not G_NrOfConnectedDSCs < 1 Then
+            Handle_CellValueChanged_Event = False
             If RENBELIX_Status(USBNr).RENBELIX_Name = "" Then
                 DG_DeviceList.Rows.Item(USBNr).Cells("C_Name").Value = "-no name-"
             Else
                 DG_DeviceList.Rows.Item(USBNr).Cells("C_Name").Value = RENBELIX_Status(USBNr).RENBELIX_Name
             End If
+            Handle_CellValueChanged_Event = True
         End If
 
         Main.Output_StatusBar_ID_Model_Status_Name()
