@@ -249,6 +249,7 @@ Public Class myDialog_FWUpdate
         MyInputReportBuffer(6) = 0
         MyOutputReportBuffer(6) = FromBlock
         MyOutputReportBuffer(7) = ToBlock
+        EraseFlash = 1
         If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_EraseFlashNr, USBNr, ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW) Then
             If MyInputReportBuffer(5) = 0 Then
                 EraseFlash = 2
@@ -409,7 +410,7 @@ Public Class myDialog_FWUpdate
 
         If System.IO.File.Exists(Main.OpenFileDialog1.FileName) = True Then
             Using fileStream As New System.IO.FileStream(Main.OpenFileDialog1.FileName,
-                 System.IO.FileMode.Open)
+                 System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Using binaryReader As New System.IO.BinaryReader(fileStream)
                     FWModelChar = binaryReader.ReadChars(1)
                     FWdata = binaryReader.ReadChars(11)
@@ -429,7 +430,7 @@ Public Class myDialog_FWUpdate
                     ModelOK = False
                 End If
             Else
-                TB_Actual_Firmware.Text = "Old Firmware Version"
+                TB_New_Firmware.Text = "Old Firmware Version"
             End If
         Else
             ModelOK = False
@@ -485,7 +486,7 @@ Public Class myDialog_FWUpdate
         nBytes_FeatureDataPacket = RENBELIX_Status(USBNr).HID.Capabilities.FeatureReportByteLength - 1
         ReDim FeatureReport(nBytes_FeatureDataPacket)
 
-        Using fileStreamx As New System.IO.FileStream(Main.OpenFileDialog1.FileName, IO.FileMode.Open)
+        Using fileStreamx As New System.IO.FileStream(Main.OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
 
             Using binaryReaderx As New System.IO.BinaryReader(fileStreamx)
                 Dim MyData As String
@@ -672,6 +673,7 @@ Public Class myDialog_FWUpdate
         If System.IO.File.Exists(Main.OpenFileDialog1.FileName) = False Then
             TB_FW_Info_Text("File does not exist: " & Main.OpenFileDialog1.FileName, True)
             G_StatusText = "File does not exist: " & Main.OpenFileDialog1.FileName
+            temp = 255
         Else
             'Send GetStatus
             MyOutputReportBuffer(6) = 0 'x 0000 0xxx unused
@@ -679,6 +681,7 @@ Public Class myDialog_FWUpdate
 
             If Not (HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetStatus, USBNr, ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW)) Then
                 TB_FW_Info_Text("Error: receive status from RENBELIX")
+                temp = 255
             Else
                 Get_RENBELIX_Status()
                 ActionResult = RENBELIX_Status(USBNr).RENBELIX_Model
@@ -689,15 +692,23 @@ Public Class myDialog_FWUpdate
                     G_disconnect_and_connect_cnt = 0
                     G_Device_FW_Update_Device_detected = False
                     ' The device reconnects as bootloader. The loop below pumps messages and ends
-                    ' only when G_Device_FW_Update_Device_detected becomes True.
+                    ' when G_Device_FW_Update_Device_detected becomes True or T_ReconnectTimer ticks.
                     If Not HID_Send_Command(Commands.eCMD_GotToBootloader, USBNr) Then 'Change to Bootloader
                         temp = 255
                         TB_FW_Info_Text("error")
                     Else
-                        While Not G_Device_FW_Update_Device_detected
+                        ReconnectTimer_has_stopped = False
+                        T_ReconnectTimer.Start()
+                        While Not G_Device_FW_Update_Device_detected And Not ReconnectTimer_has_stopped
                             Application.DoEvents()
                         End While
-                        TB_FW_Info_Text("done" & Environment.NewLine)
+                        T_ReconnectTimer.Stop()
+                        If G_Device_FW_Update_Device_detected Then
+                            TB_FW_Info_Text("done" & Environment.NewLine)
+                        Else
+                            temp = 255
+                            TB_FW_Info_Text("error")
+                        End If
                     End If
                 End If
 
@@ -734,6 +745,7 @@ Public Class myDialog_FWUpdate
                         TB_FW_Info_Text("Bootloader Version: " & RENBELIX_Status(USBNr).BootloaderVersion & vbCrLf & vbCrLf)
                         If (MyInputReportBuffer(1) <> &H1) Then ' Not in Bootloader, but in Program
                             TB_FW_Info_Text("Error: Reply Not from Bootloader")
+                            temp = 255
                         Else
                             ' Bytes 31 down to 28 are written as hex, most significant first.
                             ' Example: bytes 28..31 = 00 00 00 10 give "10000000". The STD branch
@@ -787,16 +799,23 @@ Public Class myDialog_FWUpdate
                                     G_Device_FW_Update_Device_detected = False
                                     ' The reset starts the new firmware. The code waits first for
                                     ' detection, then until G_disconnect_and_connect_cnt reaches
-                                    ' 2. G_2nd_Reconnect_after_FW_Update is True only during these
+                                    ' 2; a tick of T_ReconnectTimer ends either wait early.
+                                    ' G_2nd_Reconnect_after_FW_Update is True only during these
                                     ' waits.
                                     HID_Send_Command(Commands.eCMD_MakeReset, USBNr)
                                     G_2nd_Reconnect_after_FW_Update = True
-                                    While Not G_Device_FW_Update_Device_detected
+                                    ReconnectTimer_has_stopped = False
+                                    T_ReconnectTimer.Start()
+                                    While Not G_Device_FW_Update_Device_detected And Not ReconnectTimer_has_stopped
                                         Application.DoEvents()
                                     End While
-                                    While (G_disconnect_and_connect_cnt < 2)
+                                    T_ReconnectTimer.Stop()
+                                    ReconnectTimer_has_stopped = False
+                                    T_ReconnectTimer.Start()
+                                    While (G_disconnect_and_connect_cnt < 2) And Not ReconnectTimer_has_stopped
                                         Application.DoEvents()
                                     End While
+                                    T_ReconnectTimer.Stop()
                                     G_2nd_Reconnect_after_FW_Update = False
 
                                     ' Only a name the user actually set is restored; "-no name-"
@@ -831,6 +850,7 @@ Public Class myDialog_FWUpdate
                 Else
                     B_OK.Text = "Cancel"
                     B_OK.Enabled = True
+                    temp = 255
                 End If
             End If
         End If
