@@ -16,7 +16,7 @@ Public Class myDialog_Info
             Return Me.TB_Info.Font.Name
         End Get
         Set(Value As String)
-            TB_Info.Font = New Font(Value, Me.TB_Info.Font.Size)
+            TB_Info.Font = New Font(Value, Me.TB_Info.Font.Size, FontStyle.Regular, Me.TB_Info.Font.Unit)
 
         End Set
     End Property
@@ -25,7 +25,7 @@ Public Class myDialog_Info
             Return Me.TB_Info.Font.Size
         End Get
         Set(Value As Single)
-            TB_Info.Font = New Font(Me.TB_Info.Font.Name, Value)
+            TB_Info.Font = New Font(Me.TB_Info.Font.Name, Value, FontStyle.Regular, Me.TB_Info.Font.Unit)
 
         End Set
     End Property
@@ -104,7 +104,9 @@ Public Class myDialog_Info
         ' Minus 1 keeps the frame inside the client area, since DrawRectangle covers width + 1
         ' pixels.
         Dim aFormRect As New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(100, 60, 20)), aFormRect)
+        Using aPen As New Pen(Color.FromArgb(100, 60, 20))
+            e.Graphics.DrawRectangle(aPen, aFormRect)
+        End Using
     End Sub
     Private Sub OnMouseDown(ByVal Sender As Object,
                                     ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, TB_Info.MouseDown
