@@ -31,7 +31,7 @@ Public Class myDialog_PowerOnPreset
     End Sub
 
     Private Sub Key(ByVal sender As Object, e As KeyEventArgs) Handles OK.KeyDown, Cancle.KeyDown, PresetNr.KeyDown, B_Clear.KeyDown
-        If e.KeyCode = Keys.Enter Then Me.DialogResult = Windows.Forms.DialogResult.OK
+        If e.KeyCode = Keys.Enter And OK.Enabled Then Me.DialogResult = Windows.Forms.DialogResult.OK
         If e.KeyCode = Keys.Escape Then Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
@@ -42,9 +42,9 @@ Public Class myDialog_PowerOnPreset
         PowerOnListNr = -1
         Me.L_Title.Text = HeaderName
         Me.PresetNr.Items.Clear()
-        ' An index outside 1 to 19 becomes 0, which later gives SelectedIndex -1, so nothing is
+        ' An index outside 1 to 20 becomes 0, which later gives SelectedIndex -1, so nothing is
         ' preselected.
-        Index = IIf(Index > 0 And Index < 20, Index, 0)
+        Index = IIf(Index > 0 And Index <= 20, Index, 0)
         Me.Label1.Text = "select"
         If PowerOnNr > 0 Then
             B_Clear.Enabled = True
@@ -98,7 +98,7 @@ Public Class myDialog_PowerOnPreset
         If Microsoft.VisualBasic.Left(TX, 1) = "f" Then
             TX = Microsoft.VisualBasic.Right(TX, Len(TX) - 1)
             Return Convert.ToByte(Microsoft.VisualBasic.Left(TX, InStr(TX, ":") - 1))
-        ElseIf TX.Contains("(select)") Then
+        ElseIf TX Is Nothing OrElse TX.Contains("(select)") Then
             Return 0
         Else
             Return Convert.ToByte(Microsoft.VisualBasic.Left(TX, InStr(TX, ":") - 1))
