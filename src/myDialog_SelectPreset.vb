@@ -56,8 +56,8 @@ Public Class myDialog_SelectPreset
         Label2.Visible = False
         CB_PresetNr.Visible = True
         L_SinglePresetName.Visible = False
-        ' Only 1 to 19 is kept; anything else, including 20, becomes 0, which selects nothing.
-        Index = IIf(Index > 0 And Index < 20, Index, 0)
+        ' Only 1 to 20 is kept; anything else becomes 0, which selects nothing.
+        Index = IIf(Index > 0 And Index <= 20, Index, 0)
 
         For Nr As Integer = 1 To 20
             Select Case Style
@@ -126,6 +126,7 @@ Public Class myDialog_SelectPreset
         ' Reads the number before the colon, e.g. "f4: Name" and "4: Name" both return 4, so
         ' factory and stored presets are not told apart here.
         Dim tmp As String = CB_PresetNr.SelectedItem
+        If InStr(tmp, ":") = 0 Then Return 0
         If Strings.Left(tmp, 1) = "f" Then
             tmp = Strings.Right(tmp, Len(tmp) - 1)
             Return Convert.ToByte(Strings.Left(tmp, InStr(tmp, ":") - 1))
