@@ -25,8 +25,9 @@ Public Class myDialog_StoreRenamePreset
         MyBase.OnPaintBackground(e)
         ' The -1 keeps the right and bottom edge of the outline inside the client area.
         Dim grafilter As Rectangle = New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
-        Dim FFarbe As Pen = New Pen(Color.FromArgb(100, 60, 20))
-        e.Graphics.DrawRectangle(FFarbe, grafilter)
+        Using FFarbe As Pen = New Pen(Color.FromArgb(100, 60, 20))
+            e.Graphics.DrawRectangle(FFarbe, grafilter)
+        End Using
     End Sub
 
     Private Sub OnMouseDown(Sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown, Label1.MouseDown, Label2.MouseDown
@@ -117,7 +118,7 @@ Public Class myDialog_StoreRenamePreset
 
         ' Setting SelectedIndex raises SelectedIndexChanged, which fills the name and description
         ' through ProposeName.
-        If PresetList.Items.Count > 0 Then PresetList.SelectedIndex = Index - 1
+        If PresetList.Items.Count > 0 Then PresetList.SelectedIndex = Math.Min(Index, PresetList.Items.Count) - 1
         Return True
 
     End Function
