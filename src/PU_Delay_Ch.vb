@@ -9,10 +9,10 @@ Public Class PU_Delay_Ch
     Private MouseButton As System.Windows.Forms.MouseButtons = MouseButtons.None
     Private Sub Init_Elements()
         Select Case L_Delay.UnitValue
-            Case Class_Delay.eUnit.Meter : CB_meter.Checked = True
-            Case Class_Delay.eUnit.Feet : CB_feet.Checked = True
-            Case Class_Delay.eUnit.ms : CB_ms.Checked = True
-            Case Class_Delay.eUnit.Samples : CB_Sample.Checked = True
+            Case Class_Delay.eUnit.Meter : CB_meter.Checked = True : L_DelayValue.Text = "Delay [m]"
+            Case Class_Delay.eUnit.Feet : CB_feet.Checked = True : L_DelayValue.Text = "Delay [ft]"
+            Case Class_Delay.eUnit.ms : CB_ms.Checked = True : L_DelayValue.Text = "Delay [ms]"
+            Case Class_Delay.eUnit.Samples : CB_Sample.Checked = True : L_DelayValue.Text = "Delay [S]"
         End Select
         L_Delay.Handle_CB_Text(Class_Delay.eCB_Text_Style.elong)
         L_MyValue = L_Delay.NUD_Distance_Value
