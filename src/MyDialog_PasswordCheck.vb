@@ -44,6 +44,7 @@ Public Class MyDialog_PasswordCheck
 #End Region
 
     Protected Overrides Sub OnShown(ByVal e As System.EventArgs)
+        MyBase.OnShown(e)
         Password1.Focus()
         L_Title.Text = "Password"
     End Sub
@@ -105,6 +106,10 @@ Public Class MyDialog_PasswordCheck
 
     Private Sub MyDialog_PasswordCheck_Load(sender As Object, e As EventArgs) Handles Me.Load
         AddHandler MyHIDModule.MasterLost, AddressOf MyMasterLost
+    End Sub
+
+    Private Sub MyDialog_PasswordCheck_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler MyHIDModule.MasterLost, AddressOf MyMasterLost
     End Sub
 
 End Class
