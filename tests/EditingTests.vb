@@ -39,6 +39,13 @@ Public Class EditingTests
                    Assert.InRange(Nearest(pts, 1000).YValue, 5.7, 6.3)
                    Assert.InRange(Nearest(pts, 30).YValue, -0.3, 0.3)
                    Assert.InRange(Nearest(pts, 15000).YValue, -0.3, 0.3)
+                   ' Enter in an emptied box keeps the band; a bell up high keeps its width (Q 1: +4 dB an octave below).
+                   Dim band As UC_SingleEQ = Forms.PU_InEQ.UC_EQ3
+                   Enter(band.TB_Gain, "")
+                   Enter(band.TB_Fc, "12000")
+                   Ui.Pump(300)
+                   Assert.Equal(6D, Preset(0).Input(1).CoeSet(3).Gain)
+                   Assert.InRange(Nearest(m.UC_Graph1.Chart1.Series("InputSumAmp1").Points, 6000).YValue, 3.5, 4.5)
                End Sub)
     End Sub
 
@@ -159,6 +166,10 @@ Public Class EditingTests
                    Assert.Equal({"5.0", "5.0 Meter", "16.4 Feet", "14.6 ms", "700 S"},
                                 {popup.TB_Delay.Text, popup.CB_meter.MyText, popup.CB_feet.MyText, popup.CB_ms.MyText, popup.CB_Sample.MyText})
                    Assert.Equal(14.583D, Math.Round(Preset(0).Input(1).Delay.ms, 3))
+                   ' The popup names the unit of the input it opens for.
+                   UserClick(popup.CB_ms)
+                   UserClick(m.UC_Overview1.B_In2_Delay)
+                   Assert.Equal("Delay [m]", popup.L_DelayValue.Text)
                End Sub)
     End Sub
 

@@ -20,6 +20,12 @@ Public Class ProjectPresetTests
                    Assert.Equal(RENBELIX_Model_e.RENBELIX_2_2_PRO, Project_RENBELIX_Model)
                    Assert.True(IO.File.Exists(file & ".22p"))
                    Assert.Equal("New Project done", m.TSS_Global_Status.Text)
+                   ' The next new project, a 4.4 PRO, is saved with default presets; its channels C and D
+                   ' get their high-pass corners of 100 and 20 Hz.
+                   SetPreset(m, 4, "Stale", -2D)
+                   NewProject(m, 3, file)
+                   Assert.DoesNotContain("Stale", IO.File.ReadAllText(file & ".44p"))
+                   Assert.Equal({100D, 20D}, {Preset(1).Channel(3).CoeSet(7).Fc, Preset(1).Channel(4).CoeSet(7).Fc})
                End Sub)
     End Sub
 

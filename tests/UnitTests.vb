@@ -112,6 +112,7 @@ Public Class UnitTests
                        Ui.Answer(Of myDialog_Info)(Sub(d) d.OK.PerformClick())
                        m.Menu_Project_LoadAllPresetFromRENBELIX.PerformClick()
                        Assert.Equal("Load all Presets from RENBELIX done", m.TSS_Global_Status.Text)
+                       Assert.True(Project_modified_F)
                        Assert.Equal({"Two", "-empty-", "Five"}, {Preset(2).Name.Trim(), Preset(3).Name.Trim(), Preset(5).Name.Trim()})
                        Assert.Equal({-6.5D, 3.25D, -3D, 1.5D}, {Preset(2).Channel(2).Gain, Preset(2).Input(3).Delay.ms, Preset(5).Channel(2).Gain, Preset(5).Input(3).Delay.ms})
                    Finally
