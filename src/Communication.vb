@@ -1373,7 +1373,7 @@ Partial Module Communication
    ''' delay. The first failed send returns False and skips the rest. Byte 5 must already hold the
    ''' input selector set by the caller.
    ''' </summary>
-   Private Function WriteOneInput_NEW(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
+   Private Function WriteOneInput(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
       'Fill Output Report with EQ OnOff
       FillInEQ_OnOff(PresetNr, InNr)
       If HID_Send_Command(Commands.eCMD_SetDCNewEQ_OnOff, USBNr) = False Then Return False
@@ -1396,7 +1396,7 @@ Partial Module Communication
    ''' Same pattern for a channel: filter, EQ on/off, EQs 1-3, EQs 4-5, delay, then limiter. This
    ''' sends five channel EQs, against seven for an input.
    ''' </summary>
-   Private Function WriteOneChannel_NEW(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+   Private Function WriteOneChannel(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
       'Fill Output Report with Filter
       FillChFilter(PresetNr, ChNr)
       If HID_Send_Command(Commands.eCMD_SetDCFilter, USBNr) = False Then Return False
@@ -1466,19 +1466,19 @@ Partial Module Communication
 #End Region
 
 #Region "Read eCMD_GetDCNewEQ_OnOff eCMD_GetDCNewEQ_Coe********************************************************************************************************************"
-   Public Function ReadOneInput_NEW(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte)
+   Public Function ReadOneInput(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte)
 
-      If Not ReadOneInputEQ_NEW(PresetNr, InNr, USBNr) Then Return False
+      If Not ReadOneInputEQ(PresetNr, InNr, USBNr) Then Return False
       If Not ReadOneInputDelay(PresetNr, InNr, USBNr) Then Return False
       Return True
 
    End Function
 
-   Private Function ReadOneInputEQ_NEW(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
+   Private Function ReadOneInputEQ(ByVal PresetNr As Long, ByVal InNr As Long, ByVal USBNr As Byte) As Boolean
       MyOutputReportBuffer(7) = eLineType.eInput
       If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCNewEQ_OnOff, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
       Preset(PresetNr).Input(InNr).AllEQOnOff = CBool(MyInputReportBuffer(1))
-      ' The blocks of WriteOneInput_NEW: EQs 1-3, 4-6, then 7.
+      ' The blocks of WriteOneInput: EQs 1-3, 4-6, then 7.
       If Not ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 1, 3, PresetNr, USBNr) Then Return False
       If Not ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 4, 3, PresetNr, USBNr) Then Return False
       Return ReadEQ(eLineType.eInput, Preset(PresetNr).Input(InNr).CoeSet, 7, 1, PresetNr, USBNr)
@@ -1514,10 +1514,10 @@ Partial Module Communication
       End If
    End Function
 
-   Public Function ReadOneChannel_NEW(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte)
+   Public Function ReadOneChannel(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte)
 
       If Not ReadOneChannelFilter(PresetNr, ChNr, USBNr) Then Return False
-      If Not ReadOneChannelEQ_NEW(PresetNr, ChNr, USBNr) Then Return False
+      If Not ReadOneChannelEQ(PresetNr, ChNr, USBNr) Then Return False
       If Not ReadOneChannelDelay(PresetNr, ChNr, USBNr) Then Return False
       If Not ReadOneChannelLimiter(PresetNr, ChNr, USBNr) Then Return False
 
@@ -1545,11 +1545,11 @@ Partial Module Communication
       Return True
    End Function
 
-   Private Function ReadOneChannelEQ_NEW(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
+   Private Function ReadOneChannelEQ(ByVal PresetNr As Long, ByVal ChNr As Long, ByVal USBNr As Byte) As Boolean
       MyOutputReportBuffer(7) = eLineType.eChannel
       If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetDCNewEQ_OnOff, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.SkipPWCheck) = False Then Return False
       Preset(PresetNr).Channel(ChNr).AllEQOnOff = CBool(MyInputReportBuffer(1))
-      ' The blocks of WriteOneChannel_NEW: EQs 1-3, then 4-5.
+      ' The blocks of WriteOneChannel: EQs 1-3, then 4-5.
       If Not ReadEQ(eLineType.eChannel, Preset(PresetNr).Channel(ChNr).CoeSet, 1, 3, PresetNr, USBNr) Then Return False
       Return ReadEQ(eLineType.eChannel, Preset(PresetNr).Channel(ChNr).CoeSet, 4, 2, PresetNr, USBNr)
    End Function
@@ -1595,7 +1595,7 @@ Partial Module Communication
       For InNr = 1 To NrOfAvailableInputs
          'Successiv Write Input x to screen
          MyOutputReportBuffer(OutOffSet) = CByte((InNr - 1) + Adder)
-         If Not ReadOneInput_NEW(PresetNr, InNr, USBNr) Then Return False
+         If Not ReadOneInput(PresetNr, InNr, USBNr) Then Return False
          If Adder = 0 Then
             Send_InToSteuerlemente(0, InNr)
          End If
@@ -1688,7 +1688,7 @@ Partial Module Communication
       For ChNr = 1 To NrOfAvailableChannels
          'Successiv Write Channel x to screen
          MyOutputReportBuffer(OutOffSet) = CByte((ChNr - 1) + Adder)
-         If Not ReadOneChannel_NEW(PresetNr, ChNr, USBNr) Then Return False
+         If Not ReadOneChannel(PresetNr, ChNr, USBNr) Then Return False
          If Adder = 0 Then
             Send_ChToSteuerlemente(0, ChNr)
          End If
@@ -1714,7 +1714,7 @@ Partial Module Communication
          'Successiv Write Input to screen
          MyOutputReportBuffer(OutOffSet) = CByte((InNr - 1) + Adder)
 
-         If WriteOneInput_NEW(PresetNr, InNr, USBNr) = False Then Return False
+         If WriteOneInput(PresetNr, InNr, USBNr) = False Then Return False
       Next
 
       Return True
@@ -1791,7 +1791,7 @@ Partial Module Communication
       For ChNr = 1 To NrOfAvailableChannels
          HID_Clear_OutputReport_Buffer()
          MyOutputReportBuffer(5) = CByte((ChNr - 1) + Adder)
-         If WriteOneChannel_NEW(PresetNr, ChNr, USBNr) = False Then Return False
+         If WriteOneChannel(PresetNr, ChNr, USBNr) = False Then Return False
       Next
 
       Return True

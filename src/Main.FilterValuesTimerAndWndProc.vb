@@ -260,7 +260,6 @@ Partial Public Class Main
 
             ' Nachricht an PIC senden falls der PIC Daten haben möchte: Er hat dann RCon_Required_F = True gesetzt.
             '            Pttttt BIG: Timer1_Send_if_SendRequest wird keine Daten senden wenn G_BootloaderMode ist. Wir kommen also nicht in Bootloadermode.
-            '            Das mache ich in Ursache 04 von 09.10.2015
 
             Communication.Sync2()
             Timer1_State = Timer1_Send_if_SendRequest()

@@ -333,7 +333,7 @@ Partial Public Class Main
 
 
     ' --------------------------------
-    ' Load Factory Preset (neu)
+    ' Load Factory Preset
     ' --------------------------------
     Private Sub Menu_FP_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim PresetNr As Byte

@@ -323,7 +323,7 @@ Partial Public Class Main
 
         sRENBELIX_Or_SM = IIf(DSCname.Contains("RENBELIX"), "RENBELIX Model:", "SM Model: ")
 
-        '2 Leerschläge, damit es neben Info richtig dasteht Nov2013
+        '2 Leerschläge, damit es neben Info richtig dasteht
         info = info & sRENBELIX_Or_SM & "        " & vbTab & HID_Get_RENBELIX_Model_String(USBNr, False) & vbCrLf & vbCrLf
         info = info & "ID:               " & vbTab & RENBELIX_Status(USBNr).RENBELIX_ID & vbCrLf
 

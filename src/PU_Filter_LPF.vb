@@ -306,8 +306,6 @@ Public Class PU_Filter_LPF
     ''' <param name="Value ">New frequency value.</param>
     Public Sub Get_New_Inc_And_Dec(ByRef Value As Decimal, ByVal Sign As Integer)
 
-        'new day 12.04.2017
-
         For i As Integer = 0 To UBound(Fw)
             ' Fw holds ascending band edges and Inc the step used below each edge, paired by
             ' index. A value inside a band moves by that band's step but stops at the edge instead
@@ -340,7 +338,6 @@ Public Class PU_Filter_LPF
     ''' Correct the incremental value if it is out of fashion after changing Fc in large steps. 
     ''' </summary>
     Public Sub IncDec_Set_Value_And_GetNewIncrement_And_Show_SelectAll_Text_And_Refr_Overview(sign As Integer, ByRef TargetValue As Decimal, ByVal TB As TextBox)
-        'renewed 12.04.2017
         Dim Value As Decimal = TargetValue
 
         Get_New_Inc_And_Dec(Value, sign)

@@ -309,7 +309,6 @@ Partial Public Class UC_Overview
             MyButton.ForeColor = Color.Black
             MyButton.BackColor = Color.White
         End If
-        'Ab v1.3!!!
         MyButton.MyEnabled = state
         MyButton.enabled = True
     End Sub

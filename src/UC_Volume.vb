@@ -311,7 +311,7 @@ Public Class UC_Volume
     End Sub
 
     Public Sub Change_Inputs()
-        Const offsetX As Int32 = 7                      '08.17 128-120=7 Pixel weiter rechts als Gain-Schriftzug
+        Const offsetX As Int32 = 7                      '128-120=7 Pixel weiter rechts als Gain-Schriftzug
         Const L_Ch1_Nr_DISTANCE As Int32 = 10           'Gleicher Abstand zwischen 'A' und 'M'
         PositionObject(NrOfAvailableInputs, L_In_Vol_unten)
         PositionObject(NrOfAvailableInputs, L_In_Vol_oben)

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Numbers are set explicitly, so reordering members does not change their values.
 ''' </summary>
-Public Enum eSendType As Long '{NEW v1p08}
+Public Enum eSendType As Long
     Input_Routing = 0
     Filter = 1
     Channel_AllEQ = 2
@@ -12,7 +12,7 @@ Public Enum eSendType As Long '{NEW v1p08}
     Delay = 7
     DelayBypass = 8
     LinkFc = 9
-    Mono = 10 '{NEW v1p3}
+    Mono = 10
     Scaling = 11
     Input = 12
 End Enum
