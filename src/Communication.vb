@@ -273,7 +273,7 @@ Partial Module Communication
       GlobalParameterSyncFlags = GlobalParameterSyncFlags Or (1 << GlobalP)
    End Sub
 
-   Enum xxxx
+   Enum eXOverParam
       eXOverType
       eXOverOrder1
       eXOverOrder2

@@ -94,7 +94,7 @@ Public Class EVAL_WIINDOW
     End Function
 
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles B_Reset_Amp.Click, Read_Biquad.Click, Button2.Click
+    Private Sub Buttons_Click(sender As Object, e As EventArgs) Handles B_Reset_Amp.Click, Read_Biquad.Click, Button2.Click
         If sender Is Button2 Then
             MiniFloat()
             Exit Sub
@@ -107,7 +107,7 @@ Public Class EVAL_WIINDOW
             ' Setting Value in code does not raise Scroll, so the handler is called directly to
             ' send the report and update the text box.
             SB_Amplitude.Value = 0
-            VScrollBar1_Scroll(SB_Amplitude, New ScrollEventArgs(ScrollEventType.EndScroll, 0))
+            ScrollBars_Scroll(SB_Amplitude, New ScrollEventArgs(ScrollEventType.EndScroll, 0))
         End If
 
     End Sub
@@ -138,7 +138,7 @@ Public Class EVAL_WIINDOW
         TB_MiniFloat.Text = ausgabe
     End Sub
 
-    Private Sub VScrollBar1_Scroll(sender As Object, e As ScrollEventArgs) Handles SB_Scaling.Scroll, SB_Amplitude.Scroll
+    Private Sub ScrollBars_Scroll(sender As Object, e As ScrollEventArgs) Handles SB_Scaling.Scroll, SB_Amplitude.Scroll
         Dim fValue As Single
         ReDim FeatureReport(0 To RENBELIX_Status(0).HID.Capabilities.FeatureReportByteLength - 1)
         ClearReportBuffer(FeatureReport)

@@ -140,7 +140,7 @@ Module Filterkurven
         Try
             Dim amp, pha, ReOldFilter As Single
             Dim Q, Fc, Gain As Single
-            Dim NotchPoint, NotchPoint2, NotchFreq_Hz, NotchAmp_dB As Double
+            Dim NotchPoint, NotchPoint2, NotchLevel_dB, NotchAmp_dB As Double
             Dim iBiQuad As Integer
             ' The passed channel gain is overwritten, so every single-filter curve starts at 0 dB.
             ' The channel gain enters only in the channel sum.
@@ -171,8 +171,8 @@ Module Filterkurven
                     NotchPoint = ConvertHzToPoint(CLng(Fc), ChartVar.xScaleValues.von, ChartVar.xScaleValues.bis, ChartVar.xScaleValues.Punkte)
                     NotchPoint2 = ConvertPointToHz(CLng(NotchPoint), ChartVar.xScaleValues.von, ChartVar.xScaleValues.bis, ChartVar.xScaleValues.Punkte)
 
-                    NotchFreq_Hz = CalcAmp(NotchPoint2, C_Fa, 0)
-                    NotchAmp_dB = NotchFreq_Hz - Gain
+                    NotchLevel_dB = CalcAmp(NotchPoint2, C_Fa, 0)
+                    NotchAmp_dB = NotchLevel_dB - Gain
                     ' At the Fc point the computed value is replaced by the set gain, so the point
                     ' of a Bell or Notch always reads exactly that gain, even when Fc falls
                     ' between grid points.

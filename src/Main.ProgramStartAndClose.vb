@@ -386,7 +386,7 @@ Partial Public Class Main
         DoClose()
     End Sub
 
-    Private Sub Main_FormClosingx(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Main_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim answer As MsgBoxResult
         If Exit_due_to_Instance = False Then
             If Project_modified_F = True Then

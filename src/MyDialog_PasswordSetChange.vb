@@ -52,7 +52,7 @@ Public Class MyDialog_PasswordSetChange          ' fürs Passwort erstellen
 
     End Sub
 
-    Private Sub frmPasswordRequest_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub MyDialog_PasswordSetChange_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Password1.Focus()
         L_Title.Text = "Password"
 
@@ -180,7 +180,7 @@ Public Class MyDialog_PasswordSetChange          ' fürs Passwort erstellen
         End If
 
     End Sub
-    Private Sub ShowPassword_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HidePassword.CheckedChanged
+    Private Sub HidePassword_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HidePassword.CheckedChanged
         If HidePassword.Checked Then
             Password1.PasswordChar = "X"c
             Password2.PasswordChar = "X"c

@@ -49,7 +49,7 @@ Public Class PU_Rename
         eResetAll
     End Enum
 
-    Private Sub B_Clear_Unit_Click(sender As Object, e As System.EventArgs) Handles B_Rename.Click, B_Reset_Name.Click, B_Reset_All.Click
+    Private Sub Buttons_Click(sender As Object, e As System.EventArgs) Handles B_Rename.Click, B_Reset_Name.Click, B_Reset_All.Click
         ' The menu is hidden before the overview handles the choice. Each button sends exactly one
         ' eKontextEvent.
         Me.Hide()

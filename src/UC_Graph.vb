@@ -846,39 +846,39 @@ Public Class UC_Graph
         Main.UC_Graph1.Chart1.Series("DummyCourve").Points.DataBindXY(XAxisValues, DummyCourve.Data)
 
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChA_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChB_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChC_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChD_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChA_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChB_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChC_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChD_mute)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChA_selected_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChB_selected_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChC_selected_mute)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChD_selected_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChA_selected_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChB_selected_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChC_selected_mute)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChD_selected_mute)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChA)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChB)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChC)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChD)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChA)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChB)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChC)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChD)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChA_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChB_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChC_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_ChD_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChA_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChB_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChC_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_ChD_selected)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In1)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In2)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In3)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In4)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In1)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In2)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In3)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In4)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In1_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In2_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In3_selected)
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_In4_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In1_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In2_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In3_selected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_In4_selected)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_settings_protected)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_settings_protected)
 
-        Main.UC_Graph1.Chart1.Images.Add(foo_Res_no_input_selected_LightGray2)
+        Main.UC_Graph1.Chart1.Images.Add(MarkerImage_Res_no_input_selected_LightGray2)
 
     End Sub
 
@@ -1031,38 +1031,38 @@ Public Class UC_Graph
     Public Res_SettingsProtected() As String = New String() {"SettingsProtected"}
     Public Res_no_input_selected_LightGray2() As String = New String() {"no_input_selected_LightGray2"}
 
-    Private foo_Res_ChA_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(0), My.Resources.ChA_mute)
-    Private foo_Res_ChB_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(1), My.Resources.ChB_mute)
-    Private foo_Res_ChC_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(2), My.Resources.ChC_mute)
-    Private foo_Res_ChD_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(3), My.Resources.ChD_mute)
+    Private MarkerImage_Res_ChA_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(0), My.Resources.ChA_mute)
+    Private MarkerImage_Res_ChB_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(1), My.Resources.ChB_mute)
+    Private MarkerImage_Res_ChC_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(2), My.Resources.ChC_mute)
+    Private MarkerImage_Res_ChD_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_mute(3), My.Resources.ChD_mute)
 
-    Private foo_Res_ChA_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(0), My.Resources.ChA_selected_mute)
-    Private foo_Res_ChB_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(1), My.Resources.ChB_selected_mute)
-    Private foo_Res_ChC_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(2), My.Resources.ChC_selected_mute)
-    Private foo_Res_ChD_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(3), My.Resources.ChD_selected_mute)
+    Private MarkerImage_Res_ChA_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(0), My.Resources.ChA_selected_mute)
+    Private MarkerImage_Res_ChB_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(1), My.Resources.ChB_selected_mute)
+    Private MarkerImage_Res_ChC_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(2), My.Resources.ChC_selected_mute)
+    Private MarkerImage_Res_ChD_selected_mute As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected_mute(3), My.Resources.ChD_selected_mute)
 
-    Private foo_Res_ChA As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(0), My.Resources.ChA)
-    Private foo_Res_ChB As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(1), My.Resources.ChB)
-    Private foo_Res_ChC As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(2), My.Resources.ChC)
-    Private foo_Res_ChD As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(3), My.Resources.ChD)
+    Private MarkerImage_Res_ChA As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(0), My.Resources.ChA)
+    Private MarkerImage_Res_ChB As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(1), My.Resources.ChB)
+    Private MarkerImage_Res_ChC As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(2), My.Resources.ChC)
+    Private MarkerImage_Res_ChD As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image(3), My.Resources.ChD)
 
-    Private foo_Res_ChA_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(0), My.Resources.ChA_selected)
-    Private foo_Res_ChB_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(1), My.Resources.ChB_selected)
-    Private foo_Res_ChC_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(2), My.Resources.ChC_selected)
-    Private foo_Res_ChD_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(3), My.Resources.ChD_selected)
+    Private MarkerImage_Res_ChA_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(0), My.Resources.ChA_selected)
+    Private MarkerImage_Res_ChB_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(1), My.Resources.ChB_selected)
+    Private MarkerImage_Res_ChC_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(2), My.Resources.ChC_selected)
+    Private MarkerImage_Res_ChD_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_Ch_Image_selected(3), My.Resources.ChD_selected)
 
-    Private foo_Res_In1 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(0), My.Resources.In1)
-    Private foo_Res_In2 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(1), My.Resources.In2)
-    Private foo_Res_In3 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(2), My.Resources.In3)
-    Private foo_Res_In4 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(3), My.Resources.In4)
+    Private MarkerImage_Res_In1 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(0), My.Resources.In1)
+    Private MarkerImage_Res_In2 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(1), My.Resources.In2)
+    Private MarkerImage_Res_In3 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(2), My.Resources.In3)
+    Private MarkerImage_Res_In4 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image(3), My.Resources.In4)
 
-    Private foo_Res_In1_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(0), My.Resources.In1_selected)
-    Private foo_Res_In2_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(1), My.Resources.In2_selected)
-    Private foo_Res_In3_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(2), My.Resources.In3_selected)
-    Private foo_Res_In4_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(3), My.Resources.In4_selected)
+    Private MarkerImage_Res_In1_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(0), My.Resources.In1_selected)
+    Private MarkerImage_Res_In2_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(1), My.Resources.In2_selected)
+    Private MarkerImage_Res_In3_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(2), My.Resources.In3_selected)
+    Private MarkerImage_Res_In4_selected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_In_Image_selected(3), My.Resources.In4_selected)
 
-    Private foo_settings_protected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_SettingsProtected(0), My.Resources.SettingsProtected)
-    Private foo_Res_no_input_selected_LightGray2 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_no_input_selected_LightGray2(0), My.Resources.no_input_selected_LightGray2)
+    Private MarkerImage_settings_protected As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_SettingsProtected(0), My.Resources.SettingsProtected)
+    Private MarkerImage_Res_no_input_selected_LightGray2 As New System.Windows.Forms.DataVisualization.Charting.NamedImage(Res_no_input_selected_LightGray2(0), My.Resources.no_input_selected_LightGray2)
 
     Public ScaleValues() As Integer = New Integer() {0, 12, 15, 18, 21, 24, 30, 36, 42, 48}
 

@@ -188,13 +188,13 @@ Public Class UC_Volume
     ''' </summary>
     Public Function GetLevel() As Boolean
         Dim Result_F As Boolean = True
-        Dim Communication_Error_F As Boolean = True
+        Dim Communication_OK_F As Boolean = True
         Dim index As Int32
 
         index = G_MasterRENBELIX
         If ReleaseBargraph = True And G_RemoteControlOn_F = True And index >= 0 Then
-            Communication_Error_F = HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetLevels, CByte(index), ChkInOrCh.DoNotCheckInOrCh, ePWCheck.SkipPWCheck)
-            If Communication_Error_F = True Then
+            Communication_OK_F = HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetLevels, CByte(index), ChkInOrCh.DoNotCheckInOrCh, ePWCheck.SkipPWCheck)
+            If Communication_OK_F = True Then
                 For n As Int32 = 1 To NrOfAvailableInputs
                     ' Byte 53 equal to 1 marks volume bytes 49 to 52 as present. Otherwise the
                     ' labels keep their last text.
@@ -240,7 +240,7 @@ Public Class UC_Volume
                 DrawMe()
             End If
         End If
-        Return (Communication_Error_F)
+        Return (Communication_OK_F)
     End Function
 
     Public Sub MeEnable(ByVal state As Boolean)

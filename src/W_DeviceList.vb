@@ -230,7 +230,7 @@ Public Class W_DeviceList
     End Sub
 
 
-    Private Sub DataGridView1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DG_DeviceList.MouseMove
+    Private Sub DG_DeviceList_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DG_DeviceList.MouseMove
         If Not e.Location.IsEmpty Then
             ' X offset where the ID column starts, from the fixed column widths. With mute/volume
             ' shown this is 4*25 + 4*40 = 260 and the Name column ends at 260+40+215 = 515. With

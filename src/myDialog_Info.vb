@@ -203,7 +203,7 @@ Public Class myDialog_Info
       aeroEnabled = False
     End If
   End Sub
-    Private Sub Dialog_StoreRenamePreset_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub myDialog_Info_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.StartPosition = FormStartPosition.CenterScreen
 
     End Sub

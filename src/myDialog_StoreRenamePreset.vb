@@ -141,7 +141,7 @@ Public Class myDialog_StoreRenamePreset
 
     End Sub
 
-    Private Sub PresetNr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles PresetList.SelectedIndexChanged
+    Private Sub PresetList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles PresetList.SelectedIndexChanged
 
         ProposeName()
 
