@@ -1,8 +1,7 @@
 Partial Module Communication
    Public G_FxLink As Byte
    ''' <summary>
-   ''' Reply byte of the preset protection flag. Adding 9 and 10 addresses the last-used preset and
-   ''' the status flags.
+   ''' Index of preset 1's item in the Project and the RENBELIX menu, less one.
    ''' </summary>
    Public Const C_Project_Preset1To20_MenuOffset As Integer = 12
    Public Const C_RENBELIX_Preset1To20_MenuOffset As Integer = 19
@@ -1637,7 +1636,7 @@ Partial Module Communication
       For t As Integer = 0 To 10
          PresetName = PresetName & Convert.ToChar(MyInputReportBuffer(1 + t))   ' Dec to Char 
       Next
-      PresetNr_Protected = IIf(MyInputReportBuffer(C_Project_Preset1To20_MenuOffset) = &H80, True, False)
+      PresetNr_Protected = IIf(MyInputReportBuffer(12) = &H80, True, False)
       Return PresetName.TrimEnd(" "c)
    End Function
 
@@ -1667,16 +1666,16 @@ Partial Module Communication
       If Adder <> &H80 Then
          ' ********** Last Used Preset Nr   *************************
          ' ************************************************
-         G_PresetNr_LastUsed_Preset = MyInputReportBuffer(C_Project_Preset1To20_MenuOffset + 9)
+         G_PresetNr_LastUsed_Preset = MyInputReportBuffer(21)
          G_PresetNr_PowerOn_Preset = G_PresetNr_LastUsed_Preset
 
          ' ********** Last Factory Preset 1 .. 20: false, = true User Preset (Ascii e.g. "1".."20" or blank for Default)   *************************
          ' ****************************************************************************************************************************
-         G_PresetNr_FP = Convert.ToBoolean((MyInputReportBuffer(C_Project_Preset1To20_MenuOffset + 10) And &H2) >> 1)
+         G_PresetNr_FP = Convert.ToBoolean((MyInputReportBuffer(22) And &H2) >> 1)
 
          ' ********** Preset Modified  false = Not actual Setting, = true =  actual Setting   *************************
          ' **************************************************************************************************************
-         G_PresetNr_MF = Convert.ToBoolean((MyInputReportBuffer(C_Project_Preset1To20_MenuOffset + 10) And &H4) >> 2)
+         G_PresetNr_MF = Convert.ToBoolean((MyInputReportBuffer(22) And &H4) >> 2)
       End If
 
       Preset(PresetNr).Name = GetPresetName_From_InBuff()

@@ -431,23 +431,23 @@ Partial Public Class Main
         Dim PowerOn_F As Boolean = (File.G_PresetNr_PowerOn_Preset = Item) And G_PresetNr_FP
 
         'es gibt 2 Einträge vorher
-        GetItem(4)(Item + 2).Visible = Not IsNothing(Text)
+        GetItem(C_MenuItem_FP)(Item + 2).Visible = Not IsNothing(Text)
 
         If Not IsNothing(Text) Then
-            GetItem(4)(Item + 2).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
-            GetItem(4)(Item + 2).Text = CStr(Item) & ": " & Text & CStr(IIf(PowerOn_F, " (PowerOn)", ""))
-            GetItem(4)(Item + 2).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
+            GetItem(C_MenuItem_FP)(Item + 2).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
+            GetItem(C_MenuItem_FP)(Item + 2).Text = CStr(Item) & ": " & Text & CStr(IIf(PowerOn_F, " (PowerOn)", ""))
+            GetItem(C_MenuItem_FP)(Item + 2).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
         End If
 
     End Sub
 
     Public Sub MenuItem_FP_Font(Item As Integer, MyFont As Font)
-        GetItem(4)(Item + 2).Font = MyFont
+        GetItem(C_MenuItem_FP)(Item + 2).Font = MyFont
 
     End Sub
 
     Public Function MenuItem_RENBELIX_Get_Name(Item As Integer) As String
-        MenuItem_RENBELIX_Get_Name = GetItem(3)(Item + 19).Text
+        MenuItem_RENBELIX_Get_Name = GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Text
     End Function
 
     Public Sub MenuItem_RENBELIX_Set_Name_and_Enable(Item As Integer, Text As String)
@@ -462,36 +462,36 @@ Partial Public Class Main
             Temp = CStr(Item) & ": " & Text.TrimEnd(Chr(32)) & CStr(IIf(PowerOn_F, " (PowerOn)", ""))
         End If
 
-        GetItem(3)(Item + 19).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
-        GetItem(3)(Item + 19).Enabled = CBool(IIf(IsNothing(Text), False, True))
-        GetItem(3)(Item + 19).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
-        GetItem(3)(Item + 19).Text = Temp
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Enabled = CBool(IIf(IsNothing(Text), False, True))
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Text = Temp
     End Sub
 
     Public Sub MenuItem_RENBELIX_Font(Item As Integer, MyFont As Font)
-        GetItem(3)(Item + 19).Font = MyFont
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Font = MyFont
 
     End Sub
 
     Public Sub MenuItem_RENBELIX_Set_Enable(Item As Integer, state As Boolean)
-        GetItem(3)(Item + 19).Enabled = state
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Enabled = state
     End Sub
 
     Public Sub MenuItem_RENBELIX_Set_ToolTip(Item As Integer, TT As String)
-        GetItem(3)(Item + 19).ToolTipText = TT
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).ToolTipText = TT
     End Sub
 
     Public Sub MenuItem_RENBELIX_Set_Visible(Item As Integer, state As Boolean)
-        GetItem(3)(Item + 19).Visible = state
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Visible = state
     End Sub
 
     Public Function MenuItem_Project_Get_Name(Item As Integer) As String
-        MenuItem_Project_Get_Name = GetItem(2)(Item + 12).Text
+        MenuItem_Project_Get_Name = GetItem(C_MenuItem_Project)(Item + C_Project_Preset1To20_MenuOffset).Text
     End Function
 
     Public Sub MenuItem_Project_Set_Name(Item As Integer, Text As String, Description As String)
-        With GetItem(2)
-            Item += 12
+        With GetItem(C_MenuItem_Project)
+            Item += C_Project_Preset1To20_MenuOffset
             .Item(Item).Text = Text
             .Item(Item).ToolTipText = Description
             If .Item(Item).Text.Contains("-empty-") Then
@@ -503,8 +503,8 @@ Partial Public Class Main
     End Sub
 
     Public Sub MenuItem_Project_Set_Enable(Item As Integer, state As Boolean)
-        With GetItem(2)
-            Item += 12
+        With GetItem(C_MenuItem_Project)
+            Item += C_Project_Preset1To20_MenuOffset
             .Item(Item).Enabled = state
             If .Item(Item).Text.Contains("-empty-") Then
                 .Item(Item).Font = New Font("Segoe UI", 12, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -515,7 +515,7 @@ Partial Public Class Main
     End Sub
 
     Public Sub MenuItem_Project_Set_Visible(Item As Integer, state As Boolean)
-        GetItem(2)(Item + 12).Visible = state
+        GetItem(C_MenuItem_Project)(Item + C_Project_Preset1To20_MenuOffset).Visible = state
     End Sub
 
 #End Region

@@ -298,13 +298,13 @@ Partial Public Class Main
         AddHandler SystemEvents.SessionSwitch, AddressOf SystemEvents_SessionSwitch
 
         For ProjectNr = 1 To 20
-            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseUp, AddressOf Menu_Presets_MouseUp
-            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseDown, AddressOf Menu_Presets_MouseDown
-            AddHandler Me.GetItem(2)(ProjectNr + 12).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
-            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseUp, AddressOf Menu_RENBELIX_MouseUp
-            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseDown, AddressOf Menu_RENBELIX_MouseDown
-            AddHandler Me.GetItem(3)(ProjectNr + 19).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
-            AddHandler Me.GetItem(4)(ProjectNr + 2).Click, AddressOf Menu_FP_Click
+            AddHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseUp, AddressOf Menu_Presets_MouseUp
+            AddHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseDown, AddressOf Menu_Presets_MouseDown
+            AddHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            AddHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseUp, AddressOf Menu_RENBELIX_MouseUp
+            AddHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseDown, AddressOf Menu_RENBELIX_MouseDown
+            AddHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            AddHandler Me.GetItem(C_MenuItem_FP)(ProjectNr + 2).Click, AddressOf Menu_FP_Click
         Next
     End Sub
 
@@ -318,19 +318,19 @@ Partial Public Class Main
             ' Detaches the same three handlers per item that Main_Load attached to the 20 preset,
             ' 20 RENBELIX and 20 factory-preset items. The index offsets must stay in step with how
             ' many items come before the generated ones in each menu.
-            RemoveHandler Me.GetItem(2)(ProjectNr + 12).MouseUp, AddressOf Menu_Presets_MouseUp
-            RemoveHandler Me.GetItem(2)(ProjectNr + 12).MouseDown, AddressOf Menu_Presets_MouseDown
-            RemoveHandler Me.GetItem(2)(ProjectNr + 12).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            RemoveHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseUp, AddressOf Menu_Presets_MouseUp
+            RemoveHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseDown, AddressOf Menu_Presets_MouseDown
+            RemoveHandler Me.GetItem(C_MenuItem_Project)(ProjectNr + C_Project_Preset1To20_MenuOffset).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
         Next
 
         For ProjectNr = 1 To 20
-            RemoveHandler Me.GetItem(3)(ProjectNr + 19).MouseUp, AddressOf Menu_RENBELIX_MouseUp
-            RemoveHandler Me.GetItem(3)(ProjectNr + 19).MouseDown, AddressOf Menu_RENBELIX_MouseDown
-            RemoveHandler Me.GetItem(3)(ProjectNr + 19).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
+            RemoveHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseUp, AddressOf Menu_RENBELIX_MouseUp
+            RemoveHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseDown, AddressOf Menu_RENBELIX_MouseDown
+            RemoveHandler Me.GetItem(C_MenuItem_RENBELIX)(ProjectNr + C_RENBELIX_Preset1To20_MenuOffset).MouseMove, AddressOf Menu_PresetsRENBELIX_MouseMove
         Next
 
         For ProjectNr = 1 To 20
-            RemoveHandler Me.GetItem(4)(ProjectNr + 2).Click, AddressOf Menu_FP_Click
+            RemoveHandler Me.GetItem(C_MenuItem_FP)(ProjectNr + 2).Click, AddressOf Menu_FP_Click
         Next
     End Sub
 

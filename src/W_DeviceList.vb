@@ -252,9 +252,8 @@ Public Class W_DeviceList
         Dim Width_Table As Integer
 
         Dim AnzahlRows As Integer = G_NrOfConnectedDSCs
-        ' Sizing covers at most 10 rows (the value of UserNameColumn); further rows need the grid
-        ' to scroll.
-        If AnzahlRows > UserNameColumn Then AnzahlRows = UserNameColumn
+        ' Sizing covers at most 10 rows; further rows need the grid to scroll.
+        If AnzahlRows > 10 Then AnzahlRows = 10
 
         '                                          4 Mute + 4 Vol
         Dim MuteVolumeTableWidth As Integer = 4 * 25 + 4 * 40
@@ -262,15 +261,15 @@ Public Class W_DeviceList
         Dim StatusTableWidth As Integer = 40 + 215 + 80 + 150
 
         If B_Mute_and_Volume_state Then
-            ' UserStatusColumn (12) is used here as extra pixel width. Example with both groups
+            ' 12 is the extra pixel width of the form. Example with both groups
             ' shown and 2 devices: the table is 260+485 = 745 wide and the form 757. The form is
             ' 25+44+1+24 = 94 high and the grid 19+44+24 = 87.
-            Width = MuteVolumeTableWidth + StatusTableWidth + UserStatusColumn
+            Width = MuteVolumeTableWidth + StatusTableWidth + 12
             Width_Table = MuteVolumeTableWidth + StatusTableWidth
             Me.Size = New Size(Width, 25 + 22 * AnzahlRows + 1 + 24)
             DG_DeviceList.Size = New Size(Width_Table, 19 + 22 * AnzahlRows + 24)
         Else
-            Width = StatusTableWidth + UserStatusColumn
+            Width = StatusTableWidth + 12
             Width_Table = StatusTableWidth
             Me.Size = New Size(Width, 25 + 22 * AnzahlRows + 1 + 24)
             DG_DeviceList.Size = New Size(Width_Table, 19 + 22 * AnzahlRows + 24)
