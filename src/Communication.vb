@@ -430,47 +430,47 @@ Partial Module Communication
          Case 2
             Select Case Preset(0).WizardType
                Case 2
-                  G_FxLink = &H66
+                  G_FxLink = FxLink_te.eAHBLCHDL
                Case 3
                   G_FxLink = &H5E
                Case 4
                   G_FxLink = &H7E
                Case 5
-                  G_FxLink = &H5A
+                  G_FxLink = FxLink_te.eAHBHCLDL
             End Select
          Case 3
             Select Case Preset(0).WizardType
                Case 2
-                  G_FxLink = &H66
+                  G_FxLink = FxLink_te.eAHBLCHDL
                Case 3
-                  G_FxLink = &H6
+                  G_FxLink = FxLink_te.eAHBL
                Case 4
-                  G_FxLink = &H6
+                  G_FxLink = FxLink_te.eAHBL
                Case 5
-                  G_FxLink = &H5A
+                  G_FxLink = FxLink_te.eAHBHCLDL
                Case 0
-                  G_FxLink = &H6
+                  G_FxLink = FxLink_te.eAHBL
             End Select
          Case 4
             Select Case Preset(0).WizardType
                Case 3
-                  G_FxLink = &H58
+                  G_FxLink = FxLink_te.eBHCLDL
                Case 4
-                  G_FxLink = &H18
+                  G_FxLink = FxLink_te.eBHCL
                Case 0
-                  G_FxLink = &H18
+                  G_FxLink = FxLink_te.eBHCL
             End Select
          Case 5
             Select Case Preset(0).WizardType
                Case 4
-                  G_FxLink = &H60
+                  G_FxLink = FxLink_te.eCHDL
                Case 0
-                  G_FxLink = &H60
+                  G_FxLink = FxLink_te.eCHDL
             End Select
          Case 6
-            G_FxLink = &H12
+            G_FxLink = FxLink_te.eAHCL
          Case 7
-            G_FxLink = &H48
+            G_FxLink = FxLink_te.eBHDL
       End Select
    End Sub
 

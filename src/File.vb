@@ -541,7 +541,7 @@ Module File
                     With DirectCast(.Item(PosOf_Menu_File_RencentProjects), ToolStripMenuItem)
                         With .DropDownItems
 
-                            If MyModel <> 0 Then
+                            If MyModel <> RENBELIX_Model_e.RENBELIX_Not_Yet_Defined Then
                                 Select Case MyModel
                                     Case RENBELIX_Model_e.RENBELIX_2_2_STD
                                         ' FileExtensions holds the extensions without their dot,
@@ -1417,8 +1417,8 @@ Module File
         RENBELIX_Model = Get_Valid_RENBELIX_Model()
 
         Try
-            ' A model value of 0 falls back to Settings_RENBELIX_Model for the file type.
-            If RENBELIX_Model = 0 Then
+            ' An undefined model falls back to Settings_RENBELIX_Model for the file type.
+            If RENBELIX_Model = RENBELIX_Model_e.RENBELIX_Not_Yet_Defined Then
                 RENBELIX_Model = Settings_RENBELIX_Model
             End If
 

@@ -87,7 +87,7 @@ Partial Public Class MyForm
             Dim cp As CreateParams = MyBase.CreateParams
             If Not aeroEnabled Then
                 ' CS_DROPSHADOW is the class-style shadow, used only when DWM composition is off.
-                cp.ClassStyle = cp.ClassStyle Or &H20000
+                cp.ClassStyle = cp.ClassStyle Or NativeConstants.CS_DROPSHADOW
                 Return cp
             Else
                 Return cp
@@ -102,7 +102,7 @@ Partial Public Class MyForm
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
         Select Case m.Msg
-            Case &H85 'WM_NCPAINT
+            Case NativeConstants.WM_NCPAINT
                 Dim v As Integer = 2
                 If aeroEnabled Then
                     NativeMethods.DwmSetWindowAttribute(Me.Handle, 2, v, 4)

@@ -1476,9 +1476,8 @@ Module MyHIDModule
 
                 Do
 
-                    ' Desired access 0 opens the path only to query attributes. Share mode 3 is
-                    ' read|write, and creation mode 3 is OPEN_EXISTING.
-                    tmp = FileIO.CreateFile(lastDevicePathName(ArrayCell), 0, &H3, IntPtr.Zero, &H3, 0, 0)
+                    ' Desired access 0 opens the path only to query attributes.
+                    tmp = FileIO.CreateFile(lastDevicePathName(ArrayCell), 0, FileIO.FILE_SHARE_READ Or FileIO.FILE_SHARE_WRITE, IntPtr.Zero, FileIO.OPEN_EXISTING, 0, 0)
 
                     If Not tmp.IsInvalid Then
 

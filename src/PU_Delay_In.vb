@@ -198,7 +198,7 @@ Public Class PU_Delay_In
 
         If IsNumeric(TB_Delay.Text) Then
             ' 38 and 40 are the Up and Down arrow key codes.
-            If (e.KeyCode = 38) Then
+            If (e.KeyCode = Keys.Up) Then
                 ' On refusal the key stays unhandled and the value unchanged.
                 If Not Communication.Handle_Password(Communication.ePassword.Verify_if_RC_on, G_MasterRENBELIX) Then
                     Exit Sub
@@ -208,7 +208,7 @@ Public Class PU_Delay_In
                 Inc_Dec_Value(1, L_Delay, InOrCh)
                 e.Handled = True
             End If
-            If (e.KeyCode = 40) Then
+            If (e.KeyCode = Keys.Down) Then
                 If Not Communication.Handle_Password(Communication.ePassword.Verify_if_RC_on, G_MasterRENBELIX) Then
                     Exit Sub
                 End If

@@ -533,9 +533,9 @@ Public Class W_DeviceList
             Dim CP As CreateParams = MyBase.CreateParams
 
             If Not aeroEnabled Then
-                ' &H20000 is CS_DROPSHADOW. It is used only when desktop composition is off;
-                ' otherwise DWM draws the shadow.
-                CP.ClassStyle = CP.ClassStyle Or &H20000
+                ' The class-style shadow is used only when desktop composition is off; otherwise
+                ' DWM draws the shadow.
+                CP.ClassStyle = CP.ClassStyle Or NativeConstants.CS_DROPSHADOW
                 Return CP
             Else
                 Return CP
@@ -548,7 +548,7 @@ Public Class W_DeviceList
             ' &H85 is WM_NCPAINT. Enabling non-client rendering (attribute 2, value 2) and
             ' extending the frame 1 px at the bottom lets DWM draw a shadow around the borderless
             ' window.
-            Case &H85
+            Case NativeConstants.WM_NCPAINT
                 Dim val As Integer = 2
                 If (aeroEnabled) Then
                     NativeMethods.DwmSetWindowAttribute(Me.Handle, 2, val, 4)

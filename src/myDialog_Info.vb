@@ -164,7 +164,7 @@ Public Class myDialog_Info
       Dim cp As CreateParams = MyBase.CreateParams
       If Not aeroEnabled Then
         ' CS_DROPSHADOW gives a shadow when DWM composition is off.
-        cp.ClassStyle = cp.ClassStyle Or &H20000
+        cp.ClassStyle = cp.ClassStyle Or NativeConstants.CS_DROPSHADOW
         Return cp
       Else
         Return cp
@@ -174,7 +174,7 @@ Public Class myDialog_Info
 
   Protected Overrides Sub WndProc(ByRef m As Message)
     Select Case m.Msg
-      Case &H85
+      Case NativeConstants.WM_NCPAINT
         Dim val As Integer = 2
         If aeroEnabled Then
           ' Attribute 2 with value 2 turns DWM rendering of the non-client area on; the 1 pixel
