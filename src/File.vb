@@ -722,7 +722,7 @@ Module File
                             If myDialog_Select2Preset.ShowDialog(Main) = Windows.Forms.DialogResult.OK Then
                                 ' Source entries read "Nr: Name", and the number is the text
                                 ' before the first colon, so "12: Live" gives 12.
-                                NewPresetNr = Convert.ToByte(Left(CType(myDialog_Select2Preset.PresetNrFrom.SelectedItem, String), CType(InStr(CType(myDialog_Select2Preset.PresetNrFrom.SelectedItem, String), ":") - 1, Integer)))
+                                NewPresetNr = Convert.ToByte(Left(CType(myDialog_Select2Preset.PresetNrFrom.SelectedItem, String), InStr(CType(myDialog_Select2Preset.PresetNrFrom.SelectedItem, String), ":") - 1))
                                 ' The target list holds presets 1 to 20 in order, so the slot is
                                 ' the index plus 1.
                                 ToPresetNr = (myDialog_Select2Preset.PresetNrTo.SelectedIndex + 1)

@@ -780,7 +780,6 @@ Public Module FilterRoutines
         Dim ReQua As Double
         Dim ImQua As Double
         Dim deg As Double
-        Dim tmpSinge As Single
 
         Dim A(2) As Double
         Dim B(2) As Double
@@ -837,8 +836,7 @@ Public Module FilterRoutines
 
         ' A zero denominator gives an infinite level rather than an exception, since this is
         ' Double arithmetic.
-        tmpSinge = 20 * System.Math.Log10(System.Math.Sqrt(Ok1 / Ok2))
-        Amp = tmpSinge
+        Amp = 20 * System.Math.Log10(System.Math.Sqrt(Ok1 / Ok2))
         ' Im = 0 gives an infinite ratio, and Atan returns plus or minus 90; if Re is 0 as
         ' well, the result is NaN.
         deg = (System.Math.Atan(-Re / Im)) * 180 / Math.PI

@@ -200,7 +200,7 @@ Module Filterkurven
             End If
             ' Input EQ curves are visible only on the input tab, and only when both the single
             ' filter and AllEQOnOff are on.
-            Main.UC_Graph1.Chart1.Series(CStr("InputEQ" & I)).Enabled = FilterOn_F
+            Main.UC_Graph1.Chart1.Series("InputEQ" & I).Enabled = FilterOn_F
         Next I
 
         For I = 1 To 4
@@ -220,8 +220,8 @@ Module Filterkurven
             Else
                 CourveOn_F = False
             End If
-            Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & I)).Enabled = CourveOn_F
-            Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & I)).BorderWidth = BW
+            Main.UC_Graph1.Chart1.Series("InputSumAmp" & I).Enabled = CourveOn_F
+            Main.UC_Graph1.Chart1.Series("InputSumAmp" & I).BorderWidth = BW
         Next I
 
         'showing In-Add-Courves in channel tab
@@ -235,23 +235,23 @@ Module Filterkurven
                     ' curves of inputs 1 and 3.
                     If ((1 << i) And iDO_Input_Routing) > 0 Then
                         InSumNr = CByte(i + 1)
-                        Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InSumNr)).Enabled = True
-                        Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InSumNr)).BorderWidth = 1
+                        Main.UC_Graph1.Chart1.Series("InputSumAmp" & InSumNr).Enabled = True
+                        Main.UC_Graph1.Chart1.Series("InputSumAmp" & InSumNr).BorderWidth = 1
                     End If
                 Next
             Else
                 ' The old routing stores one zero-based input index, so the matching input sum is
                 ' value + 1.
                 InSumNr = CByte(CByte(Preset(0).Channel(GlobalChNr).Input_Routing) + 1)
-                Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InSumNr)).Enabled = True
-                Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InSumNr)).BorderWidth = 3
+                Main.UC_Graph1.Chart1.Series("InputSumAmp" & InSumNr).Enabled = True
+                Main.UC_Graph1.Chart1.Series("InputSumAmp" & InSumNr).BorderWidth = 3
             End If
         End If
 
         'showing total Input-Add-Courves
         If GlobalInputOrChannel = eTabType.Input Then
             ' "All_Channels1" is the same-input sum and follows Ini_Sum_Channels on the input tab.
-            Main.UC_Graph1.Chart1.Series(CStr("All_Channels" & 1)).Enabled = File.Ini_Sum_Channels
+            Main.UC_Graph1.Chart1.Series("All_Channels" & 1).Enabled = File.Ini_Sum_Channels
         End If
 
     End Sub
@@ -276,7 +276,7 @@ Module Filterkurven
                 ' A channel with no input chosen shows none of its filter curves.
                 If Preset(0).Channel(GlobalChNr).Input_Routing = eInput_Routing.NoInputChosen Then CourveOn_F = False
             End If
-            Main.UC_Graph1.Chart1.Series(CStr("FilterAndEQ" & I)).Enabled = CourveOn_F
+            Main.UC_Graph1.Chart1.Series("FilterAndEQ" & I).Enabled = CourveOn_F
         Next I
         For I = 1 To 4
             If Main.NewFunctionForTeldaRio_InputRouting Then
@@ -316,14 +316,14 @@ Module Filterkurven
                         CourveOn_F = False
                     End If
             End Select
-            Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & I)).BorderWidth = BW
-            Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & I)).Enabled = CourveOn_F
+            Main.UC_Graph1.Chart1.Series("SingleChannel" & I).BorderWidth = BW
+            Main.UC_Graph1.Chart1.Series("SingleChannel" & I).Enabled = CourveOn_F
         Next I
 
         CourveOn_F = False
         ' "All_Channels2" follows Ini_Sum_All_Channels on both tabs.
         If File.Ini_Sum_All_Channels Then CourveOn_F = True
-        Main.UC_Graph1.Chart1.Series(CStr("All_Channels" & 2)).Enabled = CourveOn_F
+        Main.UC_Graph1.Chart1.Series("All_Channels" & 2).Enabled = CourveOn_F
 
         If GlobalInputOrChannel = eTabType.Channel Then
             CourveOn_F = File.Ini_Sum_Channels
@@ -331,7 +331,7 @@ Module Filterkurven
                 If Preset(0).Channel(GlobalChNr).Input_Routing = eInput_Routing.NoInputChosen Then CourveOn_F = False
             End If
             ' On the channel tab this overrides the value ShowInCourves gave "All_Channels1".
-            Main.UC_Graph1.Chart1.Series(CStr("All_Channels" & 1)).Enabled = CourveOn_F
+            Main.UC_Graph1.Chart1.Series("All_Channels" & 1).Enabled = CourveOn_F
         End If
     End Sub
 
@@ -470,7 +470,7 @@ Module Filterkurven
         Next I
         ' Index picks the series: 1 is "All_Channels1" (same input) and 2 is "All_Channels2" (all
         ' channels).
-        Main.UC_Graph1.Chart1.Series(CStr("All_Channels" & Index)).Points.DataBindXY(XAxisValues, ChSumA.Data)
+        Main.UC_Graph1.Chart1.Series("All_Channels" & Index).Points.DataBindXY(XAxisValues, ChSumA.Data)
         If TEST_ShowCourve Then ShowCourve_in_Textbox()
     End Sub
 
@@ -484,7 +484,7 @@ Module Filterkurven
             ' Index 1 sums channels for the selected input. Index 2 sums all channels, and its
             ' SumInNr is not used.
             DrawSumChannels(ChSumA_SameIn, ChSumP_SameIn, 1, NrOfAvailableChannels, 1, CByte(GlobalInNr))
-            DrawSumChannels(ChSumA_AllCh, ChSumP_AllCh, 1, NrOfAvailableChannels, 2, CByte(0))
+            DrawSumChannels(ChSumA_AllCh, ChSumP_AllCh, 1, NrOfAvailableChannels, 2, 0)
         End If
         If GlobalInputOrChannel = eTabType.Channel Then
             'Add all Ins to selected channel
@@ -493,7 +493,7 @@ Module Filterkurven
                 ' data.
                 If CByte(Preset(0).Channel(GlobalChNr).Input_Routing) <> eInput_Routing.NoInputChosen Then
                     DrawSumChannels(ChSumA_SameIn, ChSumP_SameIn, 1, NrOfAvailableChannels, 1, CByte(Preset(0).Channel(GlobalChNr).Input_Routing))
-                    DrawSumChannels(ChSumA_AllCh, ChSumP_AllCh, 1, NrOfAvailableChannels, 2, CByte(0))
+                    DrawSumChannels(ChSumA_AllCh, ChSumP_AllCh, 1, NrOfAvailableChannels, 2, 0)
                 End If
             Else
                 DrawSumChannels(ChSumA_SameIn, ChSumP_SameIn, 1, NrOfAvailableChannels, 1, CByte(Preset(0).Channel(GlobalChNr).Input_Routing))
@@ -683,7 +683,7 @@ Module Filterkurven
                                 DrawOneFilter(InputNr2, I, Preset(0).Input(InputNr2).CoeSet(I), ChGainDB_Mono, InCourves(InputNr2).InputEQAmp(I).Data, InCourves(InputNr2).InputEQPha(I).Data, ArrayInputEQ(InputNr2).A_InputEQ(I).FilterTypeItem)
                                 Get_PointFc_And_Label(CByte(InputNr2), CByte(I), eTabType.Input)
                                 If InputNr2 = GlobalInNr Or InputNr = &HFF Then      'nur für das Anzeigen der Werte und für den Filter, der gerade geändert wird
-                                    Main.UC_Graph1.Chart1.Series(CStr("InputEQ" & I)).Points.DataBindXY(XAxisValues, InCourves(GlobalInNr).InputEQAmp(I).Data)
+                                    Main.UC_Graph1.Chart1.Series("InputEQ" & I).Points.DataBindXY(XAxisValues, InCourves(GlobalInNr).InputEQAmp(I).Data)
                                     Set_PointFc_And_Lable_EQ_And_XOVER(CByte(InputNr2), CByte(I), eTabType.Input)
                                 End If
                             End If
@@ -705,17 +705,17 @@ Module Filterkurven
                         End If
                     Next CoeNr
                 Next PointNr
-                Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InputNr2)).Points.DataBindXY(XAxisValues, InCourves(InputNr2).SumA.Data)
+                Main.UC_Graph1.Chart1.Series("InputSumAmp" & InputNr2).Points.DataBindXY(XAxisValues, InCourves(InputNr2).SumA.Data)
                 If Preset(0).Input(InputNr2).PointLabelA < DefaultPointInLableA(InputNr2) Then Preset(0).Input(InputNr2).PointLabelA = DefaultPointInLableA(InputNr2)
                 If Preset(0).Input(InputNr2).PointLabelB > DefaultPointInLableB(InputNr2) Then Preset(0).Input(InputNr2).PointLabelB = DefaultPointInLableB(InputNr2)
                 If GlobalInNr = InputNr2 And GlobalInputOrChannel = eTabType.Input Then     'nur den welcher Kanal gerade aktiv ist, mit dem Point-Image anzeigen
                     ' Only the selected input on the input tab gets the highlighted marker image;
                     ' the image lists are indexed from 0.
-                    Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InputNr2)).Points(CInt(Preset(0).Input(InputNr2).PointLabelA)).MarkerImage = Main.UC_Graph1.Res_In_Image_selected(InputNr2 - 1)
-                    Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InputNr2)).Points(CInt(Preset(0).Input(InputNr2).PointLabelB)).MarkerImage = Main.UC_Graph1.Res_In_Image_selected(InputNr2 - 1)
+                    Main.UC_Graph1.Chart1.Series("InputSumAmp" & InputNr2).Points(CInt(Preset(0).Input(InputNr2).PointLabelA)).MarkerImage = Main.UC_Graph1.Res_In_Image_selected(InputNr2 - 1)
+                    Main.UC_Graph1.Chart1.Series("InputSumAmp" & InputNr2).Points(CInt(Preset(0).Input(InputNr2).PointLabelB)).MarkerImage = Main.UC_Graph1.Res_In_Image_selected(InputNr2 - 1)
                 Else
-                    Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InputNr2)).Points(CInt(Preset(0).Input(InputNr2).PointLabelA)).MarkerImage = Main.UC_Graph1.Res_In_Image(InputNr2 - 1)
-                    Main.UC_Graph1.Chart1.Series(CStr("InputSumAmp" & InputNr2)).Points(CInt(Preset(0).Input(InputNr2).PointLabelB)).MarkerImage = Main.UC_Graph1.Res_In_Image(InputNr2 - 1)
+                    Main.UC_Graph1.Chart1.Series("InputSumAmp" & InputNr2).Points(CInt(Preset(0).Input(InputNr2).PointLabelA)).MarkerImage = Main.UC_Graph1.Res_In_Image(InputNr2 - 1)
+                    Main.UC_Graph1.Chart1.Series("InputSumAmp" & InputNr2).Points(CInt(Preset(0).Input(InputNr2).PointLabelB)).MarkerImage = Main.UC_Graph1.Res_In_Image(InputNr2 - 1)
                 End If
             End If
         Next InputNr2
@@ -782,7 +782,7 @@ Module Filterkurven
                                         DrawOneFilter(PegelViewNr, I, Preset(0).Channel(PegelViewNr).CoeSet(I), CSng(Preset(0).Channel(PegelViewNr).Gain), ChCourves(PegelViewNr).FilterAndEQAmp(I).Data, ChCourves(PegelViewNr).FilterAndEQPha(I).Data, ArrayFilterEQ(PegelViewNr).A_FilterAndEQ(I).FilterTypeItem)
                                         Get_PointFc_And_Label(CByte(PegelViewNr), CByte(I), eTabType.Channel)
                                         If PegelViewNr = GlobalChNr Then      'nur für das Anzeigen der Werte
-                                            Main.UC_Graph1.Chart1.Series(CStr("FilterAndEQ" & I)).Points.DataBindXY(XAxisValues, ChCourves(GlobalChNr).FilterAndEQAmp(I).Data)
+                                            Main.UC_Graph1.Chart1.Series("FilterAndEQ" & I).Points.DataBindXY(XAxisValues, ChCourves(GlobalChNr).FilterAndEQAmp(I).Data)
                                             Set_PointFc_And_Lable_EQ_And_XOVER(CByte(PegelViewNr), CByte(I), eTabType.Channel)
                                         End If
                                     End If
@@ -860,15 +860,15 @@ Module Filterkurven
                         End If
 
                     Next PointNr
-                    Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Points.DataBindXY(XAxisValues, ChCourves(PegelViewNr).SumA.Data)
+                    Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Points.DataBindXY(XAxisValues, ChCourves(PegelViewNr).SumA.Data)
                     If Main.NewFunctionForTeldaRio_InputRouting Then
                         ' The line turns gray for a muted channel and, with the new routing, for a
                         ' channel with no input.
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Color =
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Color =
                             CType(IIf((Preset(0).Channel(PegelViewNr).Mute Or Preset(0).Channel(PegelViewNr).Input_Routing = 0),
                                       LineColor_Mute, System.Drawing.Color.OliveDrab), Color)
                     Else
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Color =
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Color =
                             CType(IIf((Preset(0).Channel(PegelViewNr).Mute), LineColor_Mute, System.Drawing.Color.OliveDrab), Color)
                     End If
 
@@ -878,7 +878,7 @@ Module Filterkurven
                     AddMarker(PegelViewNr, 7)   'Marker auf der Kurve anzeigen
 
                     If PegelViewNr = GlobalChNr And GlobalInputOrChannel = eTabType.Channel Then    'nur dem welcher Kanal gerade aktiv ist, mit dem Point-Image anzeigen
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).BorderWidth = BorderWidth_Selected_Sum
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).BorderWidth = BorderWidth_Selected_Sum
                     End If
                     If Preset(0).Channel(PegelViewNr).PointLabelA = DefaultPointChLableA(PegelViewNr) Then      'wenn kein Pegel -> setzte sie in die Ecke
                         If System.Math.Abs(ChCourves(PegelViewNr).SumA.Data(0)) > 3 Then Preset(0).Channel(PegelViewNr).PointLabelA = DefaultPointChLableA(PegelViewNr)
@@ -897,16 +897,16 @@ Module Filterkurven
                         Else
                             LableName = CStr(IIf(Preset(0).Channel(PegelViewNr).Mute, Main.UC_Graph1.Res_Ch_Image_selected_mute(PegelViewNr - 1), Main.UC_Graph1.Res_Ch_Image_selected(PegelViewNr - 1)))
                         End If
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelA)).MarkerImage = LableName
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelB)).MarkerImage = LableName
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelA)).MarkerImage = LableName
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelB)).MarkerImage = LableName
                     Else
                         If Main.NewFunctionForTeldaRio_InputRouting Then
                             LableName = CStr(IIf((Preset(0).Channel(PegelViewNr).Mute Or (Preset(0).Channel(PegelViewNr).Input_Routing = 0)), Main.UC_Graph1.Res_Ch_Image_mute(PegelViewNr - 1), Main.UC_Graph1.Res_Ch_Image(PegelViewNr - 1)))
                         Else
                             LableName = CStr(IIf(Preset(0).Channel(PegelViewNr).Mute, Main.UC_Graph1.Res_Ch_Image_mute(PegelViewNr - 1), Main.UC_Graph1.Res_Ch_Image(PegelViewNr - 1)))
                         End If
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelA)).MarkerImage = LableName
-                        Main.UC_Graph1.Chart1.Series(CStr("SingleChannel" & PegelViewNr)).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelB)).MarkerImage = LableName
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelA)).MarkerImage = LableName
+                        Main.UC_Graph1.Chart1.Series("SingleChannel" & PegelViewNr).Points(CInt(Preset(0).Channel(PegelViewNr).PointLabelB)).MarkerImage = LableName
                     End If
                 End If
             End If

@@ -262,8 +262,7 @@ Partial Public Class Main
     End Sub
 
     Private Sub Menu_File_OpenProjectLocation_Click(sender As Object, e As EventArgs) Handles Menu_File_OpenProjectLocation.Click
-        Dim File As String = Ini_LastUsedPath
-        System.Diagnostics.Process.Start("explorer.exe", File)
+        System.Diagnostics.Process.Start("explorer.exe", Ini_LastUsedPath)
     End Sub
 
     Private Sub Menu_File_Exit_Click(sender As Object, e As EventArgs) Handles Menu_File_Exit.Click
@@ -313,7 +312,7 @@ Partial Public Class Main
         If CB_RC_OnOff.Checked Then
             'Es kann ein Eingabe - Buffer Overflow entstehen, bedingt dadurch, das im HID Recievethread
             '   pakete aus den alten Queue buffer stammen.
-            RENBELIX_Status(CInt(G_USBNr)).HID.FlushQueue(RENBELIX_Status(CInt(G_USBNr)).HID_Handle)
+            RENBELIX_Status(G_USBNr).HID.FlushQueue(RENBELIX_Status(G_USBNr).HID_Handle)
 
             ' Write mode pushes local settings to the RENBELIX and needs the password. Read mode pulls
             ' settings without one.
@@ -463,7 +462,7 @@ Partial Public Class Main
         End If
 
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
-        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Enabled = CBool(IIf(IsNothing(Text), False, True))
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Enabled = Not IsNothing(Text)
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Text = Temp
     End Sub

@@ -556,7 +556,7 @@ Partial Public Class Main
                     SelectedPresetNr = myDialog_PowerOnPreset.GetPresetNr    ' Hole die PresetNr
                     ' A selected item whose text begins with f is a factory preset, e.g. an item
                     ' starting "f 2" gives FromFP True.
-                    FromFP = CBool(IIf(Strings.Left(CStr(myDialog_PowerOnPreset.PresetNr.SelectedItem), 1) = "f", True, False))
+                    FromFP = (Strings.Left(CStr(myDialog_PowerOnPreset.PresetNr.SelectedItem), 1) = "f")
 
                     If Select_And_Set_PowerOn_Preset(SelectedPresetNr, FromFP) Then
 

@@ -714,7 +714,7 @@ Partial Public Class Main
 
             ' True only when the bootloader version contains "b1.04.". Such a device shows the
             ' Factory Presets menu whatever its model.
-            If Not IsNothing(RENBELIX_Status(G_MasterRENBELIX).BootloaderVersion) Then Dragon_Bootloader = CBool(IIf(RENBELIX_Status(G_MasterRENBELIX).BootloaderVersion.Contains("b1.04."), True, False))
+            If Not IsNothing(RENBELIX_Status(G_MasterRENBELIX).BootloaderVersion) Then Dragon_Bootloader = RENBELIX_Status(G_MasterRENBELIX).BootloaderVersion.Contains("b1.04.")
 
         End If
 

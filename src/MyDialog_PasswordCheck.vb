@@ -27,8 +27,8 @@ Public Class MyDialog_PasswordCheck
             Case System.Windows.Forms.MouseButtons.Left
                 ' Cursor at screen (400,300) with offset (15,61) puts the form at Left 385, Top
                 ' 239.
-                Top = CInt(System.Windows.Forms.Cursor.Position.Y) - CurrentPosition.Y
-                Left = CInt(System.Windows.Forms.Cursor.Position.X) - CurrentPosition.X
+                Top = System.Windows.Forms.Cursor.Position.Y - CurrentPosition.Y
+                Left = System.Windows.Forms.Cursor.Position.X - CurrentPosition.X
             Case System.Windows.Forms.MouseButtons.None
                 Return
             Case Else

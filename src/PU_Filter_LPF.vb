@@ -103,7 +103,7 @@ Public Class PU_Filter_LPF
     Public Sub Open(ByVal P_SingleFilterOrEQ As Class_Filter, ByVal P_LPorHP As Boolean)
         ' we can perform some extra operations here, because the object is not fully instantiated
         ' as it is in ShowDialog before it is shown  
-        L_Header.Text = "Channel " + Chr((GlobalChNr + CInt(Asc("A"))) - 1) + " - LPF"
+        L_Header.Text = "Channel " + Chr((GlobalChNr + Asc("A")) - 1) + " - LPF"
         ' DoNotFire stays set while the buttons are filled in, so the handlers that test it skip
         ' the password check and write nothing to the filter.
         DoNotFire = True

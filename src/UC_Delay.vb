@@ -43,14 +43,13 @@ Public Class UC_Delay
             Return DelayOnOff.Enabled
         End Get
         Set(ByVal value As Boolean)
-            Dim test As Boolean = True
             DelayOnOff.Enabled = value
 
             Select Case DelayOnOff.Enabled
                 Case False
                     DelayOnOff.FlatAppearance.CheckedBackColor = Color.WhiteSmoke
 
-                Case test
+                Case True
                     DelayOnOff.FlatAppearance.CheckedBackColor = Color.Peru
             End Select
 

@@ -345,8 +345,7 @@ Partial Public Class UC_Overview
         MyButton.MyText = GetDelayText(MyButton, Delay)
     End Sub
     Public Function GetDelayText(ByVal MyButton As MyButton, ByVal Delay As Class_Delay) As String
-        Dim TestEnable As Boolean = Delay.DelayOnOffChecked
-        SetMyButtonColors(MyButton, TestEnable)
+        SetMyButtonColors(MyButton, Delay.DelayOnOffChecked)
         Return Delay.Get_Actual_CB_Text(Class_Delay.eCB_Text_Style.eshort)
     End Function
     Public Sub SetDelayText_when_Unit_has_changed_from_PU_Delay_window(ByVal InChNr As Integer, ByVal InOrCh As Class_Delay.eInputOrChannel)

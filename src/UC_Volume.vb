@@ -227,7 +227,7 @@ Public Class UC_Volume
                     DropDownValue(n) = BitConverter.ToSingle(MyInputReportBuffer, 16 + 4 * (n - 1) + 1)           'In diesem Drop-down-Value steckt z.B. -99 bis +36 dB drin
                     LimiterGain(n) = BitConverter.ToSingle(MyInputReportBuffer, 32 + 4 * (n - 1) + 1)
                     ' Mute comes from Preset(0), not from the report.
-                    L_Ch_Mute1(n).Visible = CBool(IIf(Preset(0).Channel(n).Mute, True, False))     'Schriftzug muted? wurde von Sweep gestoppt
+                    L_Ch_Mute1(n).Visible = Preset(0).Channel(n).Mute     'Schriftzug muted? wurde von Sweep gestoppt
                     PB_Ch_Clip(n).Image = IIf((MyInputReportBuffer(53 + n) And &H80) <> 0, My.Resources.ResourceManager.GetObject("PNG_Clip"), My.Resources.ResourceManager.GetObject("PNG_Clip_Limiter_off"))
                     PB_Ch_Clip(n).Visible = CBool(IIf((MyInputReportBuffer(53 + n) And &H0) <> 0, False, Not (Preset(0).Channel(n).Mute)))
                     PB_Ch_Clip(n).Text = CStr(IIf((MyInputReportBuffer(53 + n) And &H0) <> 0, "Mute", PB_Ch_Clip(n).Text)) 'Schriftzug muted? wurde vom Pult gestoppt

@@ -124,8 +124,7 @@ Public Class W_DeviceList
                         ' IDs are limited to one byte. The column takes up to 3 digits, so input
                         ' such as 300 or 999 is typed fine but never sent.
                         If anzahl >= 0 And anzahl <= 255 Then
-                            Dim Suche As Integer = Convert.ToInt32(DG_DeviceList.Rows.Item(CurrentRow).Cells(UserIDColumn).Value)
-                            MyHIDModule.HID_Change_RENBELIX_ID(CurrentRow, Suche)
+                            MyHIDModule.HID_Change_RENBELIX_ID(CurrentRow, anzahl)
                         End If
                     End If
 
