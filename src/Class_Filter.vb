@@ -346,7 +346,7 @@ Public Class Class_Filter
         ' is done, and the flag is restored afterwards.
         If Not SetPoperty_DoNotRaiseEvent Then
             If SlopeLW_SelectedItem <> SlopeBW_SelectedItem Then
-                Dim PropertyExit = SetPoperty_DoNotRaiseEvent 'Setzen aber nicht lesen
+                Dim SavedDoNotRaiseEvent = SetPoperty_DoNotRaiseEvent 'Setzen aber nicht lesen
                 SetPoperty_DoNotRaiseEvent = True
                 Select Case SlopeBW_SelectedItem
                     Case "6dB", "12dB"
@@ -362,7 +362,7 @@ Public Class Class_Filter
                         SlopeLW_SelectedItem = "48dB"
                         SlopeLW_SelectedIndex = 3
                 End Select
-                SetPoperty_DoNotRaiseEvent = PropertyExit 'Den alten Wert wieder herstellen
+                SetPoperty_DoNotRaiseEvent = SavedDoNotRaiseEvent 'Den alten Wert wieder herstellen
             End If
         End If
     End Sub
@@ -378,12 +378,12 @@ Public Class Class_Filter
         Filter_RaiseEvent(GP)
         If Not SetPoperty_DoNotRaiseEvent Then
             If SlopeBW_SelectedItem <> SlopeLW_SelectedItem Then
-                Dim PropertyExit = SetPoperty_DoNotRaiseEvent 'Setzen aber nicht lesen
+                Dim SavedDoNotRaiseEvent = SetPoperty_DoNotRaiseEvent 'Setzen aber nicht lesen
                 SetPoperty_DoNotRaiseEvent = True
                 ' The item text is copied and SlopeBW_SelectedIndex is set to the matching slope index.
                 SlopeBW_SelectedItem = SlopeLW_SelectedItem
                 SlopeBW_SelectedIndex = 2 * SlopeLW_SelectedIndex + 1
-                SetPoperty_DoNotRaiseEvent = PropertyExit 'Den alten Wert wieder herstellen
+                SetPoperty_DoNotRaiseEvent = SavedDoNotRaiseEvent 'Den alten Wert wieder herstellen
             End If
         End If
     End Sub

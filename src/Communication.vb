@@ -1214,11 +1214,11 @@ Partial Module Communication
                      Case Else
                         For Si = 1 To NrOfAvailableInputs
                            If SendInNr(Si) > 0 And ReturnValue = True Then
-                              Dim sii As Byte
+                              Dim DoNotShowBit As Byte
                               ' SendInNr holds 0 when nothing is queued, 1 for a send that shows
                               ' values and 2 for one with DoNotShowValues. Subtracting 1 therefore
                               ' gives the bit placed at bit 7 of byte 5.
-                              sii = SendInNr(Si) - 1
+                              DoNotShowBit = SendInNr(Si) - 1
                               ' The queue entry is cleared before sending, so a failed send is
                               ' dropped rather than retried on the next tick. Entries after a
                               ' failure stay queued, because Exit For leaves them untouched.
@@ -1232,7 +1232,7 @@ Partial Module Communication
                               ' conversion throws into the Catch below.
                               MyOutputReportBuffer(5) = (Si - 1) _
                                                       + GlobalIndex * 2 ^ 4 _
-                                                      + sii * 2 ^ 7 _
+                                                      + DoNotShowBit * 2 ^ 7 _
                                                       + Convert.ToByte(SoftUpdate_F) * 2 ^ 2
                               ' Byte 62 carries the link bits in the low nibble and the link
                               ' number in the high nibble. Example: inputs 1 and 2 linked (&H3)
@@ -1276,8 +1276,8 @@ Partial Module Communication
                         If ReturnValue = True Then
                            For Ch = 1 To NrOfAvailableChannels
                               If SendChNr(Ch) > 0 Then
-                                 Dim chi As Byte
-                                 chi = SendChNr(Ch) - 1
+                                 Dim DoNotShowBit As Byte
+                                 DoNotShowBit = SendChNr(Ch) - 1
 
                                  SendChNr(Ch) = 0 'Kann gleich gemacht werden, da ResetState ja nichts gemacht wurde!
                                  ' Same packing as for inputs, with the zero-based channel in bits
@@ -1285,7 +1285,7 @@ Partial Module Communication
                                  ' no soft update gives 3 + 16 + 128 = 147 (&H93).
                                  MyOutputReportBuffer(5) = (Ch - 1) _
                                       + GlobalIndex * 2 ^ 4 _
-                                      + chi * 2 ^ 7 _
+                                      + DoNotShowBit * 2 ^ 7 _
                                       + Convert.ToByte(SoftUpdate_F) * 2 ^ 2
 
                                  ' Channels send the link state that Sync copied into the _Backup
@@ -1748,14 +1748,14 @@ Partial Module Communication
    ''' Places 16 name bytes at 6..21, padded with spaces the same way, with no protection byte.
    ''' </summary>
    Public Sub Write_RENBELIX_Name_To_OutBuf(ByVal Name As String)
-      Dim PresetNameByteArray(4) As Byte
+      Dim NameByteArray(4) As Byte
       Dim t As Integer
 
 
-      PresetNameByteArray = TextStringToByteArray(Name)
+      NameByteArray = TextStringToByteArray(Name)
       For t = 0 To 15
-         If t <= UBound(PresetNameByteArray) Then
-            MyOutputReportBuffer(6 + t) = PresetNameByteArray(t)
+         If t <= UBound(NameByteArray) Then
+            MyOutputReportBuffer(6 + t) = NameByteArray(t)
          Else
             MyOutputReportBuffer(6 + t) = &H20
          End If
@@ -2292,10 +2292,10 @@ Partial Module Communication
 
       ' The 20 used bits fit in the three low bytes, which are sent little-endian. Example:
       ' &H80005 (presets 1, 3 and 20) goes out as 05 00 08.
-      Dim ReadByteArray() As Byte = BitConverter.GetBytes(Used)
-      MyOutputReportBuffer(5) = ReadByteArray(0)
-      MyOutputReportBuffer(6) = ReadByteArray(1)
-      MyOutputReportBuffer(7) = ReadByteArray(2)
+      Dim UsedBytes() As Byte = BitConverter.GetBytes(Used)
+      MyOutputReportBuffer(5) = UsedBytes(0)
+      MyOutputReportBuffer(6) = UsedBytes(1)
+      MyOutputReportBuffer(7) = UsedBytes(2)
       If HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_SetDCPresetNr, USBNr, ChkInOrCh.CheckInOrCh, ePWCheck.CheckPW) = False Then
          Return False
       Else

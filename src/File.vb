@@ -708,7 +708,7 @@ Module File
     Public Function OpenSinglePreset_XML(ToSettings As SettingsOrProject) As Long
         Dim NewPresetNr As Integer
         Dim ToPresetNr As Integer
-        Dim MyExtension As String
+        Dim ImportedName As String
         Dim NewPresetName As String
 
         If FileOpen() Then
@@ -756,13 +756,13 @@ Module File
                         If myDialog_SelectPreset.ShowDialog = Windows.Forms.DialogResult.OK Then
                             NewPresetNr = myDialog_SelectPreset.GetPresetNr
                             ToPresetNr = 0
-                            ' In this branch MyExtension holds the preset's name from the file,
+                            ' In this branch ImportedName holds the preset's name from the file,
                             ' which becomes the name of slot 0.
-                            MyExtension = Preset_Names_from_File(NewPresetNr)
+                            ImportedName = Preset_Names_from_File(NewPresetNr)
                             XML_Filename = Main.OpenFileDialog1.FileName
-                            If FileOpenPresetsFromTo_XML(NewPresetNr, ToPresetNr, MyExtension) Then
-                                Main.MenuItem_Project_Set_Name(ToPresetNr, ToPresetNr & ": " & MyExtension, Preset(NewPresetNr).Description)
-                                Preset(ToPresetNr).Name = MyExtension
+                            If FileOpenPresetsFromTo_XML(NewPresetNr, ToPresetNr, ImportedName) Then
+                                Main.MenuItem_Project_Set_Name(ToPresetNr, ToPresetNr & ": " & ImportedName, Preset(NewPresetNr).Description)
+                                Preset(ToPresetNr).Name = ImportedName
                                 ' 21 lies outside 1 to 20 and tells the caller that slot 0 was
                                 ' replaced.
                                 Return (21)
@@ -866,17 +866,17 @@ Module File
     ''' converts to False.
     ''' </summary>
     Public Function FileOpen() As Boolean
-        Dim MyExtension As String
+        Dim FileFilter As String
         Dim MyModel As RENBELIX_Model_e
 
         MyModel = Get_Valid_RENBELIX_Model()
-        MyExtension = GetRENBELIXExtension(MyModel)
+        FileFilter = GetRENBELIXFileFilter(MyModel)
 
         ' Beim Aufrufen von FileOpen immer von den im Header definierten Ausgangspunkt starten
 
         Main.OpenFileDialog1.InitialDirectory = IIf(Ini_LastUsedPath <> "", Ini_LastUsedPath, "C:\")
         Main.OpenFileDialog1.FileName = IIf(Ini_LastUsedName <> "", Ini_LastUsedName, "")
-        Main.OpenFileDialog1.Filter = MyExtension
+        Main.OpenFileDialog1.Filter = FileFilter
 
         If Main.OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             G_Filename = Main.OpenFileDialog1.FileName
@@ -1439,7 +1439,7 @@ Module File
 
                 ' file extension using RENBELIX_Model
                 MyExtension = Convert_RENBELIX_Model_2_Extension(RENBELIX_Model)
-                Main.SaveFileDialog1.Filter = GetRENBELIXExtension(RENBELIX_Model)
+                Main.SaveFileDialog1.Filter = GetRENBELIXFileFilter(RENBELIX_Model)
                 DlgResult = Main.SaveFileDialog1.ShowDialog()
 
                 If DlgResult = Windows.Forms.DialogResult.OK Then
@@ -1619,19 +1619,19 @@ Module File
     ''' Builds an OpenFileDialog or SaveFileDialog filter from "text|pattern" pairs. An unknown
     ''' model gets all files plus every RENBELIX extension.
     ''' </summary>
-    Private Function GetRENBELIXExtension(ByVal MyModel As RENBELIX_Model_e) As String
+    Private Function GetRENBELIXFileFilter(ByVal MyModel As RENBELIX_Model_e) As String
         Dim i As Integer = G_MasterRENBELIX
 
         Select Case MyModel
-            Case RENBELIX_Model_e.RENBELIX_2_2_STD : GetRENBELIXExtension = "RENBELIX Files (*.22s)|*.22s"
-            Case RENBELIX_Model_e.RENBELIX_2_2_PRO : GetRENBELIXExtension = "RENBELIX Files (*.22p)|*.22p"
-            Case RENBELIX_Model_e.RENBELIX_2_4_PRO : GetRENBELIXExtension = "RENBELIX Files (*.24p)|*.24p"
-            Case RENBELIX_Model_e.RENBELIX_4_4_PRO : GetRENBELIXExtension = "RENBELIX Files (*.44p)|*.44p"
-            Case RENBELIX_Model_e.RENBELIX_202 : GetRENBELIXExtension = "RENBELIX Files (*.202)|*.202"
-            Case RENBELIX_Model_e.RENBELIX_404 : GetRENBELIXExtension = "RENBELIX Files (*.404)|*.404"
+            Case RENBELIX_Model_e.RENBELIX_2_2_STD : GetRENBELIXFileFilter = "RENBELIX Files (*.22s)|*.22s"
+            Case RENBELIX_Model_e.RENBELIX_2_2_PRO : GetRENBELIXFileFilter = "RENBELIX Files (*.22p)|*.22p"
+            Case RENBELIX_Model_e.RENBELIX_2_4_PRO : GetRENBELIXFileFilter = "RENBELIX Files (*.24p)|*.24p"
+            Case RENBELIX_Model_e.RENBELIX_4_4_PRO : GetRENBELIXFileFilter = "RENBELIX Files (*.44p)|*.44p"
+            Case RENBELIX_Model_e.RENBELIX_202 : GetRENBELIXFileFilter = "RENBELIX Files (*.202)|*.202"
+            Case RENBELIX_Model_e.RENBELIX_404 : GetRENBELIXFileFilter = "RENBELIX Files (*.404)|*.404"
             Case Else
 
-                GetRENBELIXExtension = " All Files (*.*)|*.*|RENBELIX (*.22s)|*.22s|RENBELIX (*.22p)|*.22p|RENBELIX (*.24p)|*.24p|RENBELIX (*.44p)|*.44p|RENBELIX (*.202)|*.202|RENBELIX (*.404)|*.404"
+                GetRENBELIXFileFilter = " All Files (*.*)|*.*|RENBELIX (*.22s)|*.22s|RENBELIX (*.22p)|*.22p|RENBELIX (*.24p)|*.24p|RENBELIX (*.44p)|*.44p|RENBELIX (*.202)|*.202|RENBELIX (*.404)|*.404"
         End Select
 
     End Function

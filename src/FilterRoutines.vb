@@ -270,7 +270,7 @@ Public Module FilterRoutines
     ''' </summary>
     Sub CalculateCoe(ByRef Filter As S_FilterSet, ByVal Fc As Decimal, ByVal Q As Decimal, ByVal GaindB As Decimal, ByVal FS As Decimal, ByVal OnOff As Boolean)
         Dim k As Long
-        Dim NrOfFilter As Long
+        Dim FilterOrder As Long
         Dim n As Long
         Dim K0 As Decimal
         Dim Wd As Decimal 'Wd = Frequenz RESCALED
@@ -295,8 +295,8 @@ Public Module FilterRoutines
         ' Slope is the order minus one, and NrOfBiQuad is the highest section index, not a
         ' count. Slope 3 gives order 4 and sections 0 and 1. Slope 2 gives order 3 and also
         ' sections 0 and 1, the last one first order.
-        NrOfFilter = Filter.Slope + 1
-        Dim NrOfBiQuad As Long = (NrOfFilter - 1) \ 2
+        FilterOrder = Filter.Slope + 1
+        Dim NrOfBiQuad As Long = (FilterOrder - 1) \ 2
 
         ' Prewarp for the bilinear transform: K0 is the warped corner in Hz. At FS 48000 and
         ' Fc 1000, K0 is about 1001.4 and Wd about 6292. Fc must stay below FS / 2, where the
@@ -357,12 +357,12 @@ Public Module FilterRoutines
                     Select Case Filter.C_HiLo
 
                         Case FilterRoutines.eDurchlassbereich.LoPass
-                            ' Row NrOfFilter - 1 of the bessel table supplies one pair per
+                            ' Row FilterOrder - 1 of the bessel table supplies one pair per
                             ' section, so the order must lie between 1 and 8. For odd orders
                             ' the last pair has a zero second value.
                             For l = 0 To NrOfBiQuad
-                                B0 = bessel(NrOfFilter - 1, l * 2)
-                                B1 = bessel(NrOfFilter - 1, l * 2 + 1)
+                                B0 = bessel(FilterOrder - 1, l * 2)
+                                B1 = bessel(FilterOrder - 1, l * 2 + 1)
 
                                 Q02 = (1 / (Beta02 + B0 * Beta01 + B1))
                                 CoeSet.a(l, 0) = Beta02 * Q02
@@ -375,8 +375,8 @@ Public Module FilterRoutines
 
                         Case FilterRoutines.eDurchlassbereich.HiPass
                             For i = 0 To NrOfBiQuad
-                                B0 = bessel(NrOfFilter - 1, i * 2)
-                                B1 = bessel(NrOfFilter - 1, i * 2 + 1)
+                                B0 = bessel(FilterOrder - 1, i * 2)
+                                B1 = bessel(FilterOrder - 1, i * 2 + 1)
 
                                 ' The high pass is the low pass with Beta replaced by 1 /
                                 ' Beta, each term multiplied through by Beta02.
@@ -439,7 +439,7 @@ Public Module FilterRoutines
                         ' becomes a second order Butterworth in section 0; order 8 becomes a
                         ' fourth order in sections 0 and 1. Dividing a Long rounds halves to
                         ' even, so an odd order such as 3 or 5 becomes 2.
-                        NrOfFilter /= 2
+                        FilterOrder /= 2
                         NrOfBiQuad \= 2
                     End If
                     For k = 0 To NrOfBiQuad
@@ -447,7 +447,7 @@ Public Module FilterRoutines
                         ' gives 120 degrees for k = 0 and exactly 180 degrees for k = 1, a
                         ' real pole at -Wd. For odd orders the last k always lands on 180
                         ' degrees.
-                        g = (2 * k + 1) / 2 / NrOfFilter + 0.5
+                        g = (2 * k + 1) / 2 / FilterOrder + 0.5
                         p(k) = Wd * System.Math.Cos(Math.PI * g)
                         qk(k) = Wd * System.Math.Sin(Math.PI * g)
                     Next
@@ -825,18 +825,18 @@ Public Module FilterRoutines
         ReQua = System.Math.Pow(Xre, 2)
         ImQua = System.Math.Pow(Xim, 2)
 
-        Dim Os1 As Double
-        Dim Os2 As Double
-        Dim Ok1 As Double
-        Dim Ok2 As Double
-        Os1 = System.Math.Pow(Yre, 2)
-        Os2 = System.Math.Pow(Yim, 2)
-        Ok1 = (ReQua + ImQua)
-        Ok2 = (Os1 + Os2)
+        Dim YreSquared As Double
+        Dim YimSquared As Double
+        Dim NumeratorPower As Double
+        Dim DenominatorPower As Double
+        YreSquared = System.Math.Pow(Yre, 2)
+        YimSquared = System.Math.Pow(Yim, 2)
+        NumeratorPower = (ReQua + ImQua)
+        DenominatorPower = (YreSquared + YimSquared)
 
         ' A zero denominator gives an infinite level rather than an exception, since this is
         ' Double arithmetic.
-        Amp = 20 * System.Math.Log10(System.Math.Sqrt(Ok1 / Ok2))
+        Amp = 20 * System.Math.Log10(System.Math.Sqrt(NumeratorPower / DenominatorPower))
         ' Im = 0 gives an infinite ratio, and Atan returns plus or minus 90; if Re is 0 as
         ' well, the result is NaN.
         deg = (System.Math.Atan(-Re / Im)) * 180 / Math.PI

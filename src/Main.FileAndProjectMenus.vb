@@ -274,7 +274,7 @@ Partial Public Class Main
 #Region "MasterMute"
 
     Private Sub CB_MasterMute_Click(sender As System.Object, e As System.EventArgs) Handles CB_MasterMute.Click
-        Dim Temp As Boolean = CB_MasterMute.Checked
+        Dim NewChecked As Boolean = CB_MasterMute.Checked
 
         ' The button look is updated before the password check and reverted below if the check
         ' fails.
@@ -295,7 +295,7 @@ Partial Public Class Main
             G_Make_Undo = Undo.eUndoPosition.eNext
 
         Else
-            CB_MasterMute.Checked = Not Temp
+            CB_MasterMute.Checked = Not NewChecked
             Set_MuteButton_Font_and_Color()
         End If
     End Sub
@@ -451,20 +451,20 @@ Partial Public Class Main
 
     Public Sub MenuItem_RENBELIX_Set_Name_and_Enable(Item As Integer, Text As String)
         Dim PowerOn_F As Boolean = (File.G_PresetNr_PowerOn_Preset = Item) And Not G_PresetNr_FP
-        Dim Temp As String = ""
+        Dim MenuText As String = ""
 
         ' Nothing shows "-empty-" and disables the entry. Otherwise trailing spaces from the
         ' device name are trimmed.
         If IsNothing(Text) Then
-            Temp = CStr(Item) & ": -empty-"
+            MenuText = CStr(Item) & ": -empty-"
         Else
-            Temp = CStr(Item) & ": " & Text.TrimEnd(Chr(32)) & CStr(IIf(PowerOn_F, " (PowerOn)", ""))
+            MenuText = CStr(Item) & ": " & Text.TrimEnd(Chr(32)) & CStr(IIf(PowerOn_F, " (PowerOn)", ""))
         End If
 
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).ToolTipText = CStr(IIf(PowerOn_F, "PowerOn Preset", ""))
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Enabled = Not IsNothing(Text)
         GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Font = CType(IIf(PowerOn_F, Filterkurven.Font_12_Selected, Filterkurven.Font_12_Deselected), Font)
-        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Text = Temp
+        GetItem(C_MenuItem_RENBELIX)(Item + C_RENBELIX_Preset1To20_MenuOffset).Text = MenuText
     End Sub
 
     Public Sub MenuItem_RENBELIX_Font(Item As Integer, MyFont As Font)

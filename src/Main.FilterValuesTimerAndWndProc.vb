@@ -408,7 +408,7 @@ Partial Public Class Main
     Friend Do_Fire_in_View_CheckChanged As Boolean = False
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
-        myDialog_FWUpdate.MyTestFunction()
+        myDialog_FWUpdate.Goto_Bootloader_And_Get_Status()
     End Sub
 
     Private Sub Menu_RENBELIX_Click(sender As Object, e As EventArgs) Handles Menu_RENBELIX.Click

@@ -164,7 +164,7 @@ Partial Public Class Main
         Const Check As Integer = &H0
 
         'Nur beim ersten Mal, bevor der User ändert, wird die _is_requested abgefragt
-        Dim b_Request() As Byte = {0, 0, 0, 0, 0}
+        Dim PasswordBytes() As Byte = {0, 0, 0, 0, 0}
 
         USBNr = G_MasterRENBELIX
 
@@ -172,7 +172,7 @@ Partial Public Class Main
         ' password is set, changed or erased.
         If Handle_Password(ePassword.Change, USBNr) = False Then Exit Sub
 
-        b_Request = TextStringToByteArray(RENBELIX_Status(USBNr).Password_Name)
+        PasswordBytes = TextStringToByteArray(RENBELIX_Status(USBNr).Password_Name)
 
         'Streuelung ist in Bits 4-6; 1=Set 2=Change 3=Erase
         MyOutputReportBuffer(5) = ((CByte(myDialog_PasswordSetChange.Request) + 1) * 16)
@@ -181,7 +181,7 @@ Partial Public Class Main
         ' return at least four bytes. Byte 5 above holds (Request + 1) * 16, putting codes 1 to 3
         ' into bits 4-6: Request 0 gives 16 (&H10) and Request 2 gives 48 (&H30).
         For iCnt = 0 To 3
-            MyOutputReportBuffer(6 + iCnt) = b_Request(iCnt)
+            MyOutputReportBuffer(6 + iCnt) = PasswordBytes(iCnt)
         Next
 
         ' Convert.ToByte turns the Boolean into 1 (protected) or 0 (not protected).
@@ -440,25 +440,25 @@ Partial Public Class Main
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub Menu_Factory_ProgramFactoryPresets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Factory_ProgramFactoryPresets.Click
-        Dim Check, Rest1 As Byte
+        Dim Check, PresetCount As Byte
         Dim USBNr As Byte
-        Dim Pages As Byte
+        Dim PresetNr As Byte
 
         USBNr = CByte(G_MasterRENBELIX)
 
-        Rest1 = 0
+        PresetCount = 0
         ' Counts the loaded presets in Preset(1) to Preset(20) up to the first "-empty-".
         ' Preset(0) is not counted. For example, names in slots 1 to 3 and "-empty-" in slot 4
-        ' give Rest1 = 3.
-        For Pages = 1 To 20
+        ' give PresetCount = 3.
+        For PresetNr = 1 To 20
 
-            If Preset(Pages).Name = "-empty-" Then Exit For
-            Rest1 += 1
+            If Preset(PresetNr).Name = "-empty-" Then Exit For
+            PresetCount += 1
 
         Next
 
         'Keine Files gefunden
-        If Rest1 = 0 Then
+        If PresetCount = 0 Then
             myDialog_Info.MyMsgBox("No Presets available!", MsgBoxStyle.OkOnly, "Program Factory Presets", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
             Exit Sub
         End If
@@ -474,10 +474,10 @@ Partial Public Class Main
 
         End If
 
-        ' The index is 0-based and Rest1 is passed as the total. The loop stops at the first
+        ' The index is 0-based and PresetCount is passed as the total. The loop stops at the first
         ' failed write, and only the last reply in MyInputReportBuffer(1) is judged below.
-        For i = 0 To Rest1 - 1
-            If WriteFactoryPresetToFlashPage6(i, Rest1, USBNr) = False Then Exit For
+        For i = 0 To PresetCount - 1
+            If WriteFactoryPresetToFlashPage6(i, PresetCount, USBNr) = False Then Exit For
 
         Next
 
@@ -485,11 +485,11 @@ Partial Public Class Main
         If MyInputReportBuffer(1) = 0 Then     'no error
 
         ElseIf MyInputReportBuffer(1) = &H8 Then   'ok
-            myDialog_Info.MyMsgBox("Factory Presets successfully programmed!" & vbCrLf & vbCrLf & "Nr of Presets: " & Rest1, MsgBoxStyle.OkOnly, "Program Factory Presets", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
+            myDialog_Info.MyMsgBox("Factory Presets successfully programmed!" & vbCrLf & vbCrLf & "Nr of Presets: " & PresetCount, MsgBoxStyle.OkOnly, "Program Factory Presets", myDialog_Info.eVerhalten.DoNothing, "Segoe UI", 12, "px")
 
             ' The stored count and the availability flag drive the Factory Presets menu state in
             ' Output_Menu.
-            RENBELIX_Status(USBNr).FactoryPresets_Anzahl = Rest1
+            RENBELIX_Status(USBNr).FactoryPresets_Anzahl = PresetCount
             RENBELIX_Status(USBNr).FactoryPresets_Available = True
 
             'Wenn zuerst alle geloescht dann nur ein Preset programmiert wird, so werden die fehlenden
@@ -725,14 +725,14 @@ Partial Public Class Main
 
         'Projectdatei geladen und es hat min. ein RENBELIX angeschlossen
         'True = enabled, False = disabled
-        Dim PLF As Boolean = Project_loaded_F And IIf(RENBELIX_found, RENBELIXModelAndSettingsMatches, True)
-        Menu_Project_StoreSettingsToProjectList.Enabled = PLF
+        Dim MenuEnabled As Boolean = Project_loaded_F And IIf(RENBELIX_found, RENBELIXModelAndSettingsMatches, True)
+        Menu_Project_StoreSettingsToProjectList.Enabled = MenuEnabled
 
         'Disable Preset choices
         Dim Project_loaded As Boolean
         For iCnt = 1 To 20
 
-            MenuItem_Project_Set_Enable(iCnt, PLF)
+            MenuItem_Project_Set_Enable(iCnt, MenuEnabled)
 
         Next
 
@@ -749,50 +749,50 @@ Partial Public Class Main
         'erst mal ist alles false, kommen 2 Möglichkeiten: 
         'No RENBELIX found, already something loaded, then enabled
         'One or more DSCs found, program enabled
-        PLF = RENBELIX_found And RENBELIXModelAndSettingsMatches And (Not RC_On) And (Not Bootloader_running) And (Project_loaded_F = True)
-        Menu_Project_LoadAllPresetFromRENBELIX.Enabled = PLF
-        Menu_Project_StoreAllPresetToRENBELIX.Enabled = PLF
-        Menu_Project_LoadSinglePresetFromRENBELIX.Enabled = PLF
-        Menu_Project_StoreSinglePresetToRENBELIX.Enabled = PLF
-        Menu_Project_LoadAllFactoryPresets.Enabled = PLF
+        MenuEnabled = RENBELIX_found And RENBELIXModelAndSettingsMatches And (Not RC_On) And (Not Bootloader_running) And (Project_loaded_F = True)
+        Menu_Project_LoadAllPresetFromRENBELIX.Enabled = MenuEnabled
+        Menu_Project_StoreAllPresetToRENBELIX.Enabled = MenuEnabled
+        Menu_Project_LoadSinglePresetFromRENBELIX.Enabled = MenuEnabled
+        Menu_Project_StoreSinglePresetToRENBELIX.Enabled = MenuEnabled
+        Menu_Project_LoadAllFactoryPresets.Enabled = MenuEnabled
 
-        PLF = RENBELIX_found And Not Bootloader_running And HandleIsNotNothing
+        MenuEnabled = RENBELIX_found And Not Bootloader_running And HandleIsNotNothing
 
-        Menu_RENBELIX_Info.Enabled = PLF
+        Menu_RENBELIX_Info.Enabled = MenuEnabled
 
 
-        PLF = RENBELIX_found And Not Bootloader_running
+        MenuEnabled = RENBELIX_found And Not Bootloader_running
         ' Clearing the power-on preset needs one to be set (number above 0) and remote control
         ' off.
-        Menu_RENBELIX_ClearPowerOnPreset.Enabled = PLF And G_PresetNr_PowerOn_Preset > 0 And (Not G_RemoteControlOn_F)
+        Menu_RENBELIX_ClearPowerOnPreset.Enabled = MenuEnabled And G_PresetNr_PowerOn_Preset > 0 And (Not G_RemoteControlOn_F)
 
-        Menu_RENBELIX_LoadPreset.Enabled = PLF
+        Menu_RENBELIX_LoadPreset.Enabled = MenuEnabled
 
-        Menu_RENBELIX_StoreSettingsToPresetList.Enabled = PLF
+        Menu_RENBELIX_StoreSettingsToPresetList.Enabled = MenuEnabled
 
-        Menu_RENBELIX_LoadPowerOnPreset.Enabled = PLF And (Not G_RemoteControlOn_F)
+        Menu_RENBELIX_LoadPowerOnPreset.Enabled = MenuEnabled And (Not G_RemoteControlOn_F)
 
-        Menu_RENBELIX_SeparatorToPresetList.Visible = PLF
+        Menu_RENBELIX_SeparatorToPresetList.Visible = MenuEnabled
 
         'Disable Preset choices
         For iCnt = 1 To 20
 
-            MenuItem_RENBELIX_Set_Visible(iCnt, PLF)
+            MenuItem_RENBELIX_Set_Visible(iCnt, MenuEnabled)
 
         Next
 
 
         'If neither Bootloader running nor RENBELIX found then disable Menu_RENBELIX_FirmwareUpdate
-        PLF = RENBELIX_found And Not RC_On And Not Bootloader_running
+        MenuEnabled = RENBELIX_found And Not RC_On And Not Bootloader_running
 
-        Menu_RENBELIX_FactoryDefault.Enabled = PLF
-        Menu_RENBELIX_Password.Enabled = PLF
-        Menu_RENBELIX_ReadSettings.Enabled = PLF
-        Menu_RENBELIX_WriteSettings.Enabled = PLF
+        Menu_RENBELIX_FactoryDefault.Enabled = MenuEnabled
+        Menu_RENBELIX_Password.Enabled = MenuEnabled
+        Menu_RENBELIX_ReadSettings.Enabled = MenuEnabled
+        Menu_RENBELIX_WriteSettings.Enabled = MenuEnabled
 
         ' The item also stays enabled while the bootloader runs, even though every other RENBELIX item
         ' is then disabled.
-        Menu_RENBELIX_FirmwareUpdate.Enabled = (PLF) Or Bootloader_running
+        Menu_RENBELIX_FirmwareUpdate.Enabled = (MenuEnabled) Or Bootloader_running
 
         ' Hidden for RENBELIX_2_2_STD and undefined models. Otherwise it is shown when factory presets
         ' exist or Factory_Presets_Hersteller is set.
@@ -805,7 +805,7 @@ Partial Public Class Main
 
         S_FactoryPresets.Visible = Factory_Presets_avail And Factory_Presets_Hersteller
 
-        PLF = RC_On
+        MenuEnabled = RC_On
 
         'Wenn Box in Optionen aktiviert dann die Value Meter anzeigen
         If Level_Indicator = True Then
@@ -813,23 +813,23 @@ Partial Public Class Main
             UC_Volume1.With_Volume()
             UC_Volume1.Change_Inputs()
 
-            UC_Volume1.Visible = PLF
-            CB_Level_OnOff.Visible = PLF
+            UC_Volume1.Visible = MenuEnabled
+            CB_Level_OnOff.Visible = MenuEnabled
 
         End If
 
 
         'RC Box
-        PLF = RENBELIX_found And Not Bootloader_running
+        MenuEnabled = RENBELIX_found And Not Bootloader_running
 
-        CB_RC_OnOff.Enabled = PLF
-        CB_RC_Direction.Enabled = PLF
+        CB_RC_OnOff.Enabled = MenuEnabled
+        CB_RC_Direction.Enabled = MenuEnabled
 
         ' Held True only while the RC checkbox states below are changed. Keep any new control
         ' updates between the two assignments.
         DoNotDrawFilterCourves = True
 
-        If PLF = False Then
+        If MenuEnabled = False Then
 
             CB_RC_OnOff.Enabled = False
 

@@ -178,8 +178,8 @@ Module MyHIDModule
     'Test
     Private g As Boolean
     Private stage As Integer
-    Private tw As Integer
-    Private tr As Integer
+    Private BytesWritten As Integer
+    Private BytesRead As Integer
 
     Public Sub ClearReportBuffer(ByRef buffer() As Byte)
         Dim i As Integer
@@ -1446,7 +1446,7 @@ Module MyHIDModule
         Dim HidGuid As Guid
         Dim oldDevice_PathName As String
 
-        Dim tmp As SafeFileHandle
+        Dim QueryHandle As SafeFileHandle
 
         Dim ArrayCell As Integer
 
@@ -1477,14 +1477,14 @@ Module MyHIDModule
                 Do
 
                     ' Desired access 0 opens the path only to query attributes.
-                    tmp = FileIO.CreateFile(lastDevicePathName(ArrayCell), 0, FileIO.FILE_SHARE_READ Or FileIO.FILE_SHARE_WRITE, IntPtr.Zero, FileIO.OPEN_EXISTING, 0, 0)
+                    QueryHandle = FileIO.CreateFile(lastDevicePathName(ArrayCell), 0, FileIO.FILE_SHARE_READ Or FileIO.FILE_SHARE_WRITE, IntPtr.Zero, FileIO.OPEN_EXISTING, 0, 0)
 
-                    If Not tmp.IsInvalid Then
+                    If Not QueryHandle.IsInvalid Then
 
                         ' Size must be set before HidD_GetAttributes fills the structure.
                         MyHid.DeviceAttributes.Size = Marshal.SizeOf(MyHid.DeviceAttributes)
 
-                        If Hid.HidD_GetAttributes(tmp, MyHid.DeviceAttributes) Then
+                        If Hid.HidD_GetAttributes(QueryHandle, MyHid.DeviceAttributes) Then
                             'Find
                             If (MyHid.DeviceAttributes.VendorID = myVendorID) And (MyHid.DeviceAttributes.ProductID = myProductID) Then
 
@@ -1512,7 +1512,7 @@ Module MyHIDModule
 
                         ' The query handle is closed at once. Working handles are opened in
                         ' HID_Find_the_HIDs.
-                        tmp.Close()
+                        QueryHandle.Close()
 
                     End If
 
@@ -1709,15 +1709,15 @@ Module MyHIDModule
                 g = RENBELIX_Status(USBNr).fileStreamdevicedata.CanWrite
                 If g Then
                     stage = 2
-                    tw = Await Hid.SendOutputReportViaInterruptTransfer(RENBELIX_Status(USBNr).fileStreamdevicedata, MyOutputReportBuffer)
+                    BytesWritten = Await Hid.SendOutputReportViaInterruptTransfer(RENBELIX_Status(USBNr).fileStreamdevicedata, MyOutputReportBuffer)
 
-                    If tw <> 0 Then
+                    If BytesWritten <> 0 Then
                         stage = 3
                         If RENBELIX_Status(USBNr).fileStreamdevicedata.CanRead Then
                             stage = 4
-                            tr = Await Hid.GetInputReportViaInterruptTransfer(RENBELIX_Status(USBNr).fileStreamdevicedata, MyInputReportBuffer)
+                            BytesRead = Await Hid.GetInputReportViaInterruptTransfer(RENBELIX_Status(USBNr).fileStreamdevicedata, MyInputReportBuffer)
 
-                            If tr <> 0 Then
+                            If BytesRead <> 0 Then
                                 stage = 5
                                 TransmitSuccess = True
                             End If

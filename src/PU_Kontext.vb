@@ -37,14 +37,14 @@ Public Class PU_Kontext
         Next
     End Sub
     Sub Open()
-        Dim b As Boolean
+        Dim ShowCAndD As Boolean
         ' C and D are shown only when exactly four channels are available.
-        b = IIf(_NrOfAvailableInOrCh = 4, True, False)
+        ShowCAndD = IIf(_NrOfAvailableInOrCh = 4, True, False)
         DoNotFire = True
-        CB_Copy_D.Visible = b
-        CB_Copy_C.Visible = b
-        CB_Clear_D.Visible = b
-        CB_Clear_C.Visible = b
+        CB_Copy_D.Visible = ShowCAndD
+        CB_Copy_C.Visible = ShowCAndD
+        CB_Clear_D.Visible = ShowCAndD
+        CB_Clear_C.Visible = ShowCAndD
         Me.Show(False)
         DoNotFire = False
     End Sub

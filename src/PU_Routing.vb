@@ -12,18 +12,18 @@ Public Class PU_Routing
 
     '***********************************************************************************************
     '////////////////////////////////////////////////////////////////////////////////////////////
-    Private Sub Handle_FilterType()
-        Dim L_Filtertype As Byte
+    Private Sub Show_Routing()
+        Dim RoutingBits As Byte
 
         If Main.NewFunctionForTeldaRio_InputRouting Then
 
-            L_Filtertype = CByte(L_Channel.RoutingValue)
+            RoutingBits = CByte(L_Channel.RoutingValue)
 
         Else
 
             ' The older format goes through Input2Bit so the same bit tests below serve both
             ' formats.
-            L_Filtertype = FilterRoutines.Input2Bit(L_Channel.RoutingValue)
+            RoutingBits = FilterRoutines.Input2Bit(L_Channel.RoutingValue)
 
         End If
 
@@ -47,19 +47,19 @@ Public Class PU_Routing
         CB_4.Checked = False
 
         ' Bit 0 lights input 1 up to bit 3 for input 4; e.g. 5 (0101) lights inputs 1 and 3.
-        If (L_Filtertype And 1) Then
+        If (RoutingBits And 1) Then
             CB_1.BackColor = Color.OliveDrab
             CB_1.ForeColor = Color.White
         End If
-        If (L_Filtertype And 2) Then
+        If (RoutingBits And 2) Then
             CB_2.BackColor = Color.OliveDrab
             CB_2.ForeColor = Color.White
         End If
-        If (L_Filtertype And 4) Then
+        If (RoutingBits And 4) Then
             CB_3.BackColor = Color.OliveDrab
             CB_3.ForeColor = Color.White
         End If
-        If (L_Filtertype And 8) Then
+        If (RoutingBits And 8) Then
             CB_4.BackColor = Color.OliveDrab
             CB_4.ForeColor = Color.White
         End If
@@ -71,7 +71,7 @@ Public Class PU_Routing
         DoNotFire = True
 
         L_Channel = P_Object
-        Handle_FilterType()
+        Show_Routing()
 
         Show(False)
         ' Two inputs use the short form and hide 3 and 4; any other count keeps the current size.
@@ -138,7 +138,7 @@ Public Class PU_Routing
         Main.UC_Overview1.RefreshOverview = True
         Main.UC_Overview1.OnDrawRouting = True
         ' Reloads the buttons from the value just sent to the channel.
-        Handle_FilterType()
+        Show_Routing()
 
         ' Multiple mode stays open for further toggles; single mode closes after one pick.
         If Main.NewFunctionForTeldaRio_InputRouting Then

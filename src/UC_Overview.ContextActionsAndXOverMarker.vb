@@ -169,10 +169,10 @@ Partial Public Class UC_Overview
             ' number. "B_Ch1_LPF" has "_" at 2, so position 5 gives "1"; "CB_Ch3_HPFOnOff" has "_"
             ' at 3, so position 6 gives "3". A two-digit or non-digit character there would not
             ' parse as intended.
-            Dim Strs As Byte = CByte(Mid(control_name, InStr(control_name, "_") + 3, 1))
+            Dim HoveredChNr As Byte = CByte(Mid(control_name, InStr(control_name, "_") + 3, 1))
             ' Markers change only for the channel the graph currently shows; hovering another
             ' channel leaves the graph alone.
-            If Strs = GlobalChNr Then
+            If HoveredChNr = GlobalChNr Then
                 '* change XOver Marker
                 Main.UC_Graph1.SingleEQDemandsGraph(CByte(IIf(sender.name.ToString.Contains("LPF") = True, 6, 7)), False, 1)
             End If

@@ -467,22 +467,22 @@ Partial Public Class UC_Overview
                     End If
 
                     ' Show selected channal page
-                    Dim temp As Integer = GlobalChNr
+                    Dim HoveredChNr As Integer = GlobalChNr
 
                     ' The channel page follows the hovered filter's channel; SetInCh is called
                     ' only when that differs from GlobalChNr.
                     If Name.Contains("Ch1") Then
-                        temp = 1
+                        HoveredChNr = 1
                     ElseIf Name.Contains("Ch2") Then
-                        temp = 2
+                        HoveredChNr = 2
                     ElseIf Name.Contains("Ch3") Then
-                        temp = 3
+                        HoveredChNr = 3
                     ElseIf Name.Contains("Ch4") Then
-                        temp = 4
+                        HoveredChNr = 4
                     End If
 
-                    If temp <> GlobalChNr Then
-                        Select Case temp
+                    If HoveredChNr <> GlobalChNr Then
+                        Select Case HoveredChNr
                             Case 1 : Main.UC_Overview1.SetInCh("Ch1")
                             Case 2 : Main.UC_Overview1.SetInCh("Ch2")
                             Case 3 : Main.UC_Overview1.SetInCh("Ch3")

@@ -137,7 +137,7 @@ Partial Public Class UC_Overview
         Dim MyNewRT As System.Drawing.Rectangle
 
         Dim myPen As Pen = New Pen(Color.FromArgb(125, 55, 120))
-        Dim TestA As Boolean = True
+        Dim HasNeighbour As Boolean = True
         myPen.Width = 2
         If LinkWindowVisible Then
             If B_LinkFx.Checked And LinkWindow_TabType = eTabType.Channel Then
@@ -166,12 +166,12 @@ Partial Public Class UC_Overview
                     ' Channel 1 has no left neighbour and channel 4 no right neighbour. Without
                     ' these checks the text below would name Chr(64) or Chr(69) as a channel.
                     If GlobalChNr = 1 And OldFiNr = 6 Then
-                        TestA = False
+                        HasNeighbour = False
                     End If
                     If GlobalChNr = 4 And OldFiNr = 7 Then
-                        TestA = False
+                        HasNeighbour = False
                     End If
-                    If TestA And (OldFiNr = 6 Or OldFiNr = 7) Then
+                    If HasNeighbour And (OldFiNr = 6 Or OldFiNr = 7) Then
                         Select Case OldFiNr
                             Case 6
                                 ' Chr(64 + n) turns the channel number into a letter: 1 gives "A",
@@ -433,39 +433,39 @@ Partial Public Class UC_Overview
         CB_Mono12.Location = New Point(CB_Mono12.Location.X, 38 + InOffset2To4)   'y = 83
         B_Link12.Location = New Point(B_Link12.Location.X, 63 + InOffset2To4)
 
-        Dim mytestInput As Boolean
-        mytestInput = IIf(Filterkurven.NrOfAvailableInputs = 2, False, True)
+        Dim ShowInputs3And4 As Boolean
+        ShowInputs3And4 = IIf(Filterkurven.NrOfAvailableInputs = 2, False, True)
         For i = 3 To 4
-            In_DelayOnOff(i).Visible = mytestInput
-            In_EQOnOff(i).Visible = mytestInput
-            In_DelayMs(i).Visible = mytestInput
-            In_EQ(i).Visible = mytestInput
-            In_Input(i).Visible = mytestInput
+            In_DelayOnOff(i).Visible = ShowInputs3And4
+            In_EQOnOff(i).Visible = ShowInputs3And4
+            In_DelayMs(i).Visible = ShowInputs3And4
+            In_EQ(i).Visible = ShowInputs3And4
+            In_Input(i).Visible = ShowInputs3And4
         Next
-        CB_Mono34.Visible = mytestInput
-        B_Link34.Visible = mytestInput
-        B_Link14.Visible = mytestInput
+        CB_Mono34.Visible = ShowInputs3And4
+        B_Link34.Visible = ShowInputs3And4
+        B_Link14.Visible = ShowInputs3And4
 
-        Dim mytest As Boolean
-        mytest = IIf(Filterkurven.NrOfAvailableChannels = 2, False, True)
+        Dim ShowChannels3And4 As Boolean
+        ShowChannels3And4 = IIf(Filterkurven.NrOfAvailableChannels = 2, False, True)
         For i = 3 To 4
-            Ch_MuteOnOff(i).Visible = mytest
-            Ch_EQOnOff(i).Visible = mytest
-            Ch_LimitOnOff(i).Visible = mytest
-            Ch_DelayOnOff(i).Visible = mytest
-            Ch_GainDB(i).Visible = mytest
-            Ch_LPF(i).Visible = mytest
-            Ch_HPF(i).Visible = mytest
-            Ch_Limit(i).Visible = mytest
-            Ch_DelayMs(i).Visible = mytest
-            Ch_Channel(i).Visible = mytest
-            Ch_EQ(i).Visible = mytest
-            Ch_LPFOnOff(i).Visible = mytest
-            Ch_HPFOnOff(i).Visible = mytest
-            Ch_Routing(i).Visible = mytest
+            Ch_MuteOnOff(i).Visible = ShowChannels3And4
+            Ch_EQOnOff(i).Visible = ShowChannels3And4
+            Ch_LimitOnOff(i).Visible = ShowChannels3And4
+            Ch_DelayOnOff(i).Visible = ShowChannels3And4
+            Ch_GainDB(i).Visible = ShowChannels3And4
+            Ch_LPF(i).Visible = ShowChannels3And4
+            Ch_HPF(i).Visible = ShowChannels3And4
+            Ch_Limit(i).Visible = ShowChannels3And4
+            Ch_DelayMs(i).Visible = ShowChannels3And4
+            Ch_Channel(i).Visible = ShowChannels3And4
+            Ch_EQ(i).Visible = ShowChannels3And4
+            Ch_LPFOnOff(i).Visible = ShowChannels3And4
+            Ch_HPFOnOff(i).Visible = ShowChannels3And4
+            Ch_Routing(i).Visible = ShowChannels3And4
         Next
-        B_LinkCD.Visible = mytest
-        B_LinkAD.Visible = mytest
+        B_LinkCD.Visible = ShowChannels3And4
+        B_LinkAD.Visible = ShowChannels3And4
 
         ' Links are reset and the link window closed after a model change, so no rectangle or link
         ' stays on channels that are now hidden.

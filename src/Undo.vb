@@ -98,21 +98,21 @@ Module Undo
         Main.MenuStrip2.Invalidate()
     End Sub
     Public Sub Exe_Undo()
-        Dim Tmp As String = "Ch"
+        Dim InOrChName As String = "Ch"
         ' Step back first, because the current slot holds the state being undone.
         DecPointer(UndoIndex)
         SeuerElemente.ClonePreset(Undo_Presets(UndoIndex), Filterkurven.Preset(0))
         GlobalInputOrChannel = Undo_G_InOrCh(UndoIndex)
-        ' Tmp stays "Ch" if the stored type is neither Input nor Channel.
+        ' InOrChName stays "Ch" if the stored type is neither Input nor Channel.
         Select Case GlobalInputOrChannel
             Case eTabType.Input
                 GlobalInNr = Undo_G_Index(UndoIndex)
-                Tmp = "In" & GlobalInNr
+                InOrChName = "In" & GlobalInNr
             Case eTabType.Channel
                 GlobalChNr = Undo_G_Index(UndoIndex)
-                Tmp = "Ch" & GlobalChNr
+                InOrChName = "Ch" & GlobalChNr
         End Select
-        Main.UC_Overview1.GetGlobals(Tmp)
+        Main.UC_Overview1.GetGlobals(InOrChName)
         ' Undo stops at the oldest kept slot.
         If UndoIndex = UndoBegin Then Main.Menu2_Undo.Enabled = False
         Main.Menu2_Redo.Enabled = True
@@ -124,19 +124,19 @@ Module Undo
         undo_GInOrCh = eTabType.Input
     End Sub
     Public Sub Exe_Redo()
-        Dim Tmp As String = "Ch"
+        Dim InOrChName As String = "Ch"
         IncPointer(UndoIndex)
         SeuerElemente.ClonePreset(Undo_Presets(UndoIndex), Filterkurven.Preset(0))
         GlobalInputOrChannel = Undo_G_InOrCh(UndoIndex)
         Select Case GlobalInputOrChannel
             Case eTabType.Input
                 GlobalInNr = Undo_G_Index(UndoIndex)
-                Tmp = "In" & GlobalInNr
+                InOrChName = "In" & GlobalInNr
             Case eTabType.Channel
                 GlobalChNr = Undo_G_Index(UndoIndex)
-                Tmp = "Ch" & GlobalChNr
+                InOrChName = "Ch" & GlobalChNr
         End Select
-        Main.UC_Overview1.GetGlobals(Tmp)
+        Main.UC_Overview1.GetGlobals(InOrChName)
         Main.Menu2_Undo.Enabled = True
         ' Redo stops at the newest saved slot.
         If UndoIndex = UndoEnd Then Main.Menu2_Redo.Enabled = False

@@ -74,7 +74,7 @@ Public Class myDialog_FWUpdate
     ''' </summary>
     Public Function FirmwareOpen() As Boolean
         Dim lMasterRENBELIX As Integer = G_MasterRENBELIX
-        Dim RENBELIX_Model_Name2 As String = ""
+        Dim FileNamePrefix As String = ""
 
         If File.ini_LastUsedPath_FirmwareOpen = "" Then
             Main.OpenFileDialog1.InitialDirectory = "C:\"
@@ -84,47 +84,47 @@ Public Class myDialog_FWUpdate
         ' Model 0 leaves the prefix empty, so the filter matches any name with the right
         ' extension.
         If (RENBELIX_Status(lMasterRENBELIX).RENBELIX_Model) <> 0 Then
-            RENBELIX_Model_Name2 = HID_Get_RENBELIX_Model_String_for_FW_Update(RENBELIX_Status(lMasterRENBELIX).RENBELIX_Model)
+            FileNamePrefix = HID_Get_RENBELIX_Model_String_for_FW_Update(RENBELIX_Status(lMasterRENBELIX).RENBELIX_Model)
         End If
         If Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "00" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw0"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw0)|*.fw0"
             Else
-                Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw0"
-                Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw0)|" & RENBELIX_Model_Name2 & "*.fw0"
+                Main.OpenFileDialog1.FileName = FileNamePrefix & "*.fw0"
+                Main.OpenFileDialog1.Filter = " Firmware (" & FileNamePrefix & "*.fw0)|" & FileNamePrefix & "*.fw0"
             End If
         ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "01" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw1"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw1)|*.fw1"
             Else
-                Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw1"
-                Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw1)|" & RENBELIX_Model_Name2 & "*.fw1"
+                Main.OpenFileDialog1.FileName = FileNamePrefix & "*.fw1"
+                Main.OpenFileDialog1.Filter = " Firmware (" & FileNamePrefix & "*.fw1)|" & FileNamePrefix & "*.fw1"
             End If
         ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "02" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw2"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw2)|*.fw2"
             Else
-                Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw2"
-                Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw2)|" & RENBELIX_Model_Name2 & "*.fw2"
+                Main.OpenFileDialog1.FileName = FileNamePrefix & "*.fw2"
+                Main.OpenFileDialog1.Filter = " Firmware (" & FileNamePrefix & "*.fw2)|" & FileNamePrefix & "*.fw2"
             End If
         ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "03" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw3"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw3)|*.fw3"
             Else
-                Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw3"
-                Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw3)|" & RENBELIX_Model_Name2 & "*.fw3"
+                Main.OpenFileDialog1.FileName = FileNamePrefix & "*.fw3"
+                Main.OpenFileDialog1.Filter = " Firmware (" & FileNamePrefix & "*.fw3)|" & FileNamePrefix & "*.fw3"
             End If
         ElseIf Strings.Right(RENBELIX_Status(lMasterRENBELIX).BootloaderVersion, 2) = "04" Then
             If Shift_Pressed = True Then
                 Main.OpenFileDialog1.FileName = "*.fw4"
                 Main.OpenFileDialog1.Filter = " Firmware (*.fw4)|*.fw4"
             Else
-                Main.OpenFileDialog1.FileName = RENBELIX_Model_Name2 & "*.fw4"
-                Main.OpenFileDialog1.Filter = " Firmware (" & RENBELIX_Model_Name2 & "*.fw4)|" & RENBELIX_Model_Name2 & "*.fw4"
+                Main.OpenFileDialog1.FileName = FileNamePrefix & "*.fw4"
+                Main.OpenFileDialog1.Filter = " Firmware (" & FileNamePrefix & "*.fw4)|" & FileNamePrefix & "*.fw4"
 
             End If
         End If
@@ -628,7 +628,7 @@ Public Class myDialog_FWUpdate
         End Using
     End Function
 
-    Public Function MyTestFunction() As Boolean
+    Public Function Goto_Bootloader_And_Get_Status() As Boolean
         Dim USBNr As Integer
         Dim MyInputReportByteLength As Integer
 
@@ -650,9 +650,9 @@ Public Class myDialog_FWUpdate
     End Function
 
     Public Function AutoProgram_Click() As Boolean
-        Dim ActionResult As RENBELIX_Model_e
+        Dim SavedModel As RENBELIX_Model_e
         Dim USBNr As Byte = G_MasterRENBELIX
-        Dim temp As Byte = 0
+        Dim ErrorState As Byte = 0
 
         FW_Update_ongoing = True
         ' ID, name and path are saved first because the device disconnects and reconnects during
@@ -673,7 +673,7 @@ Public Class myDialog_FWUpdate
         If System.IO.File.Exists(Main.OpenFileDialog1.FileName) = False Then
             TB_FW_Info_Text("File does not exist: " & Main.OpenFileDialog1.FileName, True)
             G_StatusText = "File does not exist: " & Main.OpenFileDialog1.FileName
-            temp = 255
+            ErrorState = 255
         Else
             'Send GetStatus
             MyOutputReportBuffer(6) = 0 'x 0000 0xxx unused
@@ -681,10 +681,10 @@ Public Class myDialog_FWUpdate
 
             If Not (HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetStatus, USBNr, ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW)) Then
                 TB_FW_Info_Text("Error: receive status from RENBELIX")
-                temp = 255
+                ErrorState = 255
             Else
                 Get_RENBELIX_Status()
-                ActionResult = RENBELIX_Status(USBNr).RENBELIX_Model
+                SavedModel = RENBELIX_Status(USBNr).RENBELIX_Model
                 ' Reply byte 1 tells who answered: &H2 means the application, &H1 the bootloader
                 ' (checked again further down).
                 If MyInputReportBuffer(1) = &H2 Then ' Received from Program
@@ -694,7 +694,7 @@ Public Class myDialog_FWUpdate
                     ' The device reconnects as bootloader. The loop below pumps messages and ends
                     ' when G_Device_FW_Update_Device_detected becomes True or T_ReconnectTimer ticks.
                     If Not HID_Send_Command(Commands.eCMD_GotToBootloader, USBNr) Then 'Change to Bootloader
-                        temp = 255
+                        ErrorState = 255
                         TB_FW_Info_Text("error")
                     Else
                         ReconnectTimer_has_stopped = False
@@ -706,7 +706,7 @@ Public Class myDialog_FWUpdate
                         If G_Device_FW_Update_Device_detected Then
                             TB_FW_Info_Text("done" & Environment.NewLine)
                         Else
-                            temp = 255
+                            ErrorState = 255
                             TB_FW_Info_Text("error")
                         End If
                     End If
@@ -716,14 +716,14 @@ Public Class myDialog_FWUpdate
                 MyOutputReportBuffer(6) = 0 'x 0000 0xxx unused
                 MyOutputReportBuffer(7) = 7  'LED Colors on PWButton
 
-                ' Not on the Byte temp gives 255 when temp is 0 and 0 when temp is 255, so the
-                ' condition fails after a failed switch to the bootloader. And does not
+                ' Not on the Byte ErrorState gives 255 when ErrorState is 0 and 0 when it is 255,
+                ' so the condition fails after a failed switch to the bootloader. And does not
                 ' short-circuit, so GetStatus is still sent in that case.
-                If ((Not temp) And HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetStatus, USBNr, ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW)) Then
+                If ((Not ErrorState) And HID_Send_Command_and_Receive_with_Timeout(Commands.eCMD_GetStatus, USBNr, ChkInOrCh.DoNotCheckInOrCh, ePWCheck.CheckPW)) Then
                     Get_RENBELIX_Status()
                     ' Get_RENBELIX_Status has just overwritten RENBELIX_Model from the bootloader's reply,
                     ' so the model read in application mode is put back.
-                    RENBELIX_Status(USBNr).RENBELIX_Model = ActionResult
+                    RENBELIX_Status(USBNr).RENBELIX_Model = SavedModel
                     ' With a b1.04.x bootloader the STD branch below runs and erases blocks 1-2
                     ' and 4-5, whatever the real model is.
                     If RENBELIX_Status(USBNr).BootloaderVersion.Contains("b1.04.") Then
@@ -737,7 +737,7 @@ Public Class myDialog_FWUpdate
                         Else
                             TB_FW_Info.Text = "Bootloader not accepted: " & RENBELIX_Status(USBNr).BootloaderVersion & vbCrLf & "Please change to the latest RENBELIX-RC1 version." & vbCrLf
                         End If
-                        temp = 255
+                        ErrorState = 255
                         'Reset RENBELIX
                         HID_Send_Command(Commands.eCMD_MakeReset, USBNr)
                     Else
@@ -745,7 +745,7 @@ Public Class myDialog_FWUpdate
                         TB_FW_Info_Text("Bootloader Version: " & RENBELIX_Status(USBNr).BootloaderVersion & vbCrLf & vbCrLf)
                         If (MyInputReportBuffer(1) <> &H1) Then ' Not in Bootloader, but in Program
                             TB_FW_Info_Text("Error: Reply Not from Bootloader")
-                            temp = 255
+                            ErrorState = 255
                         Else
                             ' Bytes 31 down to 28 are written as hex, most significant first.
                             ' Example: bytes 28..31 = 00 00 00 10 give "10000000". The STD branch
@@ -758,36 +758,36 @@ Public Class myDialog_FWUpdate
                             Select Case RENBELIX_Status(USBNr).RENBELIX_Model
                                 Case RENBELIX_Model_e.RENBELIX_2_2_STD
                                     If RENBELIX_Status(USBNr).BootloaderVersion.Contains("b1.04.") Then
-                                        temp = EraseFlash(USBNr, 1, 2)
-                                        If (temp = 0) Then
-                                            temp = EraseFlash(USBNr, 4, 5)
+                                        ErrorState = EraseFlash(USBNr, 1, 2)
+                                        If (ErrorState = 0) Then
+                                            ErrorState = EraseFlash(USBNr, 4, 5)
                                         End If
                                     Else
                                         If FlashStatus <> "10000000" Then
                                             TB_FW_Info_Text("Erase Flash...")
-                                            temp = EraseFlash(USBNr, 1, 4)
+                                            ErrorState = EraseFlash(USBNr, 1, 4)
                                         Else
                                             TB_FW_Info_Text("done" & vbCrLf)
                                         End If
-                                        Print_Erase_Flash_Result(temp)
+                                        Print_Erase_Flash_Result(ErrorState)
                                     End If
                                 Case Else
                                     If Mid(FlashStatus, 2, 4) <> "0000" Then
                                         TB_FW_Info_Text("Erase Flash...")
-                                        temp = EraseFlash(USBNr, 1, 4)
+                                        ErrorState = EraseFlash(USBNr, 1, 4)
                                     End If
-                                    ' temp is also 0 here when the first erase was not needed. The
+                                    ' ErrorState is also 0 here when the first erase was not needed. The
                                     ' second erase runs only if the first one succeeded or was
                                     ' skipped.
-                                    If (temp = 0) And Mid(FlashStatus, 7, 2) <> "00" Then 'Block 8 Flash
-                                        temp = EraseFlash(USBNr, 6, 7)
+                                    If (ErrorState = 0) And Mid(FlashStatus, 7, 2) <> "00" Then 'Block 8 Flash
+                                        ErrorState = EraseFlash(USBNr, 6, 7)
                                     End If
-                                    If temp = 0 Then
+                                    If ErrorState = 0 Then
                                         TB_FW_Info_Text("done" & vbCrLf)
                                     End If
                             End Select
                             Application.DoEvents()
-                            If temp = 0 Then
+                            If ErrorState = 0 Then
                                 If DoProgram(USBNr) Then
                                     If Shift_Pressed = True Then
                                         TB_FW_Info_Text("Firmware Update successfully done." & vbCrLf & vbCrLf & "RENBELIX will restart.", False)
@@ -834,7 +834,7 @@ Public Class myDialog_FWUpdate
                                         TB_FW_Info.Text = "Program error!" & vbCrLf
                                     End If
                                     G_StatusText = "Program error!"
-                                    temp = 255
+                                    ErrorState = 255
                                 End If
                                 ' After any program attempt the update cannot be started again
                                 ' from this dialog, and only B_OK stays usable.
@@ -843,21 +843,21 @@ Public Class myDialog_FWUpdate
                             End If
                         End If
                     End If
-                    If (temp <> 0) Then
+                    If (ErrorState <> 0) Then
                         B_OK.Enabled = True
                         B_Program.Enabled = False
                     End If
                 Else
                     B_OK.Text = "Cancel"
                     B_OK.Enabled = True
-                    temp = 255
+                    ErrorState = 255
                 End If
             End If
         End If
         Progressbar.Value = 0
         FW_Update_ongoing = False
 
-        If (temp = 0) Then
+        If (ErrorState = 0) Then
             Return True
         Else
             Return False

@@ -24,9 +24,9 @@ Public Class myDialog_StoreRenamePreset
     Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
         MyBase.OnPaintBackground(e)
         ' The -1 keeps the right and bottom edge of the outline inside the client area.
-        Dim grafilter As Rectangle = New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+        Dim BorderRect As Rectangle = New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
         Using FFarbe As Pen = New Pen(Color.FromArgb(100, 60, 20))
-            e.Graphics.DrawRectangle(FFarbe, grafilter)
+            e.Graphics.DrawRectangle(FFarbe, BorderRect)
         End Using
     End Sub
 
