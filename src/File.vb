@@ -1041,7 +1041,7 @@ Module File
                                                     Preset(PresetNr).Channel(PresetInput).Input_Routing = CType(.Value, eInput_Routing)
 
                                                 Case "Gain"
-                                                    Preset(PresetNr).Channel(PresetInput).Gain = CType(.Value, Decimal)
+                                                    Preset(PresetNr).Channel(PresetInput).Gain = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                 Case "Mute"
                                                     Preset(PresetNr).Channel(PresetInput).Mute = CType(.Value, Boolean)
@@ -1063,7 +1063,7 @@ Module File
                                                             Preset(PresetNr).Input(PresetInput).Delay.OnOff = CType(.Value, Boolean)
 
                                                         Case "ms"
-                                                            Preset(PresetNr).Input(PresetInput).Delay.ms = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Input(PresetInput).Delay.ms = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                     End Select
 
@@ -1073,7 +1073,7 @@ Module File
                                                             Preset(PresetNr).Channel(PresetInput).Delay.OnOff = CType(.Value, Boolean)
 
                                                         Case "ms"
-                                                            Preset(PresetNr).Channel(PresetInput).Delay.ms = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Channel(PresetInput).Delay.ms = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                     End Select
 
@@ -1134,17 +1134,17 @@ Module File
                                                             Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Type = CType(ConvertComboToType(Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).FilterTypeIndex, Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).C_Style, Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).OnOff), eFilterAndEQCharacteristic)
 
                                                         Case "Fc_Hz"
-                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Fc = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Fc = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                                                             Check_if_Fc_is_within_limits(Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Fc)
 
                                                         Case "Slope"
                                                             GetIndex(Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Slope, .Value, SlopeNames)
 
                                                         Case "Gain_dB"
-                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Gain = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Gain = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                         Case "Q"
-                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Q = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Input(PresetInput).CoeSet(CurrentPresetNr).Q = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                     End Select
 
@@ -1173,17 +1173,17 @@ Module File
                                                             Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Type = CType(ConvertComboToType(Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).FilterTypeIndex, Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).C_Style, Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).OnOff), eFilterAndEQCharacteristic)
 
                                                         Case "Fc_Hz"
-                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Fc = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Fc = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                                                             Check_if_Fc_is_within_limits(Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Fc)
 
                                                         Case "Slope"
                                                             GetIndex(Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Slope, .Value, SlopeNames)
 
                                                         Case "Gain_dB"
-                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Gain = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Gain = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                         Case "Q"
-                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Q = CType(.Value, Decimal)
+                                                            Preset(PresetNr).Channel(PresetInput).CoeSet(CurrentPresetNr).Q = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                     End Select
 
@@ -1203,16 +1203,16 @@ Module File
                                                     Preset(PresetNr).Channel(PresetInput).Limiter.OnOff = CType(.Value, Boolean)
 
                                                 Case "Fc_Hz"
-                                                    Preset(PresetNr).Channel(PresetInput).Limiter.Fc = CType(.Value, Decimal)
+                                                    Preset(PresetNr).Channel(PresetInput).Limiter.Fc = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                 Case "Attack_ms"
-                                                    Preset(PresetNr).Channel(PresetInput).Limiter.AttackTime_ms = CType(.Value, Decimal)
+                                                    Preset(PresetNr).Channel(PresetInput).Limiter.AttackTime_ms = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                 Case "Release_ms"
-                                                    Preset(PresetNr).Channel(PresetInput).Limiter.ReleaseTime_ms = CType(.Value, Decimal)
+                                                    Preset(PresetNr).Channel(PresetInput).Limiter.ReleaseTime_ms = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                                 Case "Threshold_dB"
-                                                    Preset(PresetNr).Channel(PresetInput).Limiter.Threshold_dB = CType(.Value, Decimal)
+                                                    Preset(PresetNr).Channel(PresetInput).Limiter.Threshold_dB = Decimal.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
 
                                             End Select
                                         Loop
@@ -1686,7 +1686,7 @@ Module File
 
                                                     End If
                                                 Case "RENBELIX-RC1_Version_Nr"
-                                                    Dim ProjectVersion_Nr As Double = CType(.Value, Double)
+                                                    Dim ProjectVersion_Nr As Double = Double.Parse(.Value.Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                                                     If ProjectVersion_Nr <= 1.3 Then
                                                         Delete_All_Presets()
                                                     Else

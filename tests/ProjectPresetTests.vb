@@ -26,6 +26,15 @@ Public Class ProjectPresetTests
                    NewProject(m, 3, file)
                    Assert.DoesNotContain("Stale", IO.File.ReadAllText(file & ".44p"))
                    Assert.Equal({100D, 20D}, {Preset(1).Channel(3).CoeSet(7).Fc, Preset(1).Channel(4).CoeSet(7).Fc})
+                   ' A project saved where the decimal mark is a comma opens here too, with its values.
+                   SetPreset(m, 2, "Comma", -3.5D)
+                   m.Menu_File_SaveProject.PerformClick()
+                   Preset(2).Channel(1).Gain = 0D
+                   IO.File.WriteAllText(file & ".44p", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file & ".44p"), "(?<!version)=""(-?\d+)\.(\d+)""", "=""$1,$2"""), Text.Encoding.Unicode)
+                   AnswerFile(m.OpenFileDialog1, file & ".44p")
+                   m.Menu_File_OpenProject.PerformClick()
+                   Assert.StartsWith("Open Project '", m.TSS_Global_Status.Text)
+                   Assert.Equal(-3.5D, Preset(2).Channel(1).Gain)
                End Sub)
     End Sub
 
