@@ -294,7 +294,7 @@ Public Class W_DeviceList
             ' Channels beyond the device's count show a blank image, so they cannot be mistaken
             ' for an unmuted channel.
             If Chl < RENBELIX_Status(USBNr).NrOfChannels Then
-                DG_DeviceList.Rows.Item(USBNr).Cells("C_Mute" & (Chl + 1)).Value = My.Resources.Mute_in_List_off
+                DG_DeviceList.Rows.Item(USBNr).Cells("C_Mute" & (Chl + 1)).Value = IIf(RENBELIX_Status(USBNr).RENBELIX_Mute(Chl), My.Resources.Mute_in_List_on, My.Resources.Mute_in_List_off)
             Else
                 DG_DeviceList.Rows.Item(USBNr).Cells("C_Mute" & (Chl + 1)).Value = My.Resources.Blank_Image
             End If
